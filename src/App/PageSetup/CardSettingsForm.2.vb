@@ -1,0 +1,600 @@
+Option Strict Off
+Option Explicit On
+Imports Microsoft.VisualBasic.Compatibility.VB6.Support
+Namespace App.PageSetup
+Partial Friend Class CardSettingsForm
+	Inherits WB_4014D.frmBase
+
+	''' <summary>
+	''' Text is read through Val at 140 twips per unit. In 4-up, index 0 and 1 are the vertical
+	''' margins and 2 and 3 the horizontal ones.
+	''' </summary>
+	Dim _marginBoxes() As TextBox
+
+    Public WithEvents picMargins As System.Windows.Forms.Panel
+
+    ''' <summary>
+    ''' Applies the checked layout radio to the preview. It sets the metadata flag, shows the
+    ''' matching thumbnail and page elements, sizes picMargins, then rearranges the panel. The
+    ''' checks on _modeRadios(2), (3) and (4) are separate Ifs. Each only changes the controls it
+    ''' names, so anything it leaves alone keeps its earlier state.
+    ''' </summary>
+    Public Sub ApplyModeSettings()
+
+        Call StoreFormValues()
+
+        If _modeRadios(0).Checked = True Then
+            ' The 2 or 1 written here drives the rest of the preview. It is read again below to
+            ' choose the margin-box shape, and by ArrangePreview to turn the page panel. Both must
+            ' run after this assignment. The value follows _modeRadios(0), not the layout radio
+            ' that is checked.
+            ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 2
+        Else
+            ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 1
+        End If
+
+        ' Show a thumbnail of the selected page format option
+        If _modeRadios(2).Checked = True Then
+            ' 1 up
+            _markerImages(1).Visible = True
+            _markerImages(0).Visible = False
+            _markerImages(2).Visible = False
+            _markerImages(3).Visible = False
+            _Thumbnail_4x.Visible = False
+            ' Setup printing 4 up option
+            _pictureBoxSet2(0).Visible = False
+            _pictureBoxSet2(1).Visible = False
+            _pictureBoxSet2(2).Visible = False
+            _pictureBoxSet2(3).Visible = False
+            _modeRadios(0).Enabled = True
+            ' _checkBoxSet(0) is shown only for one per page. The four-up and label branches hide
+            ' it.
+            _checkBoxSet(0).Visible = True
+        End If
+
+        If _modeRadios(3).Checked = True Then
+            ' 4 up
+            _checkBoxSet(1).Enabled = True
+            _checkBoxSet(0).Visible = False
+
+            ' If changing orientation does give us portrait view
+            '   then show portrait 2up
+            If _checkBoxSet(1).CheckState = System.Windows.Forms.CheckState.Checked Then
+                ' portrait view
+                _markerImages(0).Visible = True
+                _pictureBoxSet2(2).Visible = False
+                _pictureBoxSet2(3).Visible = False
+                _Thumbnail_4x.Visible = False
+
+                ' With spacing "2" this is 130 * 2 - 100 = 160 twips. A blank box reads as 0
+                ' through Val and puts the element at -100 twips, left of its container's edge.
+                _pictureBoxSet2(0).Left = CInt(TwipsToPixelsX((130 * Val(_spacingBoxes(0).Text)) - 100))
+
+                ' Do we want to print both the Main and Link page?
+                ' assume for now yes
+                '
+                If _modeRadios(0).Checked Then
+                    ' YES
+                    ' This is more complicated:  +1750 seems to work - don't know why
+                    ' but there is room for both page elements so line up position 1 & 2
+                    '
+                    _pictureBoxSet2(1).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1750))
+                Else
+                    ' NO
+                    _pictureBoxSet2(1).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1300))
+                End If
+
+                _pictureBoxSet2(0).Visible = True
+                ' Enable "Print both top & bottom" option only if a
+                ' link page has been added to the page
+                If CObj(_linkedForm).LinkShw = "True" Then _pictureBoxSet2(1).Visible = True
+            Else
+
+                ' Landscape view
+                ' Do we want to print both the Main and Link page?
+                _markerImages(3).Visible = True
+                _Thumbnail_4x.Visible = False
+                _pictureBoxSet2(0).Visible = False
+                _pictureBoxSet2(1).Visible = False
+
+                ' assume for now yes
+                '
+                _pictureBoxSet2(2).Left = CInt(TwipsToPixelsX((130 * Val(_spacingBoxes(0).Text)) - 100))
+                If _modeRadios(0).Checked Then
+                    ' YES
+                    ' This is more complicated:  +1750 seems to work - don't know why
+                    ' but there is room for both page elements so line up position 1 & 2
+                    '
+                    _pictureBoxSet2(3).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1750))
+                Else
+                    ' NO
+                    _pictureBoxSet2(3).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1300))
+                End If
+
+                _pictureBoxSet2(2).Visible = True
+                ' Enable "Print both top & bottom" option only if a
+                ' link page has been added to the page
+                If CObj(_linkedForm).LinkShw = "True" Then _pictureBoxSet2(3).Visible = True
+            End If
+
+            _markerImages(1).Visible = False
+            _markerImages(2).Visible = False
+            _modeRadios(0).Enabled = True
+        End If
+
+        If _modeRadios(4).Checked = True Then
+            ' address labels
+
+            _markerImages(0).Visible = False
+            _markerImages(1).Visible = False
+            _markerImages(3).Visible = False
+            _Thumbnail_4x.Visible = False
+
+            ' Setup printing 4 up option - for Address Labels this setting
+            '   prints every address label on a separate page
+            _checkBoxSet(0).Visible = False
+            _checkBoxSet(1).Enabled = True
+            ' The orientation tab is off only while the labels radio is checked. The Else branch
+            ' switches it back on for every other layout.
+            SSTab1.TabPages(1).Enabled = False
+            ' Position Address Label page thumbnail
+            Call picMargins.SetBounds(0, 0, _pagePanels(0).Width, _pagePanels(0).Height)
+            ' This centres _markerImages(2) in picMargins. BoundsSpecified.Location makes
+            ' SetBounds ignore the zero width and height passed. At 15 twips per pixel, a 129 px
+            ' box and a 60 px image give (1935 - 900) / 2 = 517.5 twips, which is 34.5 px and
+            ' rounds to even as 34.
+            Call _markerImages(2).SetBounds(CInt(TwipsToPixelsX((PixelsToTwipsX(picMargins.Width) - PixelsToTwipsX(_markerImages(2).Width)) / 2)), CInt(TwipsToPixelsY((PixelsToTwipsY(picMargins.Height) - PixelsToTwipsY(_markerImages(2).Height)) / 2)), 0, 0, System.Windows.Forms.BoundsSpecified.Location)
+
+            _pictureBoxSet2(0).Visible = False
+            _pictureBoxSet2(1).Visible = False
+            _pictureBoxSet2(2).Visible = False
+            _pictureBoxSet2(3).Visible = False
+            _markerImages(2).Visible = True
+        Else
+            ' if not an Address Label page then activate Orientation TAB
+            SSTab1.TabPages(1).Enabled = True
+            If (ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 2) Then
+                ' 4 up case
+                Call picMargins.SetBounds(TwipsToPixelsX((140 * Val(_marginBoxes(2).Text)) + 10), TwipsToPixelsY(140 * Val(_marginBoxes(0).Text)), TwipsToPixelsX(1890 - (140 * Val(_marginBoxes(3).Text)) - ((140 * Val(_marginBoxes(2).Text)) + 10)), TwipsToPixelsY(1410 - (140 * Val(_marginBoxes(1).Text)) - (140 * Val(_marginBoxes(0).Text))))
+            Else
+                ' 2 up
+                Call picMargins.SetBounds(TwipsToPixelsX((140 * Val(_marginBoxes(0).Text)) + 10), TwipsToPixelsY(140 * Val(_marginBoxes(2).Text)), TwipsToPixelsX(1410 - (140 * Val(_marginBoxes(3).Text)) - ((140 * Val(_marginBoxes(2).Text)) + 10)), TwipsToPixelsY(1890 - (140 * Val(_marginBoxes(1).Text)) - (140 * Val(_marginBoxes(0).Text))))
+            End If
+
+        End If
+        ' ArrangePreview reads the BlockMetadata value set at the top of this method, so it has to
+        ' stay after that assignment.
+        Call ArrangePreview()
+    End Sub
+
+    Private Sub MeasureControl(ByRef targetControl As Control, ByRef enableFlag As Single, ByRef reserved As Single)
+    End Sub
+
+
+#Region "--- 007 ------ Setup thegrphic Control Events -----------------------"
+
+    Private Sub FontButtonMouseDown(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgFontButton.MouseDown
+        ' MouseButtons.Left, Right and Middle are &H100000, &H200000 and &H400000, so this
+        ' division yields 1, 2 or 4. Left and right held together give 3, so Button = 1 only for
+        ' the left button alone.
+        Dim Button As Short = eventArgs.Button \ &H100000
+        ' Keys.Shift, Control and Alt are &H10000, &H20000 and &H40000, so this yields their sum
+        ' as 1, 2 and 4, in the range 0 to 7.
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        ' X and Y are in twips so the bounds test in MouseMove can compare them with the button
+        ' size, which is also converted to twips.
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are pushing the mouse button down on the Font button
+            imgFontButton.Image = imgFontButtonDn.Image
+        End If
+    End Sub
+
+    Private Sub FontButtonMouseMove(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgFontButton.MouseMove
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        ' The tool name is set on every move over the button, with or without a mouse button down.
+        lblActiveTool.Text = "Font"
+        Select Case Button
+            Case 1
+                ' WinForms captures the mouse on MouseDown, so MouseMove keeps arriving after the
+                ' pointer leaves. While the left button is held, dragging off shows the up image
+                ' and dragging back shows the down image.
+                If X <= 0 Or X > PixelsToTwipsX(imgFontButton.Width) Or Y < 0 Or Y > PixelsToTwipsY(imgFontButton.Height) Then
+                    imgFontButton.Image = imgFontButtonUp.Image
+                Else
+                    imgFontButton.Image = imgFontButtonDn.Image
+                End If
+        End Select
+    End Sub
+
+    Private Sub FontButtonMouseUp(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgFontButton.MouseUp
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are releasing the mouse button on the Font button
+            imgFontButton.Image = imgFontButtonUp.Image
+        End If
+    End Sub
+
+    '--- 008 ---- Time Picture Button Actions
+
+    Private Sub InsertTimeCode(ByVal Sender As Object, ByVal eventArgs As System.EventArgs) Handles imgTimeButton.Click
+        ' push and release button
+        '   this should create the time placeholder doee
+        '
+        imgTimeButton.Refresh()
+        ' What is the active control?
+        ' We do not press this button
+        ' unless active control = txtHeader
+        ' or active control = txtFooter
+        ' In each case we add the print pattern
+        '   for this button &[Time] at the
+        '   point where the cursor is in
+        '   txtHeader or txtFooter
+        '   and format as required
+        If Me.ActiveControl.Name = "txtHeader" Then txtHeader.SelectedText = "&[Time] "
+        ' A PictureBox cannot take focus, so clicking it leaves ActiveControl on the text box that
+        ' last had it. SelectedText replaces any selection or inserts at the caret. The match is
+        ' on the Name string, so renaming either text box stops the insert without any error.
+        If Me.ActiveControl.Name = "txtFooter" Then txtFooter.SelectedText = "&[Time] "
+    End Sub
+
+    Private Sub TimeButtonMouseDown(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgTimeButton.MouseDown
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are pushing the mouse button down on the Time button
+            imgTimeButton.Image = imgTimeButtonDn.Image
+        End If
+    End Sub
+
+    Private Sub TimeButtonMouseMove(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgTimeButton.MouseMove
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        lblActiveTool.Text = "Time"
+        Select Case Button
+            Case 1
+                If X <= 0 Or X > PixelsToTwipsX(imgTimeButton.Width) Or Y < 0 Or Y > PixelsToTwipsY(imgTimeButton.Height) Then
+                    imgTimeButton.Image = imgTimeButtonUp.Image
+                Else
+                    imgTimeButton.Image = imgTimeButtonDn.Image
+                End If
+        End Select
+    End Sub
+
+    Private Sub TimeButtonMouseUp(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgTimeButton.MouseUp
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are releasing the mouse button on the Time button
+            imgTimeButton.Image = imgTimeButtonUp.Image
+        End If
+    End Sub
+
+    '--- 009 ---- Page Picture Button Actions
+
+    Private Sub InsertPageCode(ByVal Sender As Object, ByVal eventArgs As System.EventArgs) Handles imgPageButton.Click
+        ' Page button clicked
+        ' Insert a place holder for the current page number marker field
+        ' at the point where the cursor is printed
+        '   for this button &[Page] at the
+        '   point where the cursor is in
+        '   txtHeader or txtFooter
+        '   and format as required
+        imgPageButton.Refresh()
+        ' What is the active control?
+        ' We do not press this button
+        ' unless active control = txtHeader
+        ' or active control = txtFooter
+        ' In each case we add the print pattern
+        '   for this button &[Page] at the
+        '   point where the cursor is in
+        '   txtHeader or txtFooter
+        '   and format as required
+        If Me.ActiveControl.Name = "txtHeader" Then txtHeader.SelectedText = "&[Page] "
+        ' Same focus rule as the time code. The trailing space keeps the code apart from text
+        ' typed after it.
+        If Me.ActiveControl.Name = "txtFooter" Then txtFooter.SelectedText = "&[Page] "
+    End Sub
+
+    Private Sub PageButtonMouseDown(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgPageButton.MouseDown
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are pushing the mouse button down on the Page button
+            imgPageButton.Image = imgPageButtonDn.Image
+        End If
+    End Sub
+
+    Private Sub PageButtonMouseMove(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgPageButton.MouseMove
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        lblActiveTool.Text = "Page Number"
+        Select Case Button
+            Case 1
+                If X <= 0 Or X > PixelsToTwipsX(imgPageButton.Width) Or Y < 0 Or Y > PixelsToTwipsY(imgPageButton.Height) Then
+                    imgPageButton.Image = imgPageButtonUp.Image
+                Else
+                    imgPageButton.Image = imgPageButtonDn.Image
+                End If
+        End Select
+    End Sub
+
+    Private Sub PageButtonMouseUp(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgPageButton.MouseUp
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are releasing the mouse button on the Page button
+            imgPageButton.Image = imgPageButtonUp.Image
+        End If
+    End Sub
+
+    '--- 010 ---- Date Picture Button Actions
+
+    Private Sub InsertDateCode(ByVal Sender As Object, ByVal eventArgs As System.EventArgs) Handles imgDateButton.Click
+        ' Refresh repaints the button image at once, before the code is inserted.
+        imgDateButton.Refresh()
+        ' What is the active control?
+        ' We do not press this button
+        ' unless active control = txtHeader
+        ' or active control = txtFooter
+        ' In each case we add the print pattern
+        '   for this button &[Date] at the
+        '   point where the cursor is in
+        '   txtHeader or txtFooter
+        '   and format as required
+        If Me.ActiveControl.Name = "txtHeader" Then txtHeader.SelectedText = "&[Date] "
+        ' Only the text box holding focus gets the date code. With focus elsewhere nothing is
+        ' inserted.
+        If Me.ActiveControl.Name = "txtFooter" Then txtFooter.SelectedText = "&[Date] "
+    End Sub
+
+    Private Sub DateButtonMouseDown(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgDateButton.MouseDown
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are pushing the mouse button down on the Date button
+            imgDateButton.Image = imgDateButtonDn.Image
+        End If
+    End Sub
+
+    Private Sub DateButtonMouseMove(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgDateButton.MouseMove
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        lblActiveTool.Text = "Date"
+        Select Case Button
+            Case 1
+                If X <= 0 Or X > PixelsToTwipsX(imgDateButton.Width) Or Y < 0 Or Y > PixelsToTwipsY(imgDateButton.Height) Then
+                    imgDateButton.Image = imgDateButtonUp.Image
+                Else
+                    imgDateButton.Image = imgDateButtonDn.Image
+                End If
+        End Select
+    End Sub
+
+    Private Sub DateButtonMouseUp(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgDateButton.MouseUp
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are releasing the mouse button on the Date button
+            imgDateButton.Image = imgDateButtonUp.Image
+        End If
+    End Sub
+
+    '--- 012 ---- Filename Picture Button Actions
+
+    Private Sub InsertFileNameCode(ByVal Sender As Object, ByVal eventArgs As System.EventArgs) Handles imgFilenameButton.Click
+        imgFilenameButton.Refresh()
+        ' What is the active control?
+        ' We do not press this button
+        ' unless active control = txtHeader
+        ' or active control = txtFooter
+        ' In each case we add the print pattern
+        '   for this button &[File] at the
+        '   point where the cursor is in
+        '   txtHeader or txtFooter
+        '   and format as required
+        If Me.ActiveControl.Name = "txtHeader" Then txtHeader.SelectedText = "&[File] "
+        ' Only the text box holding focus gets the file-name code. With focus elsewhere nothing is
+        ' inserted.
+        If Me.ActiveControl.Name = "txtFooter" Then txtFooter.SelectedText = "&[File] "
+    End Sub
+
+    Private Sub FileNameButtonMouseDown(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgFilenameButton.MouseDown
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are pushing the mouse button down on the Filename button
+            imgFilenameButton.Image = imgFilenameButtonDn.Image
+        End If
+    End Sub
+
+    Private Sub FileNameButtonMouseMove(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgFilenameButton.MouseMove
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        lblActiveTool.Text = "Filename"
+        Select Case Button
+            Case 1
+                If X <= 0 Or X > PixelsToTwipsX(imgFilenameButton.Width) Or Y < 0 Or Y > PixelsToTwipsY(imgFilenameButton.Height) Then
+                    imgFilenameButton.Image = imgFilenameButtonUp.Image
+                Else
+                    imgFilenameButton.Image = imgFilenameButtonDn.Image
+                End If
+        End Select
+    End Sub
+
+    Private Sub FileNameButtonMouseUp(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgFilenameButton.MouseUp
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are releasing the mouse button on the Filename button
+            imgFilenameButton.Image = imgFilenameButtonUp.Image
+        End If
+    End Sub
+
+    '--- 013 ---- Total page Number Picture Button Actions
+
+    Private Sub InsertTotalPagesCode(ByVal Sender As Object, ByVal eventArgs As System.EventArgs) Handles imgTotalButton.Click
+        imgTotalButton.Refresh()
+        ' push and release button
+        '   this should create the total pages placeholder macro
+        '
+        ' What is the active control?
+        ' We do not press this button
+        ' unless active control = txtHeader
+        ' or active control = txtFooter
+        ' In each case we add the print pattern
+        '   for this button &[Pages] at the
+        '   point where the cursor is in
+        '   txtHeader or txtFooter
+        '   and format as required
+        If Me.ActiveControl.Name = "txtHeader" Then txtHeader.SelectedText = "&[Pages] "
+        ' The total-pages code is &[Pages], distinct from the single-page &[Page].
+        If Me.ActiveControl.Name = "txtFooter" Then txtFooter.SelectedText = "&[Pages] "
+    End Sub
+
+    Private Sub TotalPagesButtonMouseDown(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgTotalButton.MouseDown
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are pushing the mouse button down on the Total Pages button
+            imgTotalButton.Image = imgTotalButtonDn.Image
+        End If
+    End Sub
+
+    Private Sub TotalPagesButtonMouseMove(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgTotalButton.MouseMove
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        lblActiveTool.Text = "Total Pages"
+        Select Case Button
+            Case 1
+                If X <= 0 Or X > PixelsToTwipsX(imgTotalButton.Width) Or Y < 0 Or Y > PixelsToTwipsY(imgTotalButton.Height) Then
+                    imgTotalButton.Image = imgTotalButtonUp.Image
+                Else
+                    imgTotalButton.Image = imgTotalButtonDn.Image
+                End If
+        End Select
+    End Sub
+
+    Private Sub TotalPagesButtonMouseUp(ByVal Sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgTotalButton.MouseUp
+        Dim Button As Short = eventArgs.Button \ &H100000
+        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+        Dim X As Single = PixelsToTwipsX(eventArgs.X)
+        Dim Y As Single = PixelsToTwipsY(eventArgs.Y)
+        If Button = 1 Then
+            ' we are releasing the mouse button on the Total Pages button
+            imgTotalButton.Image = imgTotalButtonUp.Image
+        End If
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' Sizes _pagePanels(0) to 1935 by 1455 twips when the metadata value is 2, otherwise 1455 by
+    ''' 1935. It then puts the panel and _captionLabels(0) into _groupBoxSet(0) and centres the
+    ''' panel. The size is set before centring because the centring uses the panel's width and
+    ''' height. At 15 twips per pixel, 1935 and 1455 twips are 129 and 97 px.
+    ''' </summary>
+    Public Sub ArrangePreview()
+
+        ' This routine positions the outer border - the work area for the page format to be
+        '   loaded into
+        ' If the page format line is portrait then turn The padge on its side to fit the screen properly
+
+        If (ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 2) Then
+            ' portrait page format
+            '   erase previous Panel connections (if any)
+            '
+            ' This NEXT call is not necessary when turning the panel 90 degrees but in any
+            '   case it is called before the code repositions the panel onscreen thereby
+            '   looking better on screen because it looks like it is redrawn properly
+
+            Call _pagePanels(0).SetBounds(10, 10, TwipsToPixelsX(1935), TwipsToPixelsY(1455))
+
+            ' Adding to _groupBoxSet(0).Controls moves the panel out of any earlier parent.
+            ' Repeated calls do not produce a second copy.
+            _groupBoxSet(0).Controls.Add(_pagePanels(0))
+
+            _groupBoxSet(0).Controls.Add(_captionLabels(0))
+
+            ' With Option Strict Off, "/" yields a Double, and assigning it to the Integer
+            ' property rounds to even. A 300 px group box and a 129 px panel give 85.5, which
+            ' becomes 86.
+            _pagePanels(0).Left = (_groupBoxSet(0).Width - _pagePanels(0).Width) / 2
+            _pagePanels(0).Top = (_groupBoxSet(0).Height - _pagePanels(0).Height) / 2
+
+            ' place the label in the middle of the panel
+            '
+            Call _captionLabels(0).SetBounds(_pagePanels(0).Left + 5, _pagePanels(0).Top + 5, TwipsToPixelsX(1935), TwipsToPixelsY(1455))
+
+            ' The label is placed 5 px right of and below the panel, at the panel's size.
+            ' SendToBack puts it behind the panel in the group box's z-order, so the panel draws
+            ' over the overlap.
+            _captionLabels(0).SendToBack()
+        Else
+
+            ' landscape
+
+            Call _pagePanels(0).SetBounds((_groupBoxSet(0).Width + TwipsToPixelsX(10500) / TwipsPerPixelX) / 2, (_groupBoxSet(0).Height + TwipsToPixelsX(7000) / TwipsPerPixelX) / 2, TwipsToPixelsX(1935), TwipsToPixelsY(1455))
+            ' set the area for the page to be drawn in
+            Call _pagePanels(0).SetBounds(10, 10, TwipsToPixelsX(1455), TwipsToPixelsY(1935))
+
+            _groupBoxSet(0).Controls.Add(_pagePanels(0))
+
+            _groupBoxSet(0).Controls.Add(_captionLabels(0))
+
+            ' Same centring as the portrait branch, with width and height swapped.
+            _pagePanels(0).Left = (_groupBoxSet(0).Width - _pagePanels(0).Width) / 2
+            _pagePanels(0).Top = (_groupBoxSet(0).Height - _pagePanels(0).Height) / 2
+
+            ' place the label in the middle of the panel
+            '
+            Call _captionLabels(0).SetBounds(_pagePanels(0).Left + 5, _pagePanels(0).Top + 5, TwipsToPixelsX(1455), TwipsToPixelsY(1935))
+
+            _captionLabels(0).SendToBack()
+
+        End If
+    End Sub
+
+    Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    End Sub
+
+    Public Sub OnFormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,380 @@
+Option Compare Text
+Imports Infragistics.Win
+Imports Infragistics.Win.UltraWinToolbars
+
+Imports Microsoft.VisualBasic.Compatibility
+
+Imports System.Runtime.InteropServices
+
+Imports WritersBlocks.State
+Namespace PageViewer
+Partial Friend Class BlockEditorForm
+    Inherits WB_4014D.frmBase
+#Region "Methods"
+
+    ' Subs and Functions Availible Thoughout Primary MDI Form
+    Public Sub OpenNewChildWindow()
+        ' The slot for the new window is AppSettings.FontSizeIndex. ReDim Preserve resizes the
+        ' array so that index is its upper bound. Entries up to it are kept and any above it are
+        ' dropped.
+        Dim NewIndex As Integer = AppSettings.FontSizeIndex
+
+        ReDim Preserve AppSettings.mdiChildBlocks(NewIndex) ' Resize the mdiChildBlocks array
+        AppSettings.mdiChildBlocks(NewIndex) = New WB_4014D.frmBlocksNew
+        AppSettings.mdiChildBlocks(NewIndex).Name = "frmBlocksNew_" & NewIndex.ToString
+        ' Tag and Name both carry the slot index, so the window can be found again in
+        ' mdiChildBlocks.
+        AppSettings.mdiChildBlocks(NewIndex).Tag = NewIndex
+        AppSettings.mdiChildBlocks(NewIndex).MdiParent = Me
+        AppSettings.mdiChildBlocks(NewIndex).WindowState = FormWindowState.Normal
+        ' The bounds are set while the window is Normal, so they become its restore size and fill
+        ' this form's client area. Only after that is the window maximized.
+        AppSettings.mdiChildBlocks(NewIndex).SetBounds(0, 0, Me.ClientRectangle.Width, Me.ClientRectangle.Height)
+        AppSettings.mdiChildBlocks(NewIndex).WindowState = FormWindowState.Maximized
+        AppSettings.mdiChildBlocks(NewIndex).ControlBox = True
+
+        ' mFirstTimeLoad is set True just above the test, so this block runs on every call.
+        AppSettings.mdiChildBlocks(NewIndex).mFirstTimeLoad = True
+
+        If AppSettings.mdiChildBlocks(NewIndex).mFirstTimeLoad = True Then
+            ' IsLoading stays True for the whole of LoadMe and is cleared only after it returns.
+            ' If LoadMe throws, both IsLoading and mFirstTimeLoad stay True.
+            AppSettings.mdiChildBlocks(NewIndex).IsLoading = True
+
+            AppSettings.mdiChildBlocks(NewIndex).LoadMe()
+
+            AppSettings.mdiChildBlocks(NewIndex).IsLoading = False
+            AppSettings.mdiChildBlocks(NewIndex).mFirstTimeLoad = False
+        End If
+    End Sub
+    Public Sub ArrangeScrollBars()
+        ' The text height is set before the bars are measured and placed.
+        ParentForm.SetTextHeight()
+        ParentForm.HScroll1.Visible = True
+        ParentForm.VScroll1.Visible = True
+        ParentForm.HScroll1.Left = ParentForm.Splitter.Left
+        ' The top edge mixes pixel values with twips from the screen metric and
+        ' VB6.TwipsPerPixelY. For example, at 15 twips per pixel with Me.Height 600, a bar height
+        ' of 17 and a metric of 20, the result is 600 - 17 + 300 - 30 - 144 = 709. The next line
+        ' then moves it to 716.
+        ParentForm.HScroll1.top = Me.Height - ParentForm.HScroll1.Height + (GetScreenMetric(ScreenMetricIndex) * Microsoft.VisualBasic.Compatibility.VB6.TwipsPerPixelY) - (2 * Microsoft.VisualBasic.Compatibility.VB6.TwipsPerPixelY) - 144
+        ParentForm.HScroll1.top = ParentForm.HScroll1.top + 7
+        ParentForm.HScroll1.width = ParentForm.Splitter.splitterdistance - ParentForm.Command3D5.width
+        ' The vertical bar, its height and the corner button all read HScroll1's final position,
+        ' so the horizontal bar must be placed first.
+        ParentForm.VScroll1.Left = ParentForm.HScroll1.Right
+        ParentForm.vScroll1.height = ParentForm.HScroll1.top
+        ParentForm.Command3D5.Left = ParentForm.vScroll1.Left
+        ParentForm.Command3D5.top = ParentForm.HScroll1.top
+
+        ' VB's And evaluates both sides, so GetEditorForm is called whatever the first test
+        ' returns. The editor width is fitted to the splitter distance less the vertical bar
+        ' width.
+        If AppSettings.MultiplyByTen(AppContext.MainFormAccessor.GetEditorForm().Left) < 150 And AppSettings.MultiplyByTen(ParentForm.Splitter.Panel1.Width) > 5000 Then
+            AppContext.MainFormAccessor.GetEditorForm().Width = ParentForm.Splitter.SplitterDistance - ParentForm.vScroll1.Width
+        End If
+
+    End Sub
+    ''' <summary>
+    ''' Runs when the VPE preview window is destroyed, and undoes the preview state. Every toolbar
+    ''' tool is enabled first, so anything MenuVisibility sets afterwards wins.
+    ''' </summary>
+    Private Sub OnResetToolbarState(sender As Object, e As EventArgs) Handles VpePrinter.AfterDestroyWindow
+        Dim tool As ToolBase
+        Dim enumerator As ToolEnumerator
+
+        enumerator = Me.SSActiveToolBars1New.Tools.GetEnumerator
+
+        Do While enumerator.MoveNext
+            tool = enumerator.Current
+            tool.SharedProps.Enabled = True
+        Loop
+
+        ParentForm.MenuVisibility()
+        ParentForm.Timer4.Start()
+
+
+        ' Hides the preview host and the printer control so the editor shows again.
+        AppContext.MainFormAccessor.GetMdiForm().PrevBox.Visible = False
+        Me.VpePrinter.Visible = False
+
+    End Sub
+    ''' <summary>
+    ''' Sequential layout by default, so field order and types fix the marshalled layout. Do not
+    ''' reorder or retype fields.
+    ''' </summary>
+    Private Structure PrinterSetupRecord
+        Dim Field1 As Integer
+        Dim Field2 As Integer
+        Dim Field3 As Integer
+        Dim Field4 As Integer
+        Dim Field5 As Integer
+        Dim Field6 As Integer
+        Dim Field7 As Integer
+        Dim Field8 As Integer
+        Dim Field9 As Short
+        Dim Field10 As Short
+    End Structure
+
+    Private Structure PrinterDeviceRecord
+        Dim Field1 As Integer
+        Dim Field2 As Integer
+        Dim Field3 As Integer
+        Dim Field4 As Integer
+        Dim Field5 As Integer
+        ''' <summary>
+        ''' Marshalled inline as exactly 128 chars. A longer or shorter array will not match the
+        ''' layout.
+        ''' </summary>
+        <MarshalAs(UnmanagedType.ByValArray, SizeConst:=128), VBFixedString(128)> Dim Buffer() As Char
+        Dim Field7 As Short
+        Dim Field8 As Short
+        Dim Field9 As Short
+        Dim Field10 As Byte
+        Dim Field11 As Byte
+    End Structure
+
+    Private Structure ScrollMetricsRecord
+        Dim Field1 As Integer
+        Dim Field2 As Integer
+        Dim Field3 As Integer
+        Dim Field4 As Integer
+        Dim Field5 As Integer
+        <MarshalAs(UnmanagedType.ByValArray, SizeConst:=128), VBFixedString(128)> Dim Buffer() As Char
+    End Structure
+
+    Private Sub OnNoOpClick(sender As Object, e As EventArgs)
+    End Sub
+
+#End Region
+#Region "Placeholders"
+    ' -Placeholder Events
+    Private Sub OnIdleTick(sender As Object, e As EventArgs) Handles VpePrinter.Load
+    End Sub
+
+    Private Sub OnPaintPlaceholder(sender As Object, e As PaintEventArgs) Handles PrevBox.Paint
+    End Sub
+
+    Private Sub OnStageIdle(sender As Object, e As EventArgs)
+
+    End Sub
+#End Region
+#Region "BStage SubFormEvents"
+    '####################################
+    '--      BStage  SubFormEvents   --
+    '####################################
+
+    Private Sub OnOpenRecentHover(sender As Object, e As EventArgs) Handles cmdBStageOpenRecentFiles.Click
+        ' Exactly one open-source button is highlighted. New Color equals Color.Empty, the unset
+        ' value, which clears the other buttons' colour.
+        cmdBStageOpenRecentFiles.Appearance.BackColor = Color.LightSteelBlue
+        cmdBStageOpenComputer.Appearance.BackColor = New Color
+        cmdBStageOpenSampleFiles.Appearance.BackColor = New Color
+        cmdBStageOpenTutorialFiles.Appearance.BackColor = New Color
+    End Sub
+
+    Private Sub OnOpenComputerHover(sender As Object, e As EventArgs) Handles cmdBStageOpenComputer.Click
+        cmdBStageOpenRecentFiles.Appearance.BackColor = New Color
+        cmdBStageOpenComputer.Appearance.BackColor = Color.LightSteelBlue
+        cmdBStageOpenSampleFiles.Appearance.BackColor = New Color
+        cmdBStageOpenTutorialFiles.Appearance.BackColor = New Color
+    End Sub
+
+    Private Sub OnOpenSampleHover(sender As Object, e As EventArgs) Handles cmdBStageOpenSampleFiles.Click
+        cmdBStageOpenRecentFiles.Appearance.BackColor = New Color
+        cmdBStageOpenComputer.Appearance.BackColor = New Color
+        cmdBStageOpenSampleFiles.Appearance.BackColor = Color.LightSteelBlue
+        cmdBStageOpenTutorialFiles.Appearance.BackColor = New Color
+    End Sub
+
+    Private Sub OnOpenTutorialHover(sender As Object, e As EventArgs) Handles cmdBStageOpenTutorialFiles.Click
+        cmdBStageOpenRecentFiles.Appearance.BackColor = New Color
+        cmdBStageOpenComputer.Appearance.BackColor = New Color
+        cmdBStageOpenSampleFiles.Appearance.BackColor = New Color
+        cmdBStageOpenTutorialFiles.Appearance.BackColor = Color.LightSteelBlue
+    End Sub
+
+
+    Private Sub OnStageLeave(sender As Object, e As EventArgs) Handles UltraButton6.Click
+
+    End Sub
+
+    Public Sub SelectExportOption(sender As Infragistics.Win.Misc.UltraButton)
+        ' The name is stored even if it matches no Case below. In that case every button is
+        ' cleared and every label hidden.
+        mudExportButtonPressed = CType(sender, Control).Name
+        cmdBStageExportPDF.Appearance.BackColor = New Color
+        cmdBStageExportDocx.Appearance.BackColor = New Color
+        cmdBStageExportDoc.Appearance.BackColor = New Color
+        cmdBStageExportRTF.Appearance.BackColor = New Color
+        cmdBStageExportHTML.Appearance.BackColor = New Color
+        cmdBStageExportTXT.Appearance.BackColor = New Color
+
+        ' Everything is cleared first so that at most one format shows as selected.
+        lblBStageExportPDF.Visible = False
+        lblBStageExportDocx.Visible = False
+        lblBStageExportDoc.Visible = False
+        lblBStageExportRTF.Visible = False
+        lblBStageExportHTML.Visible = False
+        lblBStageExportTXT.Visible = False
+
+        Dim btnName As String = CType(sender, Control).Name
+        Select Case btnName
+            Case "cmdBStageExportPDF"
+                cmdBStageExportPDF.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageExportPDF.Visible = True
+            Case "cmdBStageExportDocx"
+                cmdBStageExportDocx.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageExportDocx.Visible = True
+            Case "cmdBStageExportDoc"
+                cmdBStageExportDoc.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageExportDoc.Visible = True
+            Case "cmdBStageExportRTF"
+                cmdBStageExportRTF.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageExportRTF.Visible = True
+            Case "cmdBStageExportHTML"
+                cmdBStageExportHTML.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageExportHTML.Visible = True
+            Case "cmdBStageExportTXT"
+                cmdBStageExportTXT.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageExportTXT.Visible = True
+        End Select
+
+
+    End Sub
+    Public Sub SelectImportOption(sender As Infragistics.Win.Misc.UltraButton)
+        ' Same rule as the export side: store the name, clear all, then mark only the matching
+        ' button.
+        mudImportButtonPressed = CType(sender, Control).Name
+        cmdBStageImportPDF.Appearance.BackColor = New Color
+        cmdBStageImportDocx.Appearance.BackColor = New Color
+        cmdBStageImportDoc.Appearance.BackColor = New Color
+        cmdBStageImportRTF.Appearance.BackColor = New Color
+        cmdBStageImportHTML.Appearance.BackColor = New Color
+        cmdBStageImportTXT.Appearance.BackColor = New Color
+
+
+        lblBStageImportPDF.Visible = False
+        lblBStageImportDocx.Visible = False
+        lblBStageImportDoc.Visible = False
+        lblBStageImportRTF.Visible = False
+        lblBStageImportHTML.Visible = False
+        lblBStageImportTXT.Visible = False
+
+        Dim btnName As String = CType(sender, Control).Name
+        Select Case btnName
+            Case "cmdBStageImportPDF"
+                cmdBStageImportPDF.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageImportPDF.Visible = True
+            Case "cmdBStageImportDocx"
+                cmdBStageImportDocx.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageImportDocx.Visible = True
+            Case "cmdBStageImportDoc"
+                cmdBStageImportDoc.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageImportDoc.Visible = True
+            Case "cmdBStageImportRTF"
+                cmdBStageImportRTF.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageImportRTF.Visible = True
+            Case "cmdBStageImportHTML"
+                cmdBStageImportHTML.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageImportHTML.Visible = True
+            Case "cmdBStageImportTXT"
+                cmdBStageImportTXT.Appearance.BackColor = Color.LightSteelBlue
+                lblBStageImportTXT.Visible = True
+        End Select
+
+
+    End Sub
+#End Region
+#Region "BStage Export Section"
+    '--    Export    --
+    Private Sub OnExportOptionOneClick(sender As Object, e As EventArgs) Handles cmdBStageExportPDF.Click
+        ' The CType throws InvalidCastException if sender is not an UltraButton.
+        SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnExportOptionTwoClick(sender As Object, e As EventArgs) Handles cmdBStageExportDocx.Click
+        SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnExportOptionThreeClick(sender As Object, e As EventArgs) Handles cmdBStageExportDoc.Click
+        SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnExportOptionFourClick(sender As Object, e As EventArgs) Handles cmdBStageExportRTF.Click
+        SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnExportOptionFiveClick(sender As Object, e As EventArgs) Handles cmdBStageExportHTML.Click
+        SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnExportOptionSixClick(sender As Object, e As EventArgs) Handles cmdBStageExportTXT.Click
+        SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+#End Region
+#Region "BStage Import Section"
+    '--    Import    --
+    Private Sub OnImportOptionOneClick(sender As Object, e As EventArgs) Handles cmdBStageImportPDF.Click
+        SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnImportOptionTwoClick(sender As Object, e As EventArgs) Handles cmdBStageImportDocx.Click
+        SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnImportOptionThreeClick(sender As Object, e As EventArgs) Handles cmdBStageImportDoc.Click
+        SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnImportOptionFourClick(sender As Object, e As EventArgs) Handles cmdBStageImportRTF.Click
+        SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnImportOptionFiveClick(sender As Object, e As EventArgs) Handles cmdBStageImportHTML.Click
+        SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+
+    Private Sub OnImportOptionSixClick(sender As Object, e As EventArgs) Handles cmdBStageImportTXT.Click
+        SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
+    End Sub
+    Private Sub OnPrintPreviewClick(sender As Object, e As EventArgs)
+        ' Mode 1 sets mucPrintPreview and the wait cursor before its preview call. Modes 2 and 3
+        ' take the TX path. Any other value does nothing.
+        Select Case ParentForm.ModeBOS
+            Case 1
+                mucPrintPreview = 1
+                Me.Cursor = Cursors.WaitCursor
+                ParentForm.menuFPrintPreview_()
+            Case 2, 3
+                ParentForm.TXmnuFile_PrintPreview()
+
+        End Select
+    End Sub
+
+    Private Sub OnChildActivatedIdle(sender As Object, e As EventArgs) Handles pnlBStage7PrintPreview.Click
+
+    End Sub
+
+    Private Sub OnPrintPreviewPanelPaint(sender As Object, e As PaintEventArgs) Handles pnlBStage7PrintPreview.Paint
+
+    End Sub
+
+    Private Sub OnMdiPrintPreviewClick(sender As Object, e As EventArgs) Handles cmdHidePrevMDIvpePreview.Click
+        ' Same steps as mode 1 in OnPrintPreviewClick, but through the MDI preview routine.
+        mucPrintPreview = 1
+        Me.Cursor = Cursors.WaitCursor
+        ParentForm.menuFPrintPreview_frmMDI()
+    End Sub
+
+    Private Sub OnSecondaryIdle(sender As Object, e As EventArgs)
+
+    End Sub
+
+
+#End Region
+
+
+
+End Class
+End Namespace

@@ -1,0 +1,60 @@
+Namespace SystemPaths
+Module DirectoryPaths
+    Public PrimaryState As Object
+    Public SecondaryState As Object
+    ''' <summary>
+    ''' A ByVal String in a Declare is passed as a writable ANSI buffer, and the call fills it in
+    ''' place.
+    ''' </summary>
+    Public Declare Function GetWindowsDirectory Lib "kernel32" Alias "GetWindowsDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
+    Public Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
+    ''' <summary>
+    ''' The buffer length and nSize are both 145 and must agree. The returned length, kept in
+    ''' ApiState.ConfigState.ScreenDpi, trims off the unused padding. A failed call returns 0, which
+    ''' leaves just "\". A path longer than the buffer returns a size over 145, and Left then keeps
+    ''' all 145 characters.
+    ''' </summary>
+    Public Function GetWindowsDirectoryPath() As String
+        Dim buffer As String
+
+        'Make buffer.
+        buffer = New String(Chr(0), 145)
+
+        'Get Windows directory name.
+        ApiState.ConfigState.ScreenDpi = GetWindowsDirectory(buffer, 145)
+
+        'Trim to the returned length.
+        buffer = Left(buffer, ApiState.ConfigState.ScreenDpi)
+
+        'Add \ if needed.
+        If Right(buffer, 1) <> "\" Then
+            ' A root path such as C:\ already ends in \. C:\Windows becomes C:\Windows\.
+            GetWindowsDirectoryPath = buffer & "\"
+        Else
+            GetWindowsDirectoryPath = buffer
+        End If
+    End Function
+    ''' <summary>
+    ''' Uses the same steps and has the same edge cases as GetWindowsDirectoryPath.
+    ''' </summary>
+    Public Function GetSystemDirectoryPath() As String
+        Dim buffer As String
+
+        'Make buffer.
+        buffer = New String(Chr(0), 145)
+
+        'Get system directory name.
+        ApiState.ConfigState.ScreenDpi = GetSystemDirectory(buffer, 145)
+
+        'Trim to the returned length.
+        buffer = Left(buffer, ApiState.ConfigState.ScreenDpi)
+
+        'Add \ if needed.
+        If Right(buffer, 1) <> "\" Then
+            GetSystemDirectoryPath = buffer & "\"
+        Else
+            GetSystemDirectoryPath = buffer
+        End If
+    End Function
+End Module
+End Namespace

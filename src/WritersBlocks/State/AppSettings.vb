@@ -1,0 +1,181 @@
+Option Strict Off
+Option Explicit On
+
+Namespace WritersBlocks.State
+''' <summary>
+''' Program-wide settings, plus the cursors and icons shared by the editing forms.
+''' </summary>
+Module AppSettings
+	
+	Public IsInitialized As Boolean
+	Public BlockForms() As WB_4014D.frmBlocksNew
+	
+	Public IsToolbarVisible As Boolean
+	Public IsRulerVisible As Boolean
+	
+	Public CurrentZoomIndex As Integer
+	Public LastSavedPath As String
+	Public MinZoomStep As Short
+	Public MaxZoomStep As Short
+	Public LastPageNumber As Integer
+	Public SelectedBlockIndex As Short
+	Public IsRecentListChanged As Boolean
+	
+	Public Const RegistrySectionName As String = "WBlocks5a" 'Application name for Registry-based
+	'profile-saving settings.
+	Public Const RecentFilesKey As String = "Recent Files" 'Subkey under which your MRU files are
+	'stored.
+	
+	
+	
+	Public FontSizeIndex As Short
+	
+	Public LineSpacingIndex As Short
+	Public ParagraphIndent As Short
+	
+	
+	
+	Public TabStopIndex As Short
+	Public MarginIndex As Short
+	Public PageOrientation As Short
+	Public PrintCopies As Short
+	Public PageWidthIndex As Short
+	Public PageHeightIndex As Short
+	
+	
+	
+	
+	
+	Public ZoomPercent As Single 'Zoom % (v4.4+)
+	Public UndoDepth As Integer
+	
+	Public RedoDepth As Integer
+	
+	Public WordCount As Integer
+	Public DecimalPlaces As Integer
+	
+	Public LineCount As Integer
+	
+	
+	Public ParagraphCount As Integer
+	
+	
+	
+	Public PageCount As Integer
+	
+	
+	Public SelectionStart As Integer
+	
+	
+	
+	Public SelectionLength As Integer
+	Public CaretPosition As Integer
+	Public ScrollOffset As Integer
+	Public LastTimerTicks As Integer
+	Public CurrentFileName As String
+	Public DefaultTemplatePath As String
+	Public ExportFormat As String
+	Public AutoSaveInterval As Integer
+	
+	Private privacyMode As Short
+	Private lastCheckDay As Short
+
+	Private defaultCursor As Cursor
+	Public MoveCursor As Cursor
+	''' <summary>
+	''' These bitmaps are read from the resources when the module is initialized, not each time they
+	''' are used.
+	''' </summary>
+	Public MoveIcon As Bitmap = My.Resources._3Dwmove
+	Public RemoveLinkCursor As Cursor
+	Public RemoveLinkIcon As Bitmap = My.Resources.RemoveLink
+	Public AddLinkCursor As Cursor
+	Public AddLinkIcon As Bitmap = My.Resources.AddLink
+	Public QuickViewCursor As Cursor
+	Public QuickViewIcon As Bitmap = My.Resources.quickview2
+	Public FormatPainterCursor As Cursor
+	Public FormatPainterIcon As Bitmap = My.Resources.FormatPainter
+	
+	Private editorKind As Short
+	Private routePreference As Short
+	
+	
+	Public RecentFileNames() As String
+	
+	Public MaxBlockLength As Short
+	Public ActiveBlockNumber As Integer
+	Public PreviousSelection As Object
+	Public ClipboardSnapshot As Object
+	Public LastSaveTicks As Long
+	Public BlockStyleIndex As Short
+	Public BlockColorIndex As Short
+	Public BlockSpacing As Short
+	Public BlockBorderWidth As Short
+	Public BlockIconIndex As Short
+	
+	''' <summary>
+	''' A bound of 400 gives 401 entries, indices 0 to 400. BlockGrid is 401 by 126.
+	''' </summary>
+	Public BlockWidths(400) As Short
+	Public BlockHeights(400) As Short
+	Public BlockGrid(400, 125) As Short
+	
+	Public IsSpellCheckEnabled As Boolean
+	Public IsAutoSaveEnabled As Boolean
+	Public IsWordWrapEnabled As Boolean
+	Public DefaultFontName As String
+	Public DefaultFolderPath As String
+	
+	''' <summary>
+	''' Fifteen ascending steps, indices 0 to 14. Literals like 1 and 3 box as Integer and the rest
+	''' box as Double, so an element read back can be either type.
+	''' </summary>
+	Public ScaleSteps() As Object = New Object() {0.5, 0.75, 1, 1.25, 1.5, 2.0, 2.5, 3, 4, 5, 6, 7, 8, 9, 9.99}
+	
+	
+	''' <summary>
+	''' Ten presets, indices 0 to 9. The value 1 (100 %) sits at index 4.
+	''' </summary>
+	Public ZoomPresets() As Object = New Object() {0.25, 0.5, 0.75, 0.85, 1, 1.25, 1.5, 2.0, 2.5, 3}
+	Private activeFormObject As Object
+	Private activeForm As WB_4014D.frmBase
+	Private activeControl As System.Windows.Forms.Control
+	Public Const MaxRecentFiles As Integer = 20
+	Public Structure ToggleStates
+		Dim IsBold As Boolean
+		Dim IsItalic As Boolean
+		Dim IsUnderline As Boolean
+		Dim IsStrikethrough As Boolean
+		Dim IsHighlighted As Boolean
+		
+	End Structure
+	Public ToggleStateList() As ToggleStates
+	
+	''' <summary>
+	''' Each module keeps its own copy of this routine and of the three fields it fills. With no MDI
+	''' child open, activeForm becomes Nothing. A child that is not a frmBase throws
+	''' InvalidCastException on the assignment.
+	''' </summary>
+	Private Sub CaptureActiveForm()
+		activeForm = AppContext.MainFormAccessor.MainForm.ActiveMdiChild
+		activeFormObject = activeForm
+		activeControl = AppContext.MainFormAccessor.MainForm.MyActiveControl
+	End Sub
+	''' <summary>
+	''' Works in Single precision, so 25 gives 2.5 but 1 gives only the nearest Single to 0.1.
+	''' MultiplyByTen reverses it up to that rounding.
+	''' </summary>
+	Public Function DivideByTen(ByVal value As Single) As Single
+		Dim result As Single
+		result = value / 10
+		DivideByTen = result
+	End Function
+	Public Function MultiplyByTen(ByVal value As Single) As Single
+		Dim result As Single
+		result = value * 10
+		MultiplyByTen = result
+	End Function
+	
+	
+End Module
+End Namespace
