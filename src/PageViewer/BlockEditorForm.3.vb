@@ -3,7 +3,7 @@ Imports Compatibility = Microsoft.VisualBasic.Compatibility
 
 Namespace PageViewer
 Partial Friend Class BlockEditorForm
-	Inherits WorkbookUi.frmBase
+	Inherits WB_4014D.frmBase
 
 	Private o6mfnEFSLE As Integer
 	Private _pageHeight As Integer
@@ -11,7 +11,6 @@ Partial Friend Class BlockEditorForm
 	Private _textControl As TXTextControl.TextControlBase
 	Private _zoomFactor As Short
 	
-	Const ByteValueRange As Integer = &H100
 	Const NormalViewMode As Integer = &H200
 
 	Private Sub LayoutViewport()

@@ -11,7 +11,7 @@ Imports ApiState
 
 Namespace PageViewer
 Partial Class BlockEditorForm
-    Inherits WorkbookUi.frmBase
+    Inherits WB_4014D.frmBase
 
     Friend WithEvents cmdBStageOpenSampleFiles As Infragistics.Win.Misc.UltraButton
     Public SavedEditText As String
@@ -28,7 +28,7 @@ Partial Class BlockEditorForm
     ''' Shadows Form.ParentForm, so inside this class ParentForm means this field, not the
     ''' containing form.
     ''' </summary>
-    Private Shadows ParentForm As WorkbookUi.frmBase
+    Private Shadows ParentForm As WB_4014D.frmBase
     Private ZoomKeyPressed As Boolean
     Public _pageNumber As Short
     Public _printState As Short
@@ -146,7 +146,7 @@ Partial Class BlockEditorForm
                                         "\Writer's Blocks\wblocks.atb")
             ' Only the day of the month is compared, so a file with the same day number in another
             ' month also counts as current.
-            If Not (Day(Today) = Day(ver)) Then
+            If Not (DateAndTime.Day(Today) = DateAndTime.Day(ver)) Then
                 HandleMissingBlocks()
             Else
                 Me.SSActiveToolBars1New.SaveAsXml(System.Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & _
@@ -234,7 +234,7 @@ Partial Class BlockEditorForm
                         CType(AppContext.MainFormAccessor.GetBlocksForm().MyActiveControl, RichTextBox).SelectionAlignment = CurrentAlignment
                     End If
                 Else
-                    CType(CType(ActiveMdiChild, WorkbookUi.frmBlocksNew).MyActiveControl, RichTextBox).SelectionAlignment = CurrentAlignment
+                    CType(CType(ActiveMdiChild, WB_4014D.frmBlocksNew).MyActiveControl, RichTextBox).SelectionAlignment = CurrentAlignment
                 End If
                 ParentForm.SyncPanelWithBlockContents_Forotherforms()
             End If

@@ -5,24 +5,6 @@ Namespace WB_4014D
 Partial Public Class frmPrefsNew
     Inherits WB_4014D.frmBase
 
-    Public WithEvents lblTitleFont As System.Windows.Forms.Label
-    Public WithEvents lblFootnoteFont As System.Windows.Forms.Label
-    Public WithEvents shpColorColumn As System.Windows.Forms.PictureBox
-
-    ''' <summary>
-    ''' Calls on this field are made late-bound through CObj, so its members are resolved at run
-    ''' time.
-    ''' </summary>
-    Private _customColorHost As frmBase
-    Dim _fontSettings() As String
-    ''' <summary>
-    ''' A value of 1 means something was changed. This form only ever sets it to 1 and never clears
-    ''' it.
-    ''' </summary>
-    Dim _preferenceState As Short
-    Dim _savedStringA As String
-    Dim _backColorValue As String
-
     Public Sub UpdatePPStats()
         '
         'This function will update the powerpanel view in toolbar list.

@@ -1,6 +1,6 @@
-Namespace WorkbookUi
+Namespace WB_4014D
 Partial Public Class frmPrefsNew
-    Inherits WorkbookUi.frmBase
+    Inherits WB_4014D.frmBase
 
     Public WithEvents Label38 As System.Windows.Forms.Label
     Public WithEvents Label39 As System.Windows.Forms.Label

@@ -1,4 +1,4 @@
-Namespace WorkbookUi
+Namespace WB_4014D
 Partial Class frmPrefsNew
     Inherits frmBase
 

@@ -1,4 +1,4 @@
-Namespace WorkbookUi
+Namespace WB_4014D
 Partial Class frmPrefsNew
 	Inherits frmBase
 	Friend WithEvents groupBox1 As System.Windows.Forms.GroupBox

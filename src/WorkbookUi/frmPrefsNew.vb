@@ -1,4 +1,4 @@
-Namespace WorkbookUi
+Namespace WB_4014D
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmPrefsNew
     Inherits frmBase

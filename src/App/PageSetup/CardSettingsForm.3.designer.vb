@@ -1,6 +1,6 @@
 Namespace App.PageSetup
 Partial Class CardSettingsForm
-    Inherits WorkbookUi.frmBase
+    Inherits WB_4014D.frmBase
 
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
