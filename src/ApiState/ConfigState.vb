@@ -211,5 +211,59 @@ Module ConfigState
 	''' the length of the path copied.
 	''' </summary>
 	Public Declare Function GetModuleFileName Lib "kernel32" Alias "GetModuleFileNameA" (ByVal moduleHandle As Integer, ByVal fileName As String, ByVal size As Integer) As Integer
+
+	' ---- Added (core): members the code reads but no file declared, and the tables' sizing ----
+
+	''' <summary>
+	''' Printable page height (mm) that the printer setup computes from the page and the margins.
+	''' </summary>
+	Public cdlgHeight As Double
+	''' <summary>
+	''' Columns of the settings tables: one per blocks window slot (AppSettings.FontSizeIndex and
+	''' the window tags), 0 to this bound.
+	''' </summary>
+	Public Const MaxBlockWindows As Integer = 32
+
+	''' <summary>
+	''' Sizes the settings tables once at the start, rows as the code indexes them and a column per
+	''' blocks window, with plain defaults: PageNotes rows 0-6 title font and 23-29 footnote font
+	''' (name, size, bold, italic, underline, strikeout, colour), 22 column colour; BlockTitles
+	''' "0"/"1" option flags (row 2 power panel shown), 22 shadow and 25 background colours;
+	''' BlockMetadata rows 0-2 margins in inches, 12 orientation (1 portrait, 2 landscape);
+	''' CellValues row 1 the block's index, row 2 "on" when the block is selected.
+	''' </summary>
+	Public Sub SizeSettingsTables()
+		Dim n, i As Integer
+		ReDim BlockTitles(26, MaxBlockWindows)
+		ReDim PageNotes(37, MaxBlockWindows)
+		ReDim BlockMetadata(12, MaxBlockWindows)
+		For n = 0 To MaxBlockWindows
+			For i = 0 To 26 : BlockTitles(i, n) = "0" : Next
+			BlockTitles(2, n) = "1"
+			BlockTitles(22, n) = CStr(&H808080)
+			BlockTitles(25, n) = CStr(&HFFFFFF)
+			For i = 0 To 37 : PageNotes(i, n) = "False" : Next
+			PageNotes(0, n) = "Arial" : PageNotes(1, n) = "10" : PageNotes(6, n) = "0"
+			PageNotes(22, n) = CStr(&HC0C0C0)
+			PageNotes(23, n) = "Arial" : PageNotes(24, n) = "8" : PageNotes(29, n) = "0"
+			' Options dialog (frmPrefsNew): PageNotes 7-13 text font, 14-20 column font, 21 block colour,
+			' 30-36 link font, 37 link colour; BlockTitles rows of its entry fields and lists (StoredEntries).
+			PageNotes(7, n) = "Arial" : PageNotes(8, n) = "10" : PageNotes(13, n) = "0" : PageNotes(14, n) = "Arial" : PageNotes(15, n) = "8" : PageNotes(20, n) = "0"
+			PageNotes(21, n) = CStr(&HFFFFFF) : PageNotes(30, n) = "Arial" : PageNotes(31, n) = "8" : PageNotes(36, n) = "0" : PageNotes(37, n) = CStr(&HFF0000)
+			BlockTitles(0, n) = "" : BlockTitles(3, n) = "10" : BlockTitles(6, n) = "5" : BlockTitles(7, n) = "Column" : BlockTitles(8, n) = "1" : BlockTitles(9, n) = "1" : BlockTitles(10, n) = "1"
+			BlockTitles(11, n) = "10" : BlockTitles(12, n) = "" : BlockTitles(13, n) = "." : BlockTitles(14, n) = "100" : BlockTitles(15, n) = "Medium" : BlockTitles(18, n) = "Thin"
+			BlockTitles(19, n) = "Thin" : BlockTitles(20, n) = "Solid" : BlockTitles(21, n) = "Thin" : BlockTitles(23, n) = "Arrow" : BlockTitles(24, n) = ""
+			For i = 0 To 12 : BlockMetadata(i, n) = 0 : Next
+			BlockMetadata(0, n) = 1 : BlockMetadata(1, n) = 1 : BlockMetadata(2, n) = 1
+			BlockMetadata(12, n) = 1
+		Next
+		ReDim CellValues(2, WB_4014D.frmBlocksNew.DefaultBlockCount)
+		For n = 0 To WB_4014D.frmBlocksNew.DefaultBlockCount
+			CellValues(1, n) = n
+			CellValues(2, n) = "off"
+		Next
+		ReDim RecentDocumentPositions(15)
+		ReDim WritersBlocks.State.AppSettings.ToggleStateList(0)
+	End Sub
 End Module
 End Namespace

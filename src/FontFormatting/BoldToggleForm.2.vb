@@ -25,6 +25,8 @@ Partial Friend Class BoldToggleForm
 
         ' This cast throws if the active form does not inherit frmBase.
         oCtl = CType(ActiveForm, WB_4014D.frmBase).MyActiveControl
+        ' -1 (True) sets bold, anything else clears it: the opposite of the focused field's font.
+        lngTemp = CInt(Not ecfmPuNot0.MyActiveControl.Font.Bold)
 
         ecfmPuNot0.Setting_Block_Font = 1
         ecfmPuNot0.Setting_Footnote_Font = 1

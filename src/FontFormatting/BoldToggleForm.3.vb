@@ -55,6 +55,7 @@ Partial Friend Class BoldToggleForm
 
         ' Each step is 20, so three ZoomIn calls take 100 to 160.
         _zoomStep = _zoomStep + 20
+        WritersBlocks.State.AppSettings.ZoomLevel = _zoomStep / 100
         ApplyZoom()
         UpdateZoomLabel()
 
@@ -64,6 +65,7 @@ Partial Friend Class BoldToggleForm
 
     Private Sub ZoomOut()
         _zoomStep = _zoomStep - 20
+        WritersBlocks.State.AppSettings.ZoomLevel = _zoomStep / 100
         ApplyZoom()
     End Sub
 

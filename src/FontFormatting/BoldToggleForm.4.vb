@@ -268,7 +268,7 @@ Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventAr
     SyncActiveForm()
 
     'added 3.30.2003, this will select the search word if they drag it off
-    If MyActiveControl.ToString = Text1.Rtf Then
+    If MyActiveControl Is Text1 Then
         ' The selection is restored only while BlockSpacing is 1. Resetting it to 0 and stopping
         ' the timer makes the restore run once.
         If Not WritersBlocks.State.AppSettings.BlockSpacing = 1 Then

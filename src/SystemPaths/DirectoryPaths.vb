@@ -56,5 +56,13 @@ Module DirectoryPaths
             GetSystemDirectoryPath = buffer
         End If
     End Function
+    ''' <summary>
+    ''' Makes the program's data folder (the common documents folder and the program's title), where
+    ''' the startup options and the string stack are kept, when it is missing, as an installer would.
+    ''' The main window's load calls it.
+    ''' </summary>
+    Public Sub EnsureDataFolder()
+        System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & "\" & ApiState.ConfigState.AppTitle)
+    End Sub
 End Module
 End Namespace

@@ -125,7 +125,7 @@ Partial Public Class frmPrefsNew
 
 
     'Background color button
-    Private Sub PickBackgroundColor(sender As Object, e As EventArgs) Handles cmdBackgroundColor.Click
+    Private Sub PickBackgroundColor(sender As Object, e As EventArgs) Handles cmdBackgroundColor.Click, shpBackgroundColor.Click
 
         ' The caption shows which picker is open, and every exit path resets it to "Options".
         Me.Text = "Options: Background Color"
@@ -169,7 +169,7 @@ cmdBackgroundColorError:
     End Sub
 
     'Col color command button
-    Private Sub PickColumnColor(sender As Object, e As EventArgs) Handles CmdColorGuides.Click
+    Private Sub PickColumnColor(sender As Object, e As EventArgs) Handles CmdColorGuides.Click, shpColorColumn.Click
         Me.Text = "Options: Column Color"
         On Error GoTo cmdColorGuidesError
 
@@ -197,7 +197,7 @@ cmdColorGuidesError:
     End Sub
 
     'Shadow color command button
-    Private Sub PickShadowColor(sender As Object, e As EventArgs) Handles cmdColorShadow.Click
+    Private Sub PickShadowColor(sender As Object, e As EventArgs) Handles cmdColorShadow.Click, shpColorShadow.Click
         Me.Text = "Options: Shadow Color"
         On Error GoTo cmdColorShadowError
         AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True

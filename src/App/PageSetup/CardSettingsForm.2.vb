@@ -590,11 +590,219 @@ Partial Friend Class CardSettingsForm
         End If
     End Sub
 
-    Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        ' The header/footer code buttons and the label naming the tool under the pointer are
+        ' hidden in the designer; they show once the dialog opens.
+        imgFilenameButton.Visible = True
+        imgDateButton.Visible = True
+        imgTimeButton.Visible = True
+        imgPageButton.Visible = True
+        imgTotalButton.Visible = True
+        lblActiveTool.Visible = True
     End Sub
 
-    Public Sub OnFormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+    Public Sub OnFormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
     End Sub
+
+#Region "--- Handlers the constructor joins, OK and Cancel -----------------------"
+
+    ''' <summary>
+    ''' Keeps the form's values in ConfigState.BlockMetadata, in the column of the active blocks
+    ''' window (FontSizeIndex): rows 0-3 the top, bottom, left and right margins and rows 4 and 5
+    ''' the header and footer distances from the edge (inches, read through Val), 6 and 7 the
+    ''' header and footer texts, 8 and 9 their justification (0 left, 1 centre, 2 right), 10 and
+    ''' 11 the title and link column widths (inches), 12 the orientation flag (2 landscape, 1
+    ''' portrait).
+    ''' </summary>
+    Private Sub StoreFormValues()
+        Dim k As Integer
+        Dim column As Integer = WritersBlocks.State.AppSettings.FontSizeIndex
+        For k = 0 To 5
+            ApiState.ConfigState.BlockMetadata(k, column) = Val(_textBoxSet(k).Text)
+        Next
+        ApiState.ConfigState.BlockMetadata(6, column) = txtHeader.Text
+        ApiState.ConfigState.BlockMetadata(7, column) = txtFooter.Text
+        For k = 0 To 2
+            If _radioButtonSet2(k).Checked Then ApiState.ConfigState.BlockMetadata(8, column) = k
+            If _radioButtonSet1(k).Checked Then ApiState.ConfigState.BlockMetadata(9, column) = k
+        Next
+        ApiState.ConfigState.BlockMetadata(10, column) = Val(_spacingBoxes(0).Text)
+        ApiState.ConfigState.BlockMetadata(11, column) = Val(_spacingBoxes(1).Text)
+        ApiState.ConfigState.BlockMetadata(12, column) = IIf(_modeRadios(0).Checked, 2, 1)
+    End Sub
+
+    ''' <summary>
+    ''' OK: keeps the values and closes the dialog.
+    ''' </summary>
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
+        Call StoreFormValues()
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Cancel: closes the dialog and keeps nothing more.
+    ''' </summary>
+    Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A layout radio (orientation or output) applies itself to the preview. Each switch raises
+    ''' CheckedChanged twice, once for the radio that goes off; only the one turned on acts.
+    ''' </summary>
+    Private Sub optOrient_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        If eventSender.Checked Then Call ApplyModeSettings()
+    End Sub
+
+    ''' <summary>
+    ''' The layout check boxes redraw the preview; ApplyModeSettings reads _checkBoxSet(1) for the
+    ''' four-up page's turn.
+    ''' </summary>
+    Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Call ApplyModeSettings()
+    End Sub
+
+    ''' <summary>
+    ''' An index card print item shows or hides its line on the index card preview (Title, Text,
+    ''' Header, Column, Links and Footer have one). The Block Fill colour option turns the fill
+    ''' densities on or off.
+    ''' </summary>
+    Private Sub chkOption_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim previewLine() As Integer = {2, 3, 0, 1, 4, -1, 5, -1}
+        Dim Index As Integer = Array.IndexOf(_indexCardCheckBoxSet, eventSender)
+        If Index >= 0 AndAlso previewLine(Index) >= 0 Then _labelSet2(previewLine(Index)).Visible = eventSender.Checked
+        If eventSender Is _checkBoxSet2(2) Then
+            For Index = 0 To 2
+                _radioButtonSet3(Index).Enabled = eventSender.Checked
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The checked fill density (100, 50 or 10 percent) shades the block preview's text.
+    ''' </summary>
+    Private Sub optDensity_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        If eventSender.Checked Then
+            Dim shade As Integer = 255 - CInt(64 * Choose(Array.IndexOf(_radioButtonSet3, eventSender) + 1, 1, 0.5, 0.1))
+            lblBlockText.BackColor = Color.FromArgb(shade, shade, shade)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The justification radios of the header (JustHeader) and footer (JustFooter) line up the
+    ''' text in their box: index 0 left, 1 centre, 2 right.
+    ''' </summary>
+    Private Sub JustHeader_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        txtHeader.TextAlign = _justification(Array.IndexOf(_radioButtonSet2, eventSender))
+    End Sub
+
+    Private Sub JustFooter_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        txtFooter.TextAlign = _justification(Array.IndexOf(_radioButtonSet1, eventSender))
+    End Sub
+
+    Private ReadOnly _justification() As HorizontalAlignment = {HorizontalAlignment.Left, HorizontalAlignment.Center, HorizontalAlignment.Right}
+
+    ''' <summary>
+    ''' A scroll bar and its text box show the same value: a step of the bar is a tenth of an inch,
+    ''' the box shows it in inches, e.g. 5 as 0.5".
+    ''' </summary>
+    Private Shared Sub ShowBarValue(ByVal box As TextBox, ByVal value As Integer)
+        box.Text = Format(value / 10, "0.0") & """"
+    End Sub
+
+    ''' <summary>
+    ''' Moves the scroll bar to the inches typed in its box, when they are within the bar's range.
+    ''' </summary>
+    Private Shared Sub FollowBoxValue(ByVal box As TextBox, ByVal bar As ScrollBar)
+        Dim value As Double = Val(box.Text) * 10
+        If value >= bar.Minimum And value <= bar.Maximum Then bar.Value = CInt(value)
+    End Sub
+
+    ''' <summary>
+    ''' The numeric boxes take digits, the decimal point and Backspace; any other key is dropped.
+    ''' </summary>
+    Private Shared Sub KeepNumericKey(ByVal eventArgs As KeyPressEventArgs)
+        eventArgs.Handled = Not (Char.IsDigit(eventArgs.KeyChar) Or eventArgs.KeyChar = "." Or eventArgs.KeyChar = ChrW(8))
+    End Sub
+
+    ''' <summary>
+    ''' Entering a box selects its text, so typing replaces the value.
+    ''' </summary>
+    Private Sub Text1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        eventSender.SelectAll()
+    End Sub
+
+    Private Sub Text1_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As KeyPressEventArgs)
+        Call KeepNumericKey(eventArgs)
+    End Sub
+
+    ''' <summary>
+    ''' Leaving a margin or edge box (Text1 0-5) shows its scroll bar's value again, in the
+    ''' inches format; a value out of the bar's range goes back to the last one in range.
+    ''' </summary>
+    Private Sub Text1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim Index As Integer = Array.IndexOf(_textBoxSet, eventSender)
+        If Index <= _scrollBarSetUpper Then Call ShowBarValue(_textBoxSet(Index), _scrollBarSet(Index).Value)
+    End Sub
+
+    Private Sub Text1_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim Index As Integer = Array.IndexOf(_textBoxSet, eventSender)
+        If Index <= _scrollBarSetUpper Then Call FollowBoxValue(_textBoxSet(Index), _scrollBarSet(Index))
+    End Sub
+
+    ''' <summary>
+    ''' A margin or edge scroll bar hands the focus to its text box, where the value is shown
+    ''' selected.
+    ''' </summary>
+    Private Sub HScroll1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        _textBoxSet(Array.IndexOf(_scrollBarSet, eventSender)).Focus()
+    End Sub
+
+    Private Sub HScroll1_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As ScrollEventArgs)
+        Call ShowBarValue(_textBoxSet(Array.IndexOf(_scrollBarSet, eventSender)), eventArgs.NewValue)
+    End Sub
+
+    Private Sub hscColWidth_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As ScrollEventArgs)
+        Call ShowBarValue(_spacingBoxes(Array.IndexOf(_scrollBarSet2, eventSender)), eventArgs.NewValue)
+    End Sub
+
+    Private Sub txtColWidth_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        eventSender.SelectAll()
+    End Sub
+
+    Private Sub txtColWidth_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim Index As Integer = Array.IndexOf(_spacingBoxes, eventSender)
+        Call ShowBarValue(_spacingBoxes(Index), _scrollBarSet2(Index).Value)
+    End Sub
+
+    Private Sub txtColWidth_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim Index As Integer = Array.IndexOf(_spacingBoxes, eventSender)
+        Call FollowBoxValue(_spacingBoxes(Index), _scrollBarSet2(Index))
+    End Sub
+
+    Private Sub scrIndexMargin_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As ScrollEventArgs)
+        Call ShowBarValue(_textBoxSet3(Array.IndexOf(_scrollBarSet3, eventSender)), eventArgs.NewValue)
+    End Sub
+
+    Private Sub txtIndexMargin_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        eventSender.SelectAll()
+    End Sub
+
+    Private Sub txtIndexMargin_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As KeyPressEventArgs)
+        Call KeepNumericKey(eventArgs)
+    End Sub
+
+    Private Sub txtIndexMargin_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim Index As Integer = Array.IndexOf(_textBoxSet3, eventSender)
+        Call ShowBarValue(_textBoxSet3(Index), _scrollBarSet3(Index).Value)
+    End Sub
+
+    Private Sub txtIndexMargin_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim Index As Integer = Array.IndexOf(_textBoxSet3, eventSender)
+        Call FollowBoxValue(_textBoxSet3(Index), _scrollBarSet3(Index))
+    End Sub
+
+#End Region
 
 End Class
 End Namespace

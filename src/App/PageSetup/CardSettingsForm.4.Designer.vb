@@ -213,6 +213,8 @@ Partial Friend Class CardSettingsForm
             AddHandler _textBoxSet3(k).Leave, AddressOf txtIndexMargin_Leave
             AddHandler _textBoxSet3(k).TextChanged, AddressOf txtIndexMargin_TextChanged
         Next
+        _marginBoxes = New TextBox() {_Text1_0, _Text1_1, _Text1_2, _Text1_3}
+        _linkedForm = AppContext.MainFormAccessor.GetBlocksForm()
     End Sub
 
     Public Sub ResetState()

@@ -131,5 +131,11 @@ Partial Friend Class CardSettingsForm
 	Private Const _scrollBarSetUpper3 As Integer = 3
 	Private Const _textBoxSetUpper2 As Integer = 1
 	Private Const _textBoxSetUpper3 As Integer = 3
+	''' <summary>
+	''' The designer's shared layout value in pixels: the left edge of the tabs' divider lines, the
+	''' height of the print-scale spinner and the top of the index card's title line; also the
+	''' tab order of the titles' column-width box.
+	''' </summary>
+	Private Const _layoutOffset As Integer = 21
 End Class
 End Namespace

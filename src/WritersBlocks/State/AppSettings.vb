@@ -147,6 +147,16 @@ Module AppSettings
 		Dim IsUnderline As Boolean
 		Dim IsStrikethrough As Boolean
 		Dim IsHighlighted As Boolean
+		' Added (core): the flags the forms mark on a window's entry.
+		Dim IsEnabled As Boolean
+		Dim IsModified As Boolean
+		Dim NeedsRefresh As Boolean
+		Dim Modified As Boolean
+		Dim NeedsRedraw As Boolean
+		Dim StyleChanged As Boolean
+		Dim IsDirty As Boolean
+		Dim IsFontSet As Boolean
+		Dim IsChanged As Boolean
 		
 	End Structure
 	Public ToggleStateList() As ToggleStates
@@ -176,6 +186,90 @@ Module AppSettings
 		MultiplyByTen = result
 	End Function
 	
+	' ---- Added (core): members the code reads but no file declared ----
+	
+	''' <summary>
+	''' The blocks windows the main window opens, indexed by AppSettings.FontSizeIndex (their Tag).
+	''' </summary>
+	Public mdiChildBlocks() As WB_4014D.frmBlocksNew
+	''' <summary>
+	''' The untitled document windows, indexed by their slot (Tag); slot 0 is never handed out.
+	''' Kept the same length as ToggleStateList.
+	''' </summary>
+	Public wGitf4RAl(0) As WB_4014D.frmBlocksNew
+	''' <summary>
+	''' Red and green/blue channel values of the theme colours.
+	''' </summary>
+	Public TIeaag83fg As Integer
+	Public g7usc6sec As Integer
+	''' <summary>
+	''' Zoom factor of the power panel's text boxes, and the one the Quick View last had.
+	''' </summary>
+	Public ZoomLevel As Single = 1
+	Public QuickViewZoomFactor As Single = 1
+	''' <summary>
+	''' The maximum block sizes offered in the options (fractions shown as percentages).
+	''' </summary>
+	Public MaxBlockSizeChoices() As Object = New Object() {0.5, 0.75, 1, 1.5, 2, 3}
+	
+	''' <summary>
+	''' One entry per window slot, the same range as wGitf4RAl and ToggleStateList.
+	''' </summary>
+	Public ReadOnly Property ToolbarItems() As WB_4014D.frmBlocksNew()
+		Get
+			Return wGitf4RAl
+		End Get
+	End Property
+	
+	''' <summary>
+	''' Makes a font from the settings strings (style flags "True"/"1" are on); Nothing when no
+	''' font name is stored.
+	''' </summary>
+	Public Function BuildFont(ByVal name As String, ByVal size As Integer, ByVal bold As String, ByVal italic As String, ByVal underline As String, ByVal strikeout As String) As Font
+		If name = "" Then Return Nothing
+		Dim isOn As Func(Of String, Boolean) = Function(v) v = "1" OrElse String.Equals(v, "True", StringComparison.OrdinalIgnoreCase)
+		Dim style As FontStyle = FontStyle.Regular
+		If isOn(bold) Then style = style Or FontStyle.Bold
+		If isOn(italic) Then style = style Or FontStyle.Italic
+		If isOn(underline) Then style = style Or FontStyle.Underline
+		If isOn(strikeout) Then style = style Or FontStyle.Strikeout
+		Return New Font(name, If(size > 0, size, 10), style)
+	End Function
+	
+	''' <summary>
+	''' Opens the options dialog.
+	''' </summary>
+	Public Sub aee()
+		Dim prefs As New WB_4014D.frmPrefsNew
+		prefs.ShowDialog()
+	End Sub
+	
+	''' <summary>
+	''' Before a file is loaded: the hourglass on the main window.
+	''' </summary>
+	Public Sub aec()
+		AppContext.MainFormAccessor.MainForm.Cursor = Cursors.WaitCursor
+	End Sub
+	
+	''' <summary>
+	''' After a file is loaded (or refused): the normal pointer on the main window and its active
+	''' window again.
+	''' </summary>
+	Public Sub Zt1iuHTmj()
+		AppContext.MainFormAccessor.MainForm.Cursor = Cursors.Default
+		If AppContext.MainFormAccessor.MainForm.ActiveMdiChild IsNot Nothing Then AppContext.MainFormAccessor.MainForm.ActiveMdiChild.Cursor = Cursors.Default
+	End Sub
+	
+	''' <summary>
+	''' The 1-based position of the window that already shows fileName (its title), 0 if none.
+	''' </summary>
+	Public Function RDomQuOrE(ByRef fileName As String) As Integer
+		Dim children() As Form = AppContext.MainFormAccessor.MainForm.MdiChildren
+		For i As Integer = 0 To children.Length - 1
+			If String.Equals(children(i).Text, fileName, StringComparison.OrdinalIgnoreCase) Then Return i + 1
+		Next
+		Return 0
+	End Function
 	
 End Module
 End Namespace

@@ -1,0 +1,115 @@
+Option Strict Off
+Option Explicit On
+
+Namespace WB_4014D
+''' <summary>
+''' The blocks window's members that only the main window calls: the print previews, the text
+''' height before the scroll bars are placed, the tools that fit the view, and the power panel
+''' sync.
+''' </summary>
+Partial Public Class frmBlocksNew
+
+    ''' <summary>
+    ''' Print preview of the blocks (view 1) in the main window's preview pane: each block's title
+    ''' and text are printed with the VPE control, which then shows in PrevBox; the editing tools
+    ''' stay off until the preview closes.
+    ''' </summary>
+    Public Overrides Sub menuFPrintPreview_()
+        Dim main As PageViewer.BlockEditorForm = AppContext.MainFormAccessor.GetMdiForm()
+        main.PrevBox.Visible = True
+        main.PrevBox.BringToFront()
+        main.PrevTxText1.Visible = False
+        main.SizePreviewPage()
+        ShowBlocksPreview(main, main.PrevBox)
+        main.SetEditCommandsEnabled(False)
+    End Sub
+
+    ''' <summary>
+    ''' Print preview of the blocks asked for in the main window's backstage: shown in its print
+    ''' preview panel.
+    ''' </summary>
+    Public Overrides Sub menuFPrintPreview_frmMDI()
+        Dim main As PageViewer.BlockEditorForm = AppContext.MainFormAccessor.GetMdiForm()
+        main.pnlBStage7PrintPreview.Visible = True
+        main.pnlBStage7PrintPreview.BringToFront()
+        ShowBlocksPreview(main, main.pnlBStage9PrintPreview)
+    End Sub
+
+    ''' <summary>
+    ''' Prints the blocks 1..T (title, then text in a box; millimetres on the page) into the main
+    ''' window's VPE control, shows it in the host and ends the main window's wait.
+    ''' </summary>
+    Private Sub ShowBlocksPreview(ByVal main As PageViewer.BlockEditorForm, ByVal host As Control)
+        Dim y As Double = 20
+        With main.VpePrinter
+            .OpenDoc()
+            For n As Integer = 1 To T
+                If y > .PageHeight - 60 Then
+                    .PageBreak()
+                    y = 20
+                End If
+                .Print(20, y, Task(n).Text)
+                .WriteBox(20, y + 6, -(.PageWidth - 40), -40, Text3(n).Text)
+                y = y + 50
+            Next
+            host.Controls.Add(main.VpePrinter)
+            .Visible = True
+            .BringToFront()
+            .Preview()
+        End With
+        main.mucPrintPreview = 0
+        main.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Page preview of the manuscript (views 2 and 3): the main window's preview pane shows the
+    ''' pages of the view's text control.
+    ''' </summary>
+    Public Overrides Sub TXmnuFile_PrintPreview()
+        Dim main As PageViewer.BlockEditorForm = AppContext.MainFormAccessor.GetMdiForm()
+        main.PrevBox.Visible = True
+        main.PrevBox.BringToFront()
+        main.VpePrinter.Visible = False
+        main.PrevTxText1.Visible = True
+        If ModeBOS = 2 Then main.AttachTextControl(TXText2) Else main.AttachTextControl(TXText1)
+        main.SetEditCommandsEnabled(False)
+    End Sub
+
+    ''' <summary>
+    ''' Fits the blocks area to the window less the scroll bars' room, before the main window
+    ''' places the bars.
+    ''' </summary>
+    Public Overrides Sub SetTextHeight()
+        Splitter.Dock = DockStyle.None
+        Splitter.SetBounds(0, 0, Math.Max(ClientSize.Width - VScroll1.Width, 0), Math.Max(ClientSize.Height - HScroll1.Height, 0))
+    End Sub
+
+    ''' <summary>
+    ''' Shows the main window's tools that fit this window's view: the block style list in view 1,
+    ''' the script style list and the layout tools in the manuscript views.
+    ''' </summary>
+    Public Overrides Sub MenuVisibility()
+        Dim tools = AppContext.MainFormAccessor.GetMdiForm().SSActiveToolBars1New.Tools
+        tools("ID_Style").SharedProps.Visible = (ModeBOS = 1)
+        tools("id_StyleTX").SharedProps.Visible = (ModeBOS <> 1)
+        For Each key As String In New String() {"id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint"}
+            tools(key).SharedProps.Enabled = (ModeBOS <> 1)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Brings the power panel in step with the block just changed from the main window: the
+    ''' active block text (or footnote) is copied into the panel's text (or footnote) box.
+    ''' </summary>
+    Public Overrides Sub SyncPanelWithBlockContents_Forotherforms()
+        Dim panel = AppContext.MainFormAccessor.PowerPanelForm()
+        If Not TypeOf MyActiveControl Is RichTextBox Then Exit Sub
+        If Array.IndexOf(Text3f, MyActiveControl) >= 0 Then
+            panel.Text1f.Rtf = CType(MyActiveControl, RichTextBox).Rtf
+        Else
+            panel.Text1.Rtf = CType(MyActiveControl, RichTextBox).Rtf
+        End If
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,371 @@
+' Stands in for Microsoft.VisualBasic.Compatibility.VB6 (the VB6 compatibility library: the Support
+' module's twips/pixels and font conversions, FixedLengthString and the control arrays), which Mono
+' does not have at run time. Twips per pixel come from the screen's DPI (1440 / DPI: 15 at 96 DPI).
+Option Strict Off
+Option Explicit On
+
+Imports System.ComponentModel
+
+Namespace Microsoft.VisualBasic.Compatibility.VB6
+
+    ''' <summary>
+    ''' The VB6 Support functions the program calls: twips/pixels conversions, font changes, Format.
+    ''' </summary>
+    Public Module Support
+
+        Private _dpiX As Single = 0
+        Private _dpiY As Single = 0
+
+        ''' <summary>Reads the screen's DPI once (96 when no graphics context can be had).</summary>
+        Private Sub ReadDpi()
+            If _dpiX > 0 Then Return
+            Try
+                Using g As Graphics = Graphics.FromHwnd(IntPtr.Zero)
+                    _dpiX = g.DpiX
+                    _dpiY = g.DpiY
+                End Using
+            Catch
+            End Try
+            If _dpiX <= 0 Then _dpiX = 96
+            If _dpiY <= 0 Then _dpiY = 96
+        End Sub
+
+        ''' <summary>Twips per horizontal pixel of the screen (15 at 96 DPI).</summary>
+        Public Function TwipsPerPixelX() As Single
+            ReadDpi()
+            Return 1440.0F / _dpiX
+        End Function
+
+        ''' <summary>Twips per vertical pixel of the screen (15 at 96 DPI).</summary>
+        Public Function TwipsPerPixelY() As Single
+            ReadDpi()
+            Return 1440.0F / _dpiY
+        End Function
+
+        ''' <summary>Converts a horizontal size in pixels to twips.</summary>
+        Public Function PixelsToTwipsX(ByVal x As Double) As Double
+            Return x * TwipsPerPixelX()
+        End Function
+
+        ''' <summary>Converts a vertical size in pixels to twips.</summary>
+        Public Function PixelsToTwipsY(ByVal y As Double) As Double
+            Return y * TwipsPerPixelY()
+        End Function
+
+        ''' <summary>Converts a horizontal size in twips to pixels.</summary>
+        Public Function TwipsToPixelsX(ByVal x As Double) As Double
+            Return x / TwipsPerPixelX()
+        End Function
+
+        ''' <summary>Converts a vertical size in twips to pixels.</summary>
+        Public Function TwipsToPixelsY(ByVal y As Double) As Double
+            Return y / TwipsPerPixelY()
+        End Function
+
+        ''' <summary>A copy of the font with another size in points.</summary>
+        Public Function FontChangeSize(ByVal CurrentFont As Font, ByVal Size As Single) As Font
+            Return New Font(CurrentFont.FontFamily, Size, CurrentFont.Style, CurrentFont.Unit, CurrentFont.GdiCharSet, CurrentFont.GdiVerticalFont)
+        End Function
+
+        ''' <summary>A copy of the font with bold switched on or off.</summary>
+        Public Function FontChangeBold(ByVal CurrentFont As Font, ByVal Bold As Boolean) As Font
+            Return FontChangeStyle(CurrentFont, FontStyle.Bold, Bold)
+        End Function
+
+        ''' <summary>A copy of the font with italic switched on or off.</summary>
+        Public Function FontChangeItalic(ByVal CurrentFont As Font, ByVal Italic As Boolean) As Font
+            Return FontChangeStyle(CurrentFont, FontStyle.Italic, Italic)
+        End Function
+
+        ''' <summary>A copy of the font with underline switched on or off.</summary>
+        Public Function FontChangeUnderline(ByVal CurrentFont As Font, ByVal Underline As Boolean) As Font
+            Return FontChangeStyle(CurrentFont, FontStyle.Underline, Underline)
+        End Function
+
+        ''' <summary>A copy of the font in another family, keeping size and style.</summary>
+        Public Function FontChangeName(ByVal CurrentFont As Font, ByVal Name As String) As Font
+            Return New Font(Name, CurrentFont.Size, CurrentFont.Style, CurrentFont.Unit, CurrentFont.GdiCharSet, CurrentFont.GdiVerticalFont)
+        End Function
+
+        Private Function FontChangeStyle(ByVal f As Font, ByVal style As FontStyle, ByVal turnOn As Boolean) As Font
+            Dim s As FontStyle = If(turnOn, f.Style Or style, f.Style And Not style)
+            Return New Font(f, s)
+        End Function
+
+        ''' <summary>VB6 Format: formats an expression with a named or user-defined style.</summary>
+        Public Function Format(ByVal Expression As Object, Optional ByVal Style As String = "") As String
+            Return Strings.Format(Expression, Style)
+        End Function
+
+    End Module
+
+    ''' <summary>
+    ''' A VB6 fixed-length string: the value is padded with spaces or cut to its length.
+    ''' </summary>
+    Public Class FixedLengthString
+        Private ReadOnly _length As Integer
+        Private _value As String
+
+        ''' <summary>A string of MaxChars characters, initially all NUL characters as in VB6.</summary>
+        Public Sub New(ByVal MaxChars As Integer)
+            _length = MaxChars
+            _value = New String(ChrW(0), MaxChars)
+        End Sub
+
+        ''' <summary>A string of MaxChars characters holding InitialValue (padded or cut).</summary>
+        Public Sub New(ByVal MaxChars As Integer, ByVal InitialValue As String)
+            Me.New(MaxChars)
+            Value = InitialValue
+        End Sub
+
+        ''' <summary>The string, always exactly its length long.</summary>
+        Public Property Value() As String
+            Get
+                Return _value
+            End Get
+            Set(ByVal v As String)
+                If v Is Nothing Then v = ""
+                If v.Length >= _length Then _value = v.Substring(0, _length) Else _value = v.PadRight(_length)
+            End Set
+        End Property
+
+        ''' <summary>The string value.</summary>
+        Public Overrides Function ToString() As String
+            Return _value
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A VB6 control array: controls (or menu items) with an index; the array raises the events of
+    ''' each member with the member as sender (use GetIndex(sender) to find which one).
+    ''' </summary>
+    Public MustInherit Class BaseControlArray(Of T As Component)
+        Inherits Component
+        Implements ISupportInitialize, IEnumerable
+
+        Private ReadOnly _items As New SortedDictionary(Of Short, T)
+
+        Public Event Click As EventHandler
+        Public Event DoubleClick As EventHandler
+        Public Event MouseDown As MouseEventHandler
+        Public Event MouseUp As MouseEventHandler
+        Public Event MouseMove As MouseEventHandler
+        Public Event KeyDown As KeyEventHandler
+        Public Event KeyUp As KeyEventHandler
+        Public Event KeyPress As KeyPressEventHandler
+        Public Event TextChanged As EventHandler
+        Public Event Enter As EventHandler
+        Public Event Leave As EventHandler
+        Public Event Resize As EventHandler
+        Public Event Paint As PaintEventHandler
+        Public Event CheckedChanged As EventHandler
+
+        ''' <summary>An empty array.</summary>
+        Public Sub New()
+        End Sub
+
+        ''' <summary>An empty array owned by the form's components container.</summary>
+        Public Sub New(ByVal Container As IContainer)
+            If Container IsNot Nothing Then Container.Add(Me)
+        End Sub
+
+        ''' <summary>The member with that index (Nothing when there is none).</summary>
+        Default Public ReadOnly Property Item(ByVal Index As Short) As T
+            Get
+                Dim o As T = Nothing
+                _items.TryGetValue(Index, o)
+                Return o
+            End Get
+        End Property
+
+        ''' <summary>Puts a control in the array under that index and forwards its events.</summary>
+        Public Sub SetIndex(ByVal o As T, ByVal Index As Short)
+            Dim old As Short = GetIndex(o)
+            If old >= 0 Then _items.Remove(old) Else HookUp(o)
+            _items(Index) = o
+        End Sub
+
+        ''' <summary>The index of a member (-1 when it is not in the array).</summary>
+        Public Function GetIndex(ByVal o As T) As Short
+            For Each kv In _items
+                If Object.ReferenceEquals(kv.Value, o) Then Return kv.Key
+            Next
+            Return -1
+        End Function
+
+        ''' <summary>Takes a member out of the array.</summary>
+        Public Sub ResetIndex(ByVal o As T)
+            Dim i As Short = GetIndex(o)
+            If i >= 0 Then _items.Remove(i)
+        End Sub
+
+        ''' <summary>Whether the member belongs to the array.</summary>
+        Public Function HasIndex(ByVal o As T) As Boolean
+            Return GetIndex(o) >= 0
+        End Function
+
+        ''' <summary>How many members the array has.</summary>
+        Public ReadOnly Property Count() As Short
+            Get
+                Return CShort(_items.Count)
+            End Get
+        End Property
+
+        ''' <summary>The lowest index (0 when empty).</summary>
+        Public Function LBound() As Short
+            For Each k In _items.Keys
+                Return k
+            Next
+            Return 0
+        End Function
+
+        ''' <summary>The highest index (-1 when empty).</summary>
+        Public Function UBound() As Short
+            Dim u As Short = -1
+            For Each k In _items.Keys
+                u = k
+            Next
+            Return u
+        End Function
+
+        ''' <summary>Enumerates the members in index order.</summary>
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _items.Values.GetEnumerator()
+        End Function
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+
+        Private Sub HookUp(ByVal o As T)
+            Dim c As Control = TryCast(o, Control)
+            If c IsNot Nothing Then
+                AddHandler c.Click, Sub(s, e) RaiseEvent Click(s, e)
+                AddHandler c.DoubleClick, Sub(s, e) RaiseEvent DoubleClick(s, e)
+                AddHandler c.MouseDown, Sub(s, e) RaiseEvent MouseDown(s, e)
+                AddHandler c.MouseUp, Sub(s, e) RaiseEvent MouseUp(s, e)
+                AddHandler c.MouseMove, Sub(s, e) RaiseEvent MouseMove(s, e)
+                AddHandler c.KeyDown, Sub(s, e) RaiseEvent KeyDown(s, e)
+                AddHandler c.KeyUp, Sub(s, e) RaiseEvent KeyUp(s, e)
+                AddHandler c.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
+                AddHandler c.TextChanged, Sub(s, e) RaiseEvent TextChanged(s, e)
+                AddHandler c.Enter, Sub(s, e) RaiseEvent Enter(s, e)
+                AddHandler c.Leave, Sub(s, e) RaiseEvent Leave(s, e)
+                AddHandler c.Resize, Sub(s, e) RaiseEvent Resize(s, e)
+                AddHandler c.Paint, Sub(s, e) RaiseEvent Paint(s, e)
+            End If
+            Dim cb As CheckBox = TryCast(o, CheckBox)
+            If cb IsNot Nothing Then AddHandler cb.CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
+            Dim rb As RadioButton = TryCast(o, RadioButton)
+            If rb IsNot Nothing Then AddHandler rb.CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
+            Dim mi As ToolStripMenuItem = TryCast(o, ToolStripMenuItem)
+            If mi IsNot Nothing Then
+                AddHandler mi.Click, Sub(s, e) RaiseEvent Click(s, e)
+                AddHandler mi.CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
+            End If
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of PictureBoxes.</summary>
+    Public Class PictureBoxArray
+        Inherits BaseControlArray(Of PictureBox)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of Labels.</summary>
+    Public Class LabelArray
+        Inherits BaseControlArray(Of Label)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of GroupBoxes (VB6 frames).</summary>
+    Public Class GroupBoxArray
+        Inherits BaseControlArray(Of GroupBox)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of menu items.</summary>
+    Public Class ToolStripMenuItemArray
+        Inherits BaseControlArray(Of ToolStripMenuItem)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of TextBoxes.</summary>
+    Public Class TextBoxArray
+        Inherits BaseControlArray(Of TextBox)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of Buttons.</summary>
+    Public Class ButtonArray
+        Inherits BaseControlArray(Of Button)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of RadioButtons.</summary>
+    Public Class RadioButtonArray
+        Inherits BaseControlArray(Of RadioButton)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of CheckBoxes.</summary>
+    Public Class CheckBoxArray
+        Inherits BaseControlArray(Of CheckBox)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of Panels.</summary>
+    Public Class PanelArray
+        Inherits BaseControlArray(Of Panel)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+    ''' <summary>A VB6 control array of RichTextBoxes.</summary>
+    Public Class RichTextBoxArray
+        Inherits BaseControlArray(Of RichTextBox)
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal Container As IContainer)
+            MyBase.New(Container)
+        End Sub
+    End Class
+
+End Namespace

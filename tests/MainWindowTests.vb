@@ -1,0 +1,323 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports ApiState
+Imports WritersBlocks.State
+
+''' <summary>
+''' The start (J0) and the main window's jobs (W1-W14), on the main window and blocks window the
+''' program opens.
+''' </summary>
+Public Class MainWindowTests
+
+    ''' <summary>
+    ''' Starts the program: shows the main window, which opens its first blocks window.
+    ''' </summary>
+    Private Shared Function Main() As PageViewer.BlockEditorForm
+        Dim frm = AppContext.MainFormAccessor.MainForm()
+        If Not frm.Visible Then frm.Show()
+        AppSettings.FontSizeIndex = 0
+        AppSettings.mdiChildBlocks(0).Activate()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Private Shared Function Blocks() As WB_4014D.frmBlocksNew
+        Return AppSettings.mdiChildBlocks(0)
+    End Function
+
+    ''' <summary>
+    ''' The ToolStrip item that shows a tool on a toolbar.
+    ''' </summary>
+    Private Shared Function Item(ByVal frm As Form, ByVal toolbar As String, ByVal key As String) As ToolStripItem
+        Return CType(frm.Controls(toolbar), ToolStrip).Items(key)
+    End Function
+
+    ''' <summary>
+    ''' Raises a control's event the way a user's action does (OnClick, OnDropDownClosed...).
+    ''' </summary>
+    Private Shared Sub Raise(ByVal target As Object, ByVal onEvent As String)
+        target.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {GetType(EventArgs)}, Nothing).Invoke(target, New Object() {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub J0_StartOpensTheMainWindowWithToolbarsAndABlocksWindow()
+        Dim frm = Main()
+        Assert.True(frm.IsMdiContainer)
+        Assert.True(frm.Controls("id_Standard").Visible)
+        Assert.True(frm.Controls("id_Formatting").Visible)
+        Assert.False(frm.PrevBox.Visible)
+        Assert.False(frm.pnlBStage5Export.Visible)
+        Dim child = Assert.IsType(Of WB_4014D.frmBlocksNew)(frm.MdiChildren(0))
+        Assert.Equal("frmBlocksNew_0", child.Name)
+        Assert.Equal(FormWindowState.Maximized, child.WindowState)
+        Assert.True(child.Visible)
+        ' RestoreToolbarLayout at the start shows ID_Zoom and ID_Style, hides their twins.
+        Assert.True(frm.SSActiveToolBars1New.Tools("ID_Zoom").SharedProps.Visible)
+        Assert.False(frm.SSActiveToolBars1New.Tools("id_StyleTX").SharedProps.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub W1_AlignmentGoesToTheFocusedBlockText()
+        Dim frm = Main()
+        Blocks().ModeBOS = 2
+        Blocks().Text3(1).Text = "Block one"
+        Blocks().MyActiveControl = Blocks().Text3(1)
+        AppSettings.BlockStyleIndex = 0
+        frm.CurrentAlignment = HorizontalAlignment.Center
+        frm.ApplyBlockFormatting()
+        Blocks().ModeBOS = 1
+        Assert.Equal(HorizontalAlignment.Center, Blocks().Text3(1).SelectionAlignment)
+        Assert.True(AppSettings.ToggleStateList(0).IsFontSet)
+        Assert.True(AppSettings.ToggleStateList(0).IsChanged)
+    End Sub
+
+    <Fact>
+    Public Sub W1_FromBlockStyle3TheBlocksFormsControlIsAligned()
+        Dim frm = Main()
+        Blocks().ModeBOS = 2
+        Blocks().Text3(2).Text = "Block two"
+        Blocks().MyActiveControl = Blocks().Text3(2)
+        AppSettings.BlockStyleIndex = 3
+        frm.CurrentAlignment = HorizontalAlignment.Right
+        frm.ApplyBlockFormatting()
+        AppSettings.BlockStyleIndex = 0
+        Blocks().ModeBOS = 1
+        Assert.Equal(HorizontalAlignment.Right, Blocks().Text3(2).SelectionAlignment)
+    End Sub
+
+    <Fact>
+    Public Sub W1_InMultiBlockModeOnlyTheOnRowsAreLeftAligned()
+        Dim frm = Main()
+        Dim b = Blocks()
+        b.ModeBOS = 1
+        For n As Integer = 1 To 3
+            b.Text3(n).Text = "Block " & n
+            b.Text3(n).SelectAll()
+            b.Text3(n).SelectionAlignment = HorizontalAlignment.Center
+            ConfigState.CellValues(2, n) = "off"
+        Next
+        ConfigState.CellValues(2, 2) = "ON"
+        b.MyActiveControl = b.Text3(1)
+        frm.ApplyBlockFormatting()
+        ConfigState.CellValues(2, 2) = "off"
+        b.Text3(2).SelectionStart = 0
+        b.Text3(3).SelectionStart = 0
+        Assert.Equal(HorizontalAlignment.Left, b.Text3(2).SelectionAlignment)
+        Assert.Equal(HorizontalAlignment.Center, b.Text3(3).SelectionAlignment)
+    End Sub
+
+    <Fact>
+    Public Sub W2_EditCommandsAreSwitchedTogether()
+        Dim frm = Main()
+        frm.SetEditCommandsEnabled(False)
+        Assert.False(frm.SSActiveToolBars1New.Tools("ID_Cut").SharedProps.Enabled)
+        Assert.False(frm.SSActiveToolBars1New.Tools("ID_Center").SharedProps.Enabled)
+        frm.SetEditCommandsEnabled(True)
+        Assert.True(Item(frm, "id_Standard", "ID_Save").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub W3_ThemeColoursFollowTheStyleFile()
+        Dim frm = Main()
+        frm.set_BlockFilePath("Golden Sunrise.isl")
+        frm.ApplyThemeColors()
+        Assert.Equal(146, AppSettings.SelectionStart)
+        Assert.Equal(96, AppSettings.TIeaag83fg)
+        Assert.Equal(154, AppSettings.g7usc6sec)
+        ' A full path matches no style file name: the default colours.
+        frm.set_BlockFilePath("/themes/Golden Sunrise.isl")
+        frm.ApplyThemeColors()
+        Assert.Equal(125, AppSettings.SelectionStart)
+        Assert.Equal(75, AppSettings.g7usc6sec)
+    End Sub
+
+    <Fact>
+    Public Sub W4_PagePreviewSizesPagesAndFollowsTheButtons()
+        Dim frm = Main()
+        Blocks().ModeBOS = 3
+        Blocks().TXmnuFile_PrintPreview()
+        Blocks().ModeBOS = 1
+        Dim tx = Blocks().TXText1
+        Assert.True(frm.PrevBox.Visible)
+        Assert.InRange(frm.picPage1.Width / frm.picPage1.Height, tx.PageSize.Width / tx.PageSize.Height - 0.05, tx.PageSize.Width / tx.PageSize.Height + 0.05)
+        frm.btnPages.PerformClick()
+        Assert.Equal("One Page", frm.btnPages.Text)
+        Assert.True(frm.picPage2.Visible)
+        frm.btnPages.PerformClick()
+        ' Zoom modes run 0..2: out of mode 0 nothing changes, in shows the scroll bars.
+        frm.btnZoomOut.PerformClick()
+        Assert.False(frm.scrollH.Visible)
+        frm.btnZoomIn.PerformClick()
+        frm.btnZoomIn.PerformClick()
+        frm.btnZoomIn.PerformClick()
+        Assert.True(frm.scrollH.Visible)
+        Assert.Equal(CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(tx.PageSize.Width)), frm.picPage1.Width)
+        frm.scrollV.Value = frm.scrollV.Maximum
+        Assert.True(frm.picPage1.Top < 0)
+        Raise(frm.cmdHidePrev, "OnClick")
+        Assert.False(frm.PrevBox.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub W5_PrinterSetupComputesThePrintableArea()
+        Dim frm = Main()
+        For row As Integer = 0 To 2
+            ConfigState.BlockMetadata(row, 0) = 1
+        Next
+        ConfigState.BlockMetadata(12, 0) = 1
+        frm.ConfigurePrinter()
+        Assert.Equal(297.0, frm.VpePrinter.PageHeight)
+        Assert.Equal(246.2, ConfigState.cdlgHeight, 3)
+        Assert.Equal(159, ConfigState.ExportDpi)
+    End Sub
+
+    <Fact>
+    Public Sub W5_LandscapeSwapsThePageAndPrintState1OpensThePreview()
+        Dim frm = Main()
+        Blocks().ModeBOS = 1
+        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 2
+        frm._printState = 1
+        frm.ConfigurePrinter()
+        frm._printState = 0
+        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 1
+        Assert.Equal(297.0, frm.VpePrinter.PageWidth)
+        Assert.Equal(210.0, frm.VpePrinter.PageHeight)
+        Assert.True(frm.PrevBox.Visible)
+        Raise(frm.cmdHidePrev, "OnClick")
+    End Sub
+
+    <Fact>
+    Public Sub W6_ToolbarListsHoldSizesAndScriptStyles()
+        Dim frm = Main()
+        frm.PopulateFontSizes()
+        Dim sizes As ComboBoxTool = frm.SSActiveToolBars1New.Tools("ID_FontSize")
+        Assert.Equal(16, sizes.ValueList.ValueListItems.Count)
+        Assert.Equal("8", sizes.Text)
+        Assert.Equal(8.0F, frm.FontSize)
+        Dim styles As ComboBoxTool = frm.SSActiveToolBars1New.Tools("id_StyleTX")
+        Assert.Equal("Scene/Action", styles.ValueList.ValueListItems(0).DisplayText)
+        Assert.Equal("TRANSITION", styles.ValueList.ValueListItems(3).DataValue)
+    End Sub
+
+    <Fact>
+    Public Sub W7_StartupOptionsAreWrittenToTheIniFile()
+        Dim frm = Main()
+        frm.set_LastBlockName("chapter1.wbm")
+        frm.LoadStartupOptions()
+        Dim ini As String = IO.File.ReadAllText("/Writer's Blocks/WBLOCKS_Startup.INI")
+        Assert.Contains("[Options]", ini)
+        Assert.Contains("LastAccessedDocumentName=chapter1.wbm", ini)
+        Assert.Contains("LoadTutorial=0", ini)
+    End Sub
+
+    <Fact>
+    Public Sub W8_LayoutButtonsFollowTheViewMode()
+        Dim frm = Main()
+        Dim tools = frm.SSActiveToolBars1New.Tools
+        CType(tools("id_DisplayLayoutPage"), StateButtonTool).Checked = True
+        CType(tools("id_DisplayLayoutPrint"), StateButtonTool).Checked = True
+        frm.UpdateViewModeButtons(TXTextControl.ViewMode.Normal)
+        Assert.False(CType(tools("id_DisplayLayoutPage"), StateButtonTool).Checked)
+        Assert.False(CType(tools("id_DisplayLayoutPrint"), StateButtonTool).Checked)
+    End Sub
+
+    <Fact>
+    Public Sub W9_ANewBlocksWindowIsAMaximizedMdiChild()
+        Dim frm = Main()
+        AppSettings.FontSizeIndex = 1
+        frm.OpenNewChildWindow()
+        AppSettings.FontSizeIndex = 0
+        Dim child = AppSettings.mdiChildBlocks(1)
+        Assert.Equal("frmBlocksNew_1", child.Name)
+        Assert.Equal(1, child.Tag)
+        Assert.Same(frm, child.MdiParent)
+        Assert.Equal(FormWindowState.Maximized, child.WindowState)
+        child.Close()
+    End Sub
+
+    <Fact>
+    Public Sub W10_ScrollBarsArePlacedRoundTheBlocks()
+        Dim frm = Main()
+        frm.ArrangeScrollBars()
+        Dim b = Blocks()
+        Assert.True(b.HScroll1.Visible)
+        Assert.Equal(b.HScroll1.Right, b.VScroll1.Left)
+        Assert.Equal(b.HScroll1.Top, b.Command3D5.Top)
+        Assert.Equal(b.Splitter.SplitterDistance - b.Command3D5.Width, b.HScroll1.Width)
+    End Sub
+
+    <Fact>
+    Public Sub W11_BackstageButtonsHighlightOneChoice()
+        Dim frm = Main()
+        frm.pnlBStage5Export.Visible = True
+        frm.pnlBStage2Open.Visible = True
+        frm.cmdBStageExportRTF.PerformClick()
+        frm.cmdBStageOpenComputer.PerformClick()
+        Assert.Equal(Color.LightSteelBlue, frm.cmdBStageExportRTF.Appearance.BackColor)
+        Assert.True(frm.lblBStageExportRTF.Visible)
+        Assert.False(frm.lblBStageExportPDF.Visible)
+        Assert.Equal(Color.LightSteelBlue, frm.cmdBStageOpenComputer.Appearance.BackColor)
+        Assert.Equal(New Color, frm.cmdBStageOpenRecentFiles.Appearance.BackColor)
+        frm.pnlBStage2Open.Visible = False
+        frm.pnlBStage5Export.Visible = False
+        ' The backstage print preview shows the blocks' print-out in its panel.
+        Blocks().Task(1).Text = "Opening"
+        Raise(frm.cmdHidePrevMDIvpePreview, "OnClick")
+        Assert.True(frm.pnlBStage7PrintPreview.Visible)
+        Assert.Contains(frm.VpePrinter.PageObjects(1), Function(o) o.Text = "Opening")
+        frm.pnlBStage7PrintPreview.Visible = False
+    End Sub
+
+    <Fact>
+    Public Sub W12_ToolbarsFollowTheDisplayMenuAndEmptyCombosGetTheirText()
+        Dim frm = Main()
+        Dim display = CType(Item(frm, "id_MenuBar", "id_Display"), ToolStripDropDownButton)
+        display.ShowDropDown()
+        display.DropDownItems("id_DisplayHideStandardToolbar").PerformClick()
+        Assert.False(frm.SSActiveToolBars1New.Toolbars("id_Standard").Visible)
+        display.ShowDropDown()
+        display.DropDownItems("id_DisplayHideStandardToolbar").PerformClick()
+        Assert.True(frm.SSActiveToolBars1New.Toolbars("id_Standard").Visible)
+        Dim zoom As ComboBoxTool = frm.SSActiveToolBars1New.Tools("ID_Zoom")
+        frm.SavedEditText = "150%"
+        zoom.Text = ""
+        Raise(Item(frm, "id_Standard", "ID_Zoom"), "OnDropDownClosed")
+        Assert.Equal("150%", zoom.Text)
+        Assert.Equal("", frm.SavedEditText)
+    End Sub
+
+    <Fact>
+    Public Sub W13_ToolClicksReachTheCodeThatServesThem()
+        Dim frm = Main()
+        Blocks().ModeBOS = 2
+        Blocks().Text3(3).Text = "Block three"
+        Blocks().MyActiveControl = Blocks().Text3(3)
+        Item(frm, "id_Formatting", "ID_Right").PerformClick()
+        Blocks().ModeBOS = 1
+        Assert.Equal(HorizontalAlignment.Right, Blocks().Text3(3).SelectionAlignment)
+        Item(frm, "id_Standard", "ID_Print").PerformClick()
+        Assert.True(frm.PrevBox.Visible)
+        Assert.False(frm.SSActiveToolBars1New.Tools("ID_Cut").SharedProps.Enabled)
+        Raise(frm.cmdHidePrev, "OnClick")
+        Assert.True(frm.SSActiveToolBars1New.Tools("ID_Cut").SharedProps.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub W14_SmallCommands()
+        Dim frm = Main()
+        frm._pageNumber = 5
+        frm.ResetPageNumber()
+        Assert.Equal(0, frm._pageNumber)
+        Assert.False(frm.runningOnVistaOr2008Server())
+        Assert.True(frm.UseLegacyRendering)
+        Assert.Same(PageViewer.BlockEditorForm.GetThesaurusEngine(), PageViewer.BlockEditorForm.GetThesaurusEngine())
+        ConfigState.HeaderText = "Draft"
+        frm.OnClearHeaderClick(Nothing, EventArgs.Empty)
+        Assert.Equal("", ConfigState.HeaderText)
+        Assert.True(frm.get_IsModified())
+    End Sub
+
+End Class

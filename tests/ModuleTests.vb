@@ -1,0 +1,140 @@
+Option Strict Off
+Option Explicit On
+
+Imports ApiState
+Imports App.Stacking
+Imports SystemPaths
+Imports WritersBlocks.State
+Imports WritersBlocks.Windowing
+
+''' <summary>
+''' The modules' jobs (M1-M3) and the Windows API calls (kernel32, user32 stand-ins) that they and
+''' the main window rest on.
+''' </summary>
+Public Class ModuleTests
+
+    ''' <summary>
+    ''' M1: a save pops every item top first and a load pushes them back in file order, so the old
+    ''' top comes back at the bottom.
+    ''' </summary>
+    <Fact> Public Sub StringStackSaveThenLoadSwapsTopAndBottom()
+        DirectoryPaths.EnsureDataFolder()
+        StringStack.Reset()
+        StringStack.Push("bottom")
+        StringStack.Push("middle")
+        StringStack.Push("top")
+        StringStack.SaveToFile()
+        Assert.Equal(0S, StringStack.GetCount())
+        StringStack.LoadFromFile()
+        Assert.Equal(3S, StringStack.GetCount())
+        Assert.Equal("bottom", StringStack.Pop())
+        Assert.Equal("middle", StringStack.Pop())
+        Assert.Equal("top", StringStack.Pop())
+        Assert.Equal(0S, StringStack.GetCount())
+    End Sub
+
+    ''' <summary>
+    ''' A push beyond the capacity grows it by a tenth of the count, but by at least 10.
+    ''' </summary>
+    <Fact> Public Sub StringStackGrowsByATenthButAtLeastTen()
+        StringStack.Reset()
+        StringStack.Initialize(250S)
+        For index As Integer = 1 To 251
+            StringStack.Push(CStr(index))
+        Next
+        Assert.Equal(276S, StringStack.Capacity)
+        StringStack.Reset()
+        StringStack.Initialize(10S)
+        For index As Integer = 1 To 11
+            StringStack.Push(CStr(index))
+        Next
+        Assert.Equal(21S, StringStack.Capacity)
+        Assert.Equal("11", StringStack.Pop())
+    End Sub
+
+    ''' <summary>
+    ''' DuplicateItems appends items 1 to Count in order, so the count doubles.
+    ''' </summary>
+    <Fact> Public Sub StringStackDuplicateDoublesTheCount()
+        StringStack.Reset()
+        StringStack.Push("a")
+        StringStack.Push("b")
+        StringStack.DuplicateItems()
+        Assert.Equal(4S, StringStack.GetCount())
+        Assert.Equal("b", StringStack.Pop())
+        Assert.Equal("a", StringStack.Pop())
+        Assert.Equal("b", StringStack.Pop())
+        Assert.Equal("a", StringStack.Pop())
+        Assert.Equal(0S, StringStack.GetCount())
+    End Sub
+
+    ''' <summary>
+    ''' M2: the Windows and system folders come from the kernel32 stand-in (WINDIR, else C:\WINDOWS),
+    ''' trimmed to the returned length, with one trailing backslash.
+    ''' </summary>
+    <Fact> Public Sub WindowsAndSystemFoldersEndInOneBackslash()
+        Try
+            Environment.SetEnvironmentVariable("WINDIR", Nothing)
+            Assert.Equal("C:\WINDOWS\", DirectoryPaths.GetWindowsDirectoryPath())
+            Assert.Equal(10.0F, ConfigState.ScreenDpi)
+            Assert.Equal("C:\WINDOWS\system32\", DirectoryPaths.GetSystemDirectoryPath())
+            Environment.SetEnvironmentVariable("WINDIR", "E:\")
+            Assert.Equal("E:\", DirectoryPaths.GetWindowsDirectoryPath())
+        Finally
+            Environment.SetEnvironmentVariable("WINDIR", Nothing)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' M3: each URL of a text on its own line.
+    ''' </summary>
+    <Fact> Public Sub ExtractUrlsPutsEachUrlOnItsOwnLine()
+        Assert.Equal("http://a.example/page" & vbCrLf & "ftp://b.example" & vbCrLf, WindowHelper.ExtractUrls("see http://a.example/page and ""ftp://b.example"" too"))
+    End Sub
+
+    ''' <summary>
+    ''' M3: CheckActiveRichText runs on the active blocks window of the main window the program
+    ''' starts with.
+    ''' </summary>
+    <Fact> Public Sub CheckActiveRichTextRunsOnTheActiveBlocksWindow()
+        Dim main = AppContext.MainFormAccessor.MainForm()
+        If Not main.Visible Then main.Show()
+        Application.DoEvents()
+        AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex).Activate()
+        Application.DoEvents()
+        Assert.IsType(Of WB_4014D.frmBlocksNew)(main.ActiveMdiChild)
+        WindowHelper.CheckActiveRichText()
+    End Sub
+
+    ''' <summary>
+    ''' The startup options (W7) are written at every close: writing a key again replaces its value
+    ''' in the INI file (a backslash path), and the read gives it back.
+    ''' </summary>
+    <Fact> Public Sub IniKeyWrittenAgainIsReplaced()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".INI")
+        Dim iniFile As String = path.Replace("/", "\")
+        Assert.NotEqual(0, ConfigState.WritePrivateProfileString("Options", "LoadTutorial", "1", iniFile))
+        Assert.NotEqual(0, ConfigState.WritePrivateProfileString("Options", "LoadTutorial", "0", iniFile))
+        Dim buffer As String = New String(Chr(0), 100)
+        Dim length As Integer = ConfigState.GetPrivateProfileString("Options", "LoadTutorial", "", buffer, 100, iniFile)
+        Assert.Equal("0", Left(buffer, length))
+        Assert.Equal(New String() {"[Options]", "LoadTutorial=0"}, IO.File.ReadAllLines(path))
+        IO.File.Delete(path)
+    End Sub
+
+    ''' <summary>
+    ''' P9 rests on SendMessageLong: WM_CUT to a block text with a selection moves the selection to
+    ''' the clipboard.
+    ''' </summary>
+    <Fact> Public Sub CutMessageMovesTheSelectionToTheClipboard()
+        Dim main = AppContext.MainFormAccessor.MainForm()
+        If Not main.Visible Then main.Show()
+        Application.DoEvents()
+        Dim box As RichTextBox = AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex).Text3(1)
+        box.Text = "cut me"
+        box.Select(0, 4)
+        Assert.NotEqual(0, Win32.NativeMethods.SendMessageLong(box.Handle.ToInt32(), App.Interop.GdiNative.WM_CUT, 0, 0))
+        Assert.Equal("me", box.Text)
+        Assert.Equal("cut ", Clipboard.GetText())
+    End Sub
+End Class

@@ -1,0 +1,236 @@
+Option Strict Off
+Option Explicit On
+
+Imports ApiState
+Imports WritersBlocks.State
+Imports Microsoft.VisualBasic.Compatibility.VB6.Support
+
+''' <summary>
+''' Page setup (S1-S5): the Page Setup dialog of the program's main window, on its blocks window.
+''' </summary>
+Public Class PageSetupTests
+
+    ''' <summary>
+    ''' Starts the program (the main window with its blocks window) and opens a Page Setup dialog
+    ''' on the Layout tab, as the main window's command creates it, but not modal.
+    ''' </summary>
+    Private Shared Function OpenDialog() As App.PageSetup.CardSettingsForm
+        Dim main = AppContext.MainFormAccessor.MainForm()
+        If Not main.Visible Then main.Show()
+        Application.DoEvents()
+        Dim dialog As New App.PageSetup.CardSettingsForm
+        dialog.Show()
+        dialog.SSTab1.SelectedIndex = 0
+        Application.DoEvents()
+        Return dialog
+    End Function
+
+    ''' <summary>
+    ''' Raises a control's event as Windows Forms does (OnClick, OnMouseDown, OnKeyPress ...).
+    ''' </summary>
+    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {e})
+    End Sub
+
+    Private Shared Function Metadata(ByVal row As Integer) As Object
+        Return ConfigState.BlockMetadata(row, AppSettings.FontSizeIndex)
+    End Function
+
+    Private Shared Function FindItem(ByVal c As Control, ByVal text As String) As ToolStripItem
+        If TypeOf c Is ToolStrip Then
+            For Each item As ToolStripItem In CType(c, ToolStrip).Items
+                If item.Text = text Then Return item
+            Next
+        End If
+        For Each child As Control In c.Controls
+            FindItem = FindItem(child, text)
+            If FindItem IsNot Nothing Then Return FindItem
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub S1_PageSetupOpensFromTheMainWindowWithItsControlsJoined()
+        Dim main = AppContext.MainFormAccessor.MainForm()
+        If Not main.Visible Then main.Show()
+        Application.DoEvents()
+        Dim seen As App.PageSetup.CardSettingsForm = Nothing
+        Dim scroll As Integer
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If TypeOf f Is App.PageSetup.CardSettingsForm AndAlso seen Is Nothing Then
+                                           seen = f
+                                           seen._Text1_0.Text = "1.5"
+                                           scroll = seen._HScroll1_0.Value
+                                           seen.Command2.PerformClick()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        FindItem(main, "Page Setup").PerformClick()
+        timer.Stop()
+        Assert.NotNull(seen)
+        Assert.Equal("Page Setup", seen.Text)
+        Assert.Equal(15, scroll)
+        Assert.False(seen.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub S2_LayoutChoiceSetsTheFlagThumbnailAndMarginBox()
+        Dim f = OpenDialog()
+        f._optOrient_1.Checked = True
+        Assert.Equal(1, CInt(Metadata(12)))
+        f._optOrient_4.Checked = True
+        Assert.True(f._Thumbnail_2.Visible)
+        Assert.Equal(f._Picture2_0.Size, f.picMargins.Size)
+        f._optOrient_2.Checked = True
+        Assert.True(f._Thumbnail_1.Visible)
+        Assert.False(f._Thumbnail_2.Visible)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub S3_CodeButtonsInsertAtTheCaretOfTheFocusedBox()
+        Dim f = OpenDialog()
+        f.SSTab1.SelectedIndex = 2
+        Application.DoEvents()
+        f.txtFooter.Text = "ab"
+        f.ActiveControl = f.txtFooter
+        f.txtFooter.SelectionStart = 1
+        Dim buttons() As PictureBox = {f.imgTimeButton, f.imgPageButton, f.imgDateButton, f.imgFilenameButton, f.imgTotalButton}
+        For Each b As PictureBox In buttons
+            Assert.True(b.Visible)
+            Raise(b, "OnClick", EventArgs.Empty)
+        Next
+        Assert.Equal("a&[Time] &[Page] &[Date] &[File] &[Pages] b", f.txtFooter.Text)
+        Raise(f.imgTimeButton, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Same(f.imgTimeButtonDn.Image, f.imgTimeButton.Image)
+        Raise(f.imgTimeButton, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+        Assert.Equal("Time", f.lblActiveTool.Text)
+        Raise(f.imgTimeButton, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Same(f.imgTimeButtonUp.Image, f.imgTimeButton.Image)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub S4_FieldsAndScrollBarsKeepInStep()
+        Dim f = OpenDialog()
+        f._txtColWidth_0.Text = "2.5"
+        Assert.Equal(25, f._hscColWidth_0.Value)
+        Raise(f._scrIndexMargin_1, "OnScroll", New ScrollEventArgs(ScrollEventType.SmallIncrement, 2, 3))
+        Assert.Equal("0.3""", f._txtIndexMargin_1.Text)
+        Dim key As New KeyPressEventArgs("x"c)
+        Raise(f._Text1_2, "OnKeyPress", key)
+        Assert.True(key.Handled)
+        key = New KeyPressEventArgs("7"c)
+        Raise(f._txtIndexMargin_0, "OnKeyPress", key)
+        Assert.False(key.Handled)
+        f._Text1_2.Text = "9"
+        Raise(f._Text1_2, "OnLeave", EventArgs.Empty)
+        Assert.Equal(Format(f._HScroll1_2.Value / 10, "0.0") & """", f._Text1_2.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub S5_OkKeepsTheValuesAndCancelDoesNot()
+        Dim f = OpenDialog()
+        f._Text1_0.Text = "1.2"
+        f.txtHeader.Text = "&[Page] "
+        f._optOrient_1.Checked = True
+        f.Command1.PerformClick()
+        Assert.False(f.Visible)
+        Assert.Equal(1.2, CDbl(Metadata(0)))
+        Assert.Equal("&[Page] ", Metadata(6))
+        Assert.Equal(1, CInt(Metadata(12)))
+        f = OpenDialog()
+        f._Text1_0.Text = "2.0"
+        f.Command2.PerformClick()
+        Assert.False(f.Visible)
+        Assert.Equal(1.2, CDbl(Metadata(0)))
+    End Sub
+
+    <Fact>
+    Public Sub OneUpShowsItsThumbnailAndTheMarginBoxFromTheMargins()
+        Dim f = OpenDialog()
+        f._optOrient_1.Checked = True
+        f._optOrient_4.Checked = True
+        f._optOrient_2.Checked = True
+        Assert.True(f._Thumbnail_1.Visible)
+        Assert.True(f._Check1_0.Visible)
+        Assert.True(f.SSTab1.TabPages(1).Enabled)
+        Assert.False(f._imgColWidth_0.Visible)
+        Dim expected As New Rectangle(TwipsToPixelsX(140 * 0.75 + 10), TwipsToPixelsY(140 * 0.75), TwipsToPixelsX(1410 - 140 * 0.75 - (140 * 0.75 + 10)), TwipsToPixelsY(1890 - 140 * 0.75 - 140 * 0.75))
+        Assert.Equal(expected, f.picMargins.Bounds)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FourUpPortraitShowsTheLinkPageOnlyWhenTheWindowHasOne()
+        Dim f = OpenDialog()
+        f._Check1_1.Checked = True
+        f._optOrient_3.Checked = True
+        Assert.True(f._Thumbnail_0.Visible)
+        Assert.True(f._imgColWidth_0.Visible)
+        Assert.False(f._imgColWidth_1.Visible)
+        AppContext.MainFormAccessor.GetBlocksForm().LinkShw = "True"
+        f.ApplyModeSettings()
+        AppContext.MainFormAccessor.GetBlocksForm().LinkShw = "False"
+        Assert.True(f._imgColWidth_1.Visible)
+        Assert.False(f._Check1_0.Visible)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FourUpLandscapeUsesTheLandscapePageElements()
+        Dim f = OpenDialog()
+        f._optOrient_3.Checked = True
+        Assert.True(f._Thumbnail_3.Visible)
+        Assert.True(f._imgColWidth_2.Visible)
+        Assert.False(f._imgColWidth_0.Visible)
+        Assert.False(f._imgColWidth_3.Visible)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LabelsHideThePageElementsAndTheMarginsTab()
+        Dim f = OpenDialog()
+        f._optOrient_4.Checked = True
+        Assert.True(f._Thumbnail_2.Visible)
+        Assert.False(f._Thumbnail_1.Visible)
+        Assert.False(f.SSTab1.TabPages(1).Enabled)
+        Assert.Equal(New Point(0, 0), f.picMargins.Location)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CodeButtonsGoToTheFocusedHeaderOrFooterOnly()
+        Dim f = OpenDialog()
+        f.SSTab1.SelectedIndex = 2
+        Application.DoEvents()
+        f.ActiveControl = f.txtHeader
+        Raise(f.imgDateButton, "OnClick", EventArgs.Empty)
+        Assert.Equal("&[Date] ", f.txtHeader.Text)
+        Assert.Equal("", f.txtFooter.Text)
+        f.ActiveControl = f._Text1_4
+        Raise(f.imgDateButton, "OnClick", EventArgs.Empty)
+        Assert.Equal("&[Date] ", f.txtHeader.Text)
+        Assert.Equal("", f.txtFooter.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ArrangePreviewTurnsThePageByTheOrientationFlag()
+        Dim f = OpenDialog()
+        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 2
+        f.ArrangePreview()
+        Assert.Equal(New Size(TwipsToPixelsX(1935), TwipsToPixelsY(1455)), f._Picture2_0.Size)
+        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 1
+        f.ArrangePreview()
+        Assert.Equal(New Size(TwipsToPixelsX(1455), TwipsToPixelsY(1935)), f._Picture2_0.Size)
+        Assert.Same(f._Frame1_0, f._Picture2_0.Parent)
+        f.Close()
+    End Sub
+
+End Class
