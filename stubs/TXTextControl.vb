@@ -295,6 +295,12 @@ Namespace TXTextControl
             End Set
         End Property
 
+        ''' <summary>Focus given to the control goes to the editor underneath.</summary>
+        Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
+            MyBase.OnGotFocus(e)
+            Box.Focus()
+        End Sub
+
         ''' <summary>Background colour, text colour and font go to the editor underneath.</summary>
         Protected Overrides Sub OnBackColorChanged(ByVal e As EventArgs)
             MyBase.OnBackColorChanged(e)
@@ -437,10 +443,10 @@ Namespace TXTextControl
             Dim data() As Byte = File.ReadAllBytes(path)
             settings.PageSize = Size.Empty
             settings.PageMargins.Left = 0 : settings.PageMargins.Top = 0 : settings.PageMargins.Right = 0 : settings.PageMargins.Bottom = 0
-            Dim head As String = Encoding.ASCII.GetString(data, 0, Math.Min(data.Length, 512)).TrimStart()
+            Dim head As String = Encoding.ASCII.GetString(data, 0, Math.Min(data.Length, 512)).TrimStart("?"c, " "c, vbCr(0), vbLf(0), vbTab(0))
             Dim ext As String = IO.Path.GetExtension(path).ToLowerInvariant()
             If head.StartsWith("{\rtf", StringComparison.Ordinal) AndAlso (streamType And (StreamType.RichTextFormat Or StreamType.MSWord)) <> 0 Then
-                Dim rtf As String = Encoding.Default.GetString(data)
+                Dim rtf As String = Ansi.GetString(data)
                 Box.Rtf = rtf
                 ReadRtfPageSetup(rtf, settings)
             ElseIf WordDocument.IsWordFile(data) AndAlso (streamType And StreamType.MSWord) <> 0 Then
@@ -468,12 +474,12 @@ Namespace TXTextControl
                 Case StreamType.PlainText
                     File.WriteAllText(path, Box.Text.Replace(vbLf, vbCrLf), Encoding.UTF8)
                 Case StreamType.PlainAnsiText
-                    File.WriteAllText(path, Box.Text.Replace(vbLf, vbCrLf), Encoding.Default)
+                    File.WriteAllText(path, Box.Text.Replace(vbLf, vbCrLf), Ansi)
                 Case StreamType.HTMLFormat
                     Dim body As String = Net.WebUtility.HtmlEncode(Box.Text).Replace(vbLf, "<br>" & vbCrLf)
                     File.WriteAllText(path, "<html><body>" & vbCrLf & body & vbCrLf & "</body></html>" & vbCrLf, Encoding.UTF8)
                 Case Else
-                    File.WriteAllText(path, WithPageSetup(Box.Rtf), Encoding.Default)
+                    File.WriteAllText(path, WithPageSetup(Box.Rtf), Ansi)
             End Select
         End Sub
 
@@ -501,6 +507,9 @@ Namespace TXTextControl
             Return If(m.Success, CInt(m.Groups(1).Value), 0)
         End Function
 
+        ''' <summary>The Windows ANSI code page (1252) that RTF and ANSI text files use.</summary>
+        Private Shared ReadOnly Ansi As Encoding = Encoding.GetEncoding(1252)
+
         ''' <summary>Text of a file: UTF-8/UTF-16 by its byte-order mark or valid UTF-8, else ANSI.</summary>
         Private Shared Function DecodeText(ByVal data() As Byte) As String
             If data.Length >= 2 AndAlso ((data(0) = &HFF AndAlso data(1) = &HFE) OrElse (data(0) = &HFE AndAlso data(1) = &HFF)) Then
@@ -509,7 +518,7 @@ Namespace TXTextControl
             Try
                 Return New UTF8Encoding(False, True).GetString(data).TrimStart(ChrW(&HFEFF)).Replace(vbCrLf, vbLf)
             Catch ex As DecoderFallbackException
-                Return Encoding.Default.GetString(data).Replace(vbCrLf, vbLf)
+                Return Ansi.GetString(data).Replace(vbCrLf, vbLf)
             End Try
         End Function
 
@@ -580,7 +589,7 @@ Namespace TXTextControl
             Dim n As Integer = 0
             Using f As New Font("Arial", 7)
                 While x < Width
-                    e.Graphics.DrawLine(Pens.Gray, x, Height - If(n Mod 1 = 0, 8, 4), x, Height)
+                    e.Graphics.DrawLine(Pens.Gray, x, Height - 8, x, Height)
                     If n > 0 Then e.Graphics.DrawString(n.ToString(), f, Brushes.Black, x - 4, 2)
                     x += pxPerCm : n += 1
                 End While
@@ -588,11 +597,14 @@ Namespace TXTextControl
         End Sub
     End Class
 
-    ''' <summary>A status bar under a TextControl: shows the line and column of its caret.</summary>
+    ''' <summary>
+    ''' A status bar under the text controls: shows the line and column of the caret of the text
+    ''' control on the same form that moved it last.
+    ''' </summary>
     Public Class StatusBar
         Inherits Label
 
-        Private _tx As TextControl
+        Private ReadOnly _hooked As New HashSet(Of TextControl)
 
         Public Sub New()
             Height = 20
@@ -600,19 +612,27 @@ Namespace TXTextControl
             BorderStyle = BorderStyle.Fixed3D
         End Sub
 
-        ''' <summary>The text control whose caret position is shown.</summary>
-        Public Property TextControl As TextControl
-            Get
-                Return _tx
-            End Get
-            Set(ByVal value As TextControl)
-                _tx = value
-                If value IsNot Nothing Then AddHandler value.InputPositionChanged, Sub() ShowPosition()
-            End Set
-        End Property
+        ''' <summary>Follows the text controls beside it once it has a parent or is shown.</summary>
+        Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
+            MyBase.OnParentChanged(e)
+            HookSiblings()
+        End Sub
 
-        Private Sub ShowPosition()
-            Dim box As RichTextBox = _tx.TextBox
+        Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            HookSiblings()
+        End Sub
+
+        Private Sub HookSiblings()
+            If Parent Is Nothing Then Return
+            For Each c As Control In Parent.Controls
+                Dim tx As TextControl = TryCast(c, TextControl)
+                If tx IsNot Nothing AndAlso _hooked.Add(tx) Then AddHandler tx.InputPositionChanged, Sub() ShowPosition(tx)
+            Next
+        End Sub
+
+        Private Sub ShowPosition(ByVal tx As TextControl)
+            Dim box As RichTextBox = tx.TextBox
             Dim line As Integer = box.GetLineFromCharIndex(box.SelectionStart)
             Dim col As Integer = box.SelectionStart - box.GetFirstCharIndexFromLine(line)
             Text = String.Format("Line {0}  Column {1}", line + 1, col + 1)

@@ -230,7 +230,8 @@ Module ConfigState
 	''' (name, size, bold, italic, underline, strikeout, colour), 22 column colour; BlockTitles
 	''' "0"/"1" option flags (row 2 power panel shown), 22 shadow and 25 background colours;
 	''' BlockMetadata rows 0-2 margins in inches, 12 orientation (1 portrait, 2 landscape);
-	''' CellValues row 1 the block's index, row 2 "on" when the block is selected.
+	''' CellValues row 1 the block's index, row 2 "on" when the block is selected; ToggleStateList one
+	''' entry per window slot, as long as AppSettings.wGitf4RAl.
 	''' </summary>
 	Public Sub SizeSettingsTables()
 		Dim n, i As Integer
@@ -263,7 +264,7 @@ Module ConfigState
 			CellValues(2, n) = "off"
 		Next
 		ReDim RecentDocumentPositions(15)
-		ReDim WritersBlocks.State.AppSettings.ToggleStateList(0)
+		ReDim Preserve WritersBlocks.State.AppSettings.ToggleStateList(UBound(WritersBlocks.State.AppSettings.wGitf4RAl))
 	End Sub
 End Module
 End Namespace
