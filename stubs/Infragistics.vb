@@ -463,6 +463,8 @@ Namespace Infragistics.Win.UltraWinToolbars
                                                   End Sub
             AddHandler item.TextChanged, Sub()
                                              If _updating OrElse item.Text = _text Then Return
+                                             ' A pick from the list is reported by SelectedIndexChanged.
+                                             If item.SelectedIndex >= 0 AndAlso item.SelectedIndex <> _selectedIndex Then Return
                                              Text = item.Text
                                              If Manager IsNot Nothing Then Manager.RaiseToolValueChanged(Me)
                                          End Sub
@@ -1131,6 +1133,7 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Dim tb As UltraToolbar = rows(i)
                 If tb.Strip Is Nothing Then
                     tb.Strip = New ToolStrip With {.Name = tb.Key, .Text = tb.Text, .Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
+                    AddHandler tb.Strip.MouseUp, AddressOf Strip_MouseUp
                     tb.Rebuild()
                 End If
                 tb.Strip.Visible = tb.Visible
@@ -1141,6 +1144,25 @@ Namespace Infragistics.Win.UltraWinToolbars
                 If TypeOf c Is MenuStrip AndAlso c.Dock = DockStyle.Top Then _container.Controls.SetChildIndex(c, _container.Controls.Count - 1)
             Next
             _container.ResumeLayout()
+        End Sub
+
+        ''' <summary>
+        ''' A right click on a toolbar raises BeforeToolbarListDropdown; unless cancelled, a list of the
+        ''' toolbars opens, each checked when shown, and picking one shows or hides it.
+        ''' </summary>
+        Private Sub Strip_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+            If e.Button <> MouseButtons.Right Then Return
+            Dim args As New BeforeToolbarListDropdownEventArgs()
+            RaiseEvent BeforeToolbarListDropdown(Me, args)
+            If args.Cancel Then Return
+            Dim menu As New ContextMenuStrip()
+            For Each tb As UltraToolbar In _toolbars
+                Dim bar As UltraToolbar = tb
+                Dim item As New ToolStripMenuItem(If(bar.Text = "", bar.Key, bar.Text)) With {.Checked = bar.Visible}
+                AddHandler item.Click, Sub() bar.Visible = Not bar.Visible
+                menu.Items.Add(item)
+            Next
+            menu.Show(DirectCast(sender, Control), e.Location)
         End Sub
 
         ''' <summary>Shows a popup menu tool's tools as a context menu at a screen point.</summary>

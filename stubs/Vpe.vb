@@ -1,7 +1,7 @@
 ' Stands in for IDEALSoftware.VpeProfessional (the VPE print engine's .NET control). A plain stand-in:
 ' it keeps the page size in millimetres (A4, 210 x 297, unless the printer setting says otherwise),
 ' the orientation, and records what is printed (text, boxes, lines) page by page; Preview() shows
-' the recorded pages in a window. SetupPrinter answers as the printer dialog would when closed with
+' the recorded pages in the control. SetupPrinter answers as the printer dialog would when closed with
 ' OK (0) unless the environment variable VPE_PRINTER_DIALOG is "cancel" (then 1); the physical page
 ' size it reports comes from VPE_PRINTER_PAPER ("width x height" in mm), else A4.
 Option Strict Off
@@ -71,7 +71,7 @@ Namespace IDEALSoftware.VpeProfessional
     ''' Coordinates are millimetres; a negative x2/y2 is a width/height relative to x/y.
     ''' </summary>
     Public Class VpeControl
-        Inherits Control
+        Inherits Panel
 
         Private _open As Boolean
         Private ReadOnly _pages As New List(Of List(Of VpeObject))
@@ -85,6 +85,12 @@ Namespace IDEALSoftware.VpeProfessional
         Public Event AfterDestroyWindow As EventHandler
         ''' <summary>Raised when the control is first created.</summary>
         Public Shadows Event Load As EventHandler
+
+        Public Sub New()
+            AutoScroll = True
+            DoubleBuffered = True
+            SetStyle(ControlStyles.ResizeRedraw, True)
+        End Sub
 
         Public Property GridVisible As Boolean
         Public Property PrintOptions As PrintOptions
@@ -275,19 +281,59 @@ Namespace IDEALSoftware.VpeProfessional
             Return b
         End Function
 
-        ''' <summary>Shows the recorded pages in a preview window.</summary>
+        ''' <summary>
+        ''' Shows the recorded pages in the control itself (pages one under the other, fitted to its
+        ''' width, scrolled with the scroll bar); with no parent it opens in a window of its own.
+        ''' </summary>
         Public Sub Preview()
-            Dim f As New Form With {.Text = "Preview", .Width = 640, .Height = 800, .AutoScroll = True}
-            Dim y As Integer = 10
-            For p As Integer = 1 To _pages.Count
-                Dim pb As New PictureBox With {.Left = 10, .Top = y, .Width = CInt(_width * 2), .Height = CInt(_height * 2), .BackColor = Color.White}
-                Dim objs = _pages(p - 1)
-                AddHandler pb.Paint, Sub(s, e) DrawPage(e.Graphics, objs, 2)
-                f.Controls.Add(pb)
-                y += pb.Height + 10
-            Next
-            f.Show()
+            _previewing = True
+            If Parent Is Nothing Then
+                Dim f As New Form With {.Text = "Preview", .Width = 640, .Height = 800}
+                Dock = DockStyle.Fill
+                f.Controls.Add(Me)
+                f.Show()
+            ElseIf Dock = DockStyle.None Then
+                Dock = DockStyle.Fill
+            End If
+            Visible = True
+            LayoutPages()
         End Sub
+
+        Private _previewing As Boolean
+
+        ''' <summary>Pixels per millimetre: the page's width fitted to the control's width.</summary>
+        Private Function PreviewScale() As Single
+            Return CSng(Math.Max(0.5, (ClientSize.Width - 40) / Math.Max(1.0, _width)))
+        End Function
+
+        Private Sub LayoutPages()
+            Dim s As Single = PreviewScale()
+            AutoScrollMinSize = New Size(0, CInt(_pages.Count * (_height * s + 20) + 20))
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            If _previewing Then LayoutPages()
+        End Sub
+
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If Not _previewing Then Return
+            Dim s As Single = PreviewScale()
+            Dim g As Graphics = e.Graphics
+            g.Clear(Color.Gray)
+            Dim top As Single = 20 + AutoScrollPosition.Y
+            For Each objs In _pages
+                Dim state = g.Save()
+                g.TranslateTransform(20, top)
+                g.FillRectangle(Brushes.White, 0, 0, CSng(_width * s), CSng(_height * s))
+                DrawPage(g, objs, s)
+                g.Restore(state)
+                top += CSng(_height * s) + 20
+            Next
+        End Sub
+
 
         Private Sub DrawPage(ByVal g As Graphics, ByVal objs As List(Of VpeObject), ByVal scale As Single)
             For Each o In objs
@@ -302,7 +348,7 @@ Namespace IDEALSoftware.VpeProfessional
                             If o.Solid Then Using b As New SolidBrush(o.BkgColor) : g.FillRectangle(b, r) : End Using
                             g.DrawRectangle(Pens.Black, r.X, r.Y, r.Width, r.Height)
                         End If
-                        Using f As New Font(If(o.FontName, "Arial"), 7, If(o.Bold, FontStyle.Bold, FontStyle.Regular))
+                        Using f As New Font(If(o.FontName, "Arial"), Math.Max(1.0F, 3.5F * scale), If(o.Bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Pixel)
                             g.DrawString(o.Text, f, Brushes.Black, r)
                         End Using
                 End Select

@@ -70,19 +70,17 @@ Public Class OptionsTests
     End Function
 
     <Fact>
-    Public Sub O1_OpensWithPagesListsAndCurrentSettings()
+    Public Sub O1_OptionsCommandOpensTheDialogWithListsAndSettings()
         ConfigState.BlockTitles(1, idx) = "1"
         ConfigState.BlockTitles(6, idx) = "7"
-        Using f As New frmPrefsNew()
-            f.Show()
-            Assert.True(f.ChkAutoCen.Checked)
-            Assert.Equal("7", f.TextBlocksPerColumn.Text)
-            Assert.Equal(AppSettings.MaxBlockSizeChoices.Length + 1, f.cboMaxBlockSize.Items.Count)
-            Assert.Equal(AppSettings.MaxBlockSizeChoices.Length, f.cboAutoMaxSize.Items.Count)
-            Assert.NotNull(f.picPanel6)
-            Assert.True(f.picPanel1.Visible)
-            Assert.Equal("Title Font:  Arial, 10 pt", f.lblTitleFont.Text)
-        End Using
+        Dim seen As New List(Of Object)
+        AnswerNextDialog(Sub(dlg)
+                             Dim f As frmPrefsNew = dlg
+                             seen.AddRange({f.ChkAutoCen.Checked, f.TextBlocksPerColumn.Text, f.cboMaxBlockSize.Items.Count, f.cboAutoMaxSize.Items.Count, f.picPanel1.Visible, f.picPanel6 IsNot Nothing, f.lblTitleFont.Text})
+                         End Sub)
+        AppContext.MainFormAccessor.MainForm().OnSettingsClick(Nothing, EventArgs.Empty)
+        Dim n As Integer = AppSettings.MaxBlockSizeChoices.Length
+        Assert.Equal(New Object() {True, "7", n + 1, n, True, True, "Title Font:  Arial, 10 pt"}, seen.ToArray())
     End Sub
 
     <Fact>

@@ -9,15 +9,30 @@ Imports Microsoft.VisualBasic.Compatibility.VB6.Support
 ''' Page setup (S1-S5): the Page Setup dialog of the program's main window, on its blocks window.
 ''' </summary>
 Public Class PageSetupTests
+    Implements IDisposable
+
+    Private ReadOnly saved(,) As Object
 
     ''' <summary>
-    ''' Starts the program (the main window with its blocks window) and opens a Page Setup dialog
-    ''' on the Layout tab, as the main window's command creates it, but not modal.
+    ''' Starts the program (the main window with its blocks window) and keeps the page setup table,
+    ''' which Dispose puts back for the other tests.
     ''' </summary>
-    Private Shared Function OpenDialog() As App.PageSetup.CardSettingsForm
+    Public Sub New()
         Dim main = AppContext.MainFormAccessor.MainForm()
         If Not main.Visible Then main.Show()
         Application.DoEvents()
+        saved = ConfigState.BlockMetadata.Clone()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ConfigState.BlockMetadata = saved
+    End Sub
+
+    ''' <summary>
+    ''' Opens a Page Setup dialog on the Layout tab, as the main window's command creates it, but
+    ''' not modal.
+    ''' </summary>
+    Private Shared Function OpenDialog() As App.PageSetup.CardSettingsForm
         Dim dialog As New App.PageSetup.CardSettingsForm
         dialog.Show()
         dialog.SSTab1.SelectedIndex = 0
@@ -51,9 +66,6 @@ Public Class PageSetupTests
 
     <Fact>
     Public Sub S1_PageSetupOpensFromTheMainWindowWithItsControlsJoined()
-        Dim main = AppContext.MainFormAccessor.MainForm()
-        If Not main.Visible Then main.Show()
-        Application.DoEvents()
         Dim seen As App.PageSetup.CardSettingsForm = Nothing
         Dim scroll As Integer
         Dim timer As New Timer With {.Interval = 200}
@@ -69,7 +81,7 @@ Public Class PageSetupTests
                                    Next
                                End Sub
         timer.Start()
-        FindItem(main, "Page Setup").PerformClick()
+        FindItem(AppContext.MainFormAccessor.MainForm(), "Page Setup").PerformClick()
         timer.Stop()
         Assert.NotNull(seen)
         Assert.Equal("Page Setup", seen.Text)

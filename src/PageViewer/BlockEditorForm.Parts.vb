@@ -94,7 +94,7 @@ Partial Friend Class BlockEditorForm
     ''' Keeps ParentForm on the active blocks window before a command reads its fonts and controls.
     ''' </summary>
     Private Sub fontMonitoring()
-        If TypeOf ActiveMdiChild Is WB_4014D.frmBase Then ParentForm = ActiveMdiChild
+        If TypeOf ActiveMdiChild Is WB_4014D.frmBlocksNew Then ParentForm = ActiveMdiChild
     End Sub
 
     ''' <summary>
@@ -151,7 +151,6 @@ Partial Friend Class BlockEditorForm
         SetPopupColor(SSActiveToolBars1New.Tools("ID_ColorText"), 0)
         OpenNewChildWindow()
         ParentForm = AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex)
-        ParentForm.Show()
         RestoreToolbarLayout()
     End Sub
 

@@ -33,21 +33,24 @@ Partial Public Class frmBlocksNew
     ''' </summary>
     Public ReadOnly mPopup As List(Of ToolStripMenuItem) = MakePopup()
 
-    Private _zClicked As Short
+    ''' <summary>
+    ''' Index of the block last clicked: the block whose title, text or footnote last had the focus.
+    ''' </summary>
+    Public ZClicked As Short
 
     ''' <summary>
-    ''' Index of the block last clicked: the block whose title, text or footnote has the focus, or
-    ''' the one before while the focus is elsewhere.
+    ''' The window's focused field; a block's title, text or footnote also makes that block the
+    ''' clicked one (ZClicked).
     ''' </summary>
-    Public Property ZClicked() As Short
+    Public Overrides Property MyActiveControl() As Control
         Get
-            For n As Integer = 1 To T
-                If MyActiveControl Is Task(n) OrElse MyActiveControl Is Text3(n) OrElse MyActiveControl Is Text3f(n) Then _zClicked = n
-            Next
-            Return _zClicked
+            Return MyBase.MyActiveControl
         End Get
-        Set(ByVal value As Short)
-            _zClicked = value
+        Set(ByVal value As Control)
+            MyBase.MyActiveControl = value
+            For n As Integer = 1 To T
+                If value Is Task(n) OrElse value Is Text3(n) OrElse value Is Text3f(n) Then ZClicked = n
+            Next
         End Set
     End Property
 

@@ -115,7 +115,7 @@ Partial Public Class frmBlocksNew
         TXText1 = New TXTextControl.TextControl With {.Name = "TXText1", .Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom, .Visible = False}
         TXText2 = New TXTextControl.TextControl With {.Name = "TXText2", .Dock = DockStyle.Fill, .Visible = False}
         mnuView_Toolbar = New CheckBox With {.Name = "mnuView_Toolbar", .Text = "Toolbar", .AutoCheck = False, .Checked = True, .Anchor = AnchorStyles.Top Or AnchorStyles.Right, .Visible = False}
-        Me.Controls.AddRange(New Control() {HScroll1, VScroll1, Command3D5, TXText1, TXText2, Splitter, mnuView_Toolbar, TXRuler1, TXStatusBar1})
+        Me.Controls.AddRange(New Control() {TXStatusBar1, mnuView_Toolbar, HScroll1, VScroll1, Command3D5, TXText1, TXText2, Splitter, TXRuler1})
         Me.ResumeLayout(False)
         MyActiveControl = Text3(1)
     End Sub
