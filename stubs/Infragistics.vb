@@ -196,7 +196,6 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private _caption As String = ""
         Private _enabled As Boolean = True
         Private _visible As Boolean = True
-        Private _toolTipText As String = ""
 
         Friend Sub New(ByVal tool As ToolBase)
             _tool = tool
@@ -235,16 +234,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Set
         End Property
 
-        ''' <summary>The tool's tooltip.</summary>
-        Public Property ToolTipText As String
-            Get
-                Return _toolTipText
-            End Get
-            Set(ByVal value As String)
-                _toolTipText = If(value, "")
-                _tool.UpdateItems()
-            End Set
-        End Property
     End Class
 
     ''' <summary>
@@ -317,7 +306,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             item.Enabled = _sharedProps.Enabled
             item.Visible = _sharedProps.Visible
             item.AutoToolTip = False
-            item.ToolTipText = _sharedProps.ToolTipText
         End Sub
     End Class
 
@@ -428,19 +416,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Set
         End Property
 
-        ''' <summary>The value of the picked item, else the text.</summary>
-        Public Property Value As Object
-            Get
-                If _selectedIndex >= 0 Then Return _valueList.ValueListItems(_selectedIndex).DataValue
-                Return _text
-            End Get
-            Set(ByVal v As Object)
-                For i As Integer = 0 To _valueList.ValueListItems.Count - 1
-                    If Object.Equals(_valueList.ValueListItems(i).DataValue, v) Then SelectedIndex = i : Return
-                Next
-                Text = Convert.ToString(v)
-            End Set
-        End Property
 
         Friend Overrides Function NewItem(ByVal inMenu As Boolean) As ToolStripItem
             Dim item As New ToolStripComboBox()
@@ -473,7 +448,6 @@ Namespace Infragistics.Win.UltraWinToolbars
                                          If e.KeyCode = Keys.Enter AndAlso Manager IsNot Nothing Then Manager.RaiseToolClick(Me)
                                      End Sub
             AddHandler item.KeyPress, Sub(s, e) If Manager IsNot Nothing Then Manager.RaiseToolKeyPress(Me, e)
-            AddHandler item.DropDown, Sub() If Manager IsNot Nothing Then Manager.RaiseBeforeToolDropdown(Me)
             AddHandler item.DropDownClosed, Sub() If Manager IsNot Nothing Then Manager.RaiseAfterToolCloseup(Me)
             Return item
         End Function
@@ -735,15 +709,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             If TypeOf _owner Is UltraToolbar Then DirectCast(_owner, UltraToolbar).Rebuild()
         End Sub
 
-        ''' <summary>Removes the tool with that key.</summary>
-        Public Sub Remove(ByVal key As String)
-            If IsRoot Then
-                _tools.RemoveAll(Function(t) String.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase))
-            Else
-                _keys.RemoveAll(Function(k) String.Equals(k, key, StringComparison.OrdinalIgnoreCase))
-                If TypeOf _owner Is UltraToolbar Then DirectCast(_owner, UltraToolbar).Rebuild()
-            End If
-        End Sub
 
         ''' <summary>The keys of a toolbar's or menu's tools, in order.</summary>
         Friend ReadOnly Property Keys As List(Of String)
@@ -904,8 +869,6 @@ Namespace Infragistics.Win.UltraWinToolbars
     Public Class Ribbon
         ''' <summary>Whether the ribbon is collapsed to its tab row.</summary>
         Public Property IsMinimized As Boolean = True
-        ''' <summary>Whether the ribbon is shown.</summary>
-        Public Property Visible As Boolean
     End Class
 
     ''' <summary>Arguments of the tool events: the tool concerned.</summary>
@@ -944,67 +907,16 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' <summary>Arguments of ToolKeyDown.</summary>
     Public Class ToolKeyEventArgs
         Inherits ToolEventArgs
-        Private ReadOnly _e As KeyEventArgs
-
-        Public Sub New(ByVal tool As ToolBase, ByVal e As KeyEventArgs)
+        Public Sub New(ByVal tool As ToolBase)
             MyBase.New(tool)
-            _e = e
         End Sub
-
-        Public ReadOnly Property KeyCode As Keys
-            Get
-                Return _e.KeyCode
-            End Get
-        End Property
-
-        Public ReadOnly Property KeyData As Keys
-            Get
-                Return _e.KeyData
-            End Get
-        End Property
-
-        Public Property Handled As Boolean
-            Get
-                Return _e.Handled
-            End Get
-            Set(ByVal value As Boolean)
-                _e.Handled = value
-            End Set
-        End Property
     End Class
 
     ''' <summary>Arguments of ToolKeyPress.</summary>
     Public Class ToolKeyPressEventArgs
         Inherits ToolEventArgs
-        Private ReadOnly _e As KeyPressEventArgs
-
-        Public Sub New(ByVal tool As ToolBase, ByVal e As KeyPressEventArgs)
-            MyBase.New(tool)
-            _e = e
-        End Sub
-
-        Public ReadOnly Property KeyChar As Char
-            Get
-                Return _e.KeyChar
-            End Get
-        End Property
-
-        Public Property Handled As Boolean
-            Get
-                Return _e.Handled
-            End Get
-            Set(ByVal value As Boolean)
-                _e.Handled = value
-            End Set
-        End Property
-    End Class
-
-    ''' <summary>Arguments of BeforeToolDropdown.</summary>
-    Public Class BeforeToolDropdownEventArgs
-        Inherits CancelEventArgs
-        Public ReadOnly Property Tool As ToolBase
         Public Sub New(ByVal tool As ToolBase)
-            _Tool = tool
+            MyBase.New(tool)
         End Sub
     End Class
 
@@ -1030,9 +942,6 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Sub New()
             Visible = False
         End Sub
-
-        Public Property ToolbarsManager As UltraToolbarsManager
-        Public Property DockedPosition As Infragistics.Win.UltraWinForm.DockedPosition
     End Class
 
     ''' <summary>
@@ -1053,7 +962,6 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Event ToolValueChanged(ByVal sender As Object, ByVal e As ToolEventArgs)
         Public Event ToolKeyDown(ByVal sender As Object, ByVal e As ToolKeyEventArgs)
         Public Event ToolKeyPress(ByVal sender As Object, ByVal e As ToolKeyPressEventArgs)
-        Public Event BeforeToolDropdown(ByVal sender As Object, ByVal e As BeforeToolDropdownEventArgs)
         Public Event AfterToolCloseup(ByVal sender As Object, ByVal e As ToolDropdownEventArgs)
         Public Event BeforeToolbarListDropdown(ByVal sender As Object, ByVal e As BeforeToolbarListDropdownEventArgs)
         Public Event BeforeApplicationMenu2010Displayed(ByVal sender As Object, ByVal e As BeforeApplicationMenu2010DisplayedEventArgs)
@@ -1263,16 +1171,13 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
 
         Friend Sub RaiseToolKeyDown(ByVal tool As ToolBase, ByVal e As KeyEventArgs)
-            RaiseEvent ToolKeyDown(Me, New ToolKeyEventArgs(tool, e))
+            RaiseEvent ToolKeyDown(Me, New ToolKeyEventArgs(tool))
         End Sub
 
         Friend Sub RaiseToolKeyPress(ByVal tool As ToolBase, ByVal e As KeyPressEventArgs)
-            RaiseEvent ToolKeyPress(Me, New ToolKeyPressEventArgs(tool, e))
+            RaiseEvent ToolKeyPress(Me, New ToolKeyPressEventArgs(tool))
         End Sub
 
-        Friend Sub RaiseBeforeToolDropdown(ByVal tool As ToolBase)
-            RaiseEvent BeforeToolDropdown(Me, New BeforeToolDropdownEventArgs(tool))
-        End Sub
 
         Friend Sub RaiseAfterToolCloseup(ByVal tool As ToolBase)
             RaiseEvent AfterToolCloseup(Me, New ToolDropdownEventArgs(tool))

@@ -154,25 +154,6 @@ Namespace TXTextControl
             End Set
         End Property
 
-        ''' <summary>Whether the selection is italic.</summary>
-        Public Property Italic As Boolean
-            Get
-                Return CurrentFont().Italic
-            End Get
-            Set(ByVal value As Boolean)
-                SetStyle(FontStyle.Italic, value)
-            End Set
-        End Property
-
-        ''' <summary>Whether the selection is underlined.</summary>
-        Public Property Underline As Boolean
-            Get
-                Return CurrentFont().Underline
-            End Get
-            Set(ByVal value As Boolean)
-                SetStyle(FontStyle.Underline, value)
-            End Set
-        End Property
     End Class
 
     ''' <summary>
@@ -259,10 +240,10 @@ Namespace TXTextControl
         End Sub
 
         ''' <summary>Raised when the caret or selection moves.</summary>
-        Public Event InputPositionChanged As EventHandler
+        Friend Event InputPositionChanged As EventHandler
 
         ''' <summary>The editor underneath (a RichTextBox).</summary>
-        Public ReadOnly Property TextBox As RichTextBox
+        Friend ReadOnly Property TextBox As RichTextBox
             Get
                 Return Box
             End Get
@@ -285,15 +266,6 @@ Namespace TXTextControl
             End Set
         End Property
 
-        ''' <summary>The whole text as RTF.</summary>
-        Public Property Rtf As String
-            Get
-                Return Box.Rtf
-            End Get
-            Set(ByVal value As String)
-                Box.Rtf = value
-            End Set
-        End Property
 
         ''' <summary>Focus given to the control goes to the editor underneath.</summary>
         Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
@@ -403,7 +375,7 @@ Namespace TXTextControl
         ''' Replaces occurrences of findText from the selection on (all of them when replaceAll);
         ''' returns how many were replaced.
         ''' </summary>
-        Public Function ReplaceText(ByVal findText As String, ByVal replaceWith As String, ByVal matchCase As Boolean, ByVal replaceAll As Boolean) As Integer
+        Friend Function ReplaceText(ByVal findText As String, ByVal replaceWith As String, ByVal matchCase As Boolean, ByVal replaceAll As Boolean) As Integer
             If String.IsNullOrEmpty(findText) Then Return 0
             Dim cmp As StringComparison = If(matchCase, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase)
             Dim count As Integer = 0
@@ -421,7 +393,7 @@ Namespace TXTextControl
         End Function
 
         ''' <summary>Selects the next occurrence of findText after the selection; False when none.</summary>
-        Public Function FindText(ByVal what As String, ByVal matchCase As Boolean) As Boolean
+        Friend Function FindText(ByVal what As String, ByVal matchCase As Boolean) As Boolean
             If String.IsNullOrEmpty(what) Then Return False
             Dim i As Integer = Box.Text.IndexOf(what, Math.Min(Box.TextLength, Box.SelectionStart + Box.SelectionLength), If(matchCase, StringComparison.Ordinal, StringComparison.OrdinalIgnoreCase))
             If i < 0 Then Return False

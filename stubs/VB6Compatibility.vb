@@ -72,16 +72,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Return FontChangeStyle(CurrentFont, FontStyle.Bold, Bold)
         End Function
 
-        ''' <summary>A copy of the font with italic switched on or off.</summary>
-        Public Function FontChangeItalic(ByVal CurrentFont As Font, ByVal Italic As Boolean) As Font
-            Return FontChangeStyle(CurrentFont, FontStyle.Italic, Italic)
-        End Function
-
-        ''' <summary>A copy of the font with underline switched on or off.</summary>
-        Public Function FontChangeUnderline(ByVal CurrentFont As Font, ByVal Underline As Boolean) As Font
-            Return FontChangeStyle(CurrentFont, FontStyle.Underline, Underline)
-        End Function
-
         ''' <summary>A copy of the font in another family, keeping size and style.</summary>
         Public Function FontChangeName(ByVal CurrentFont As Font, ByVal Name As String) As Font
             Return New Font(Name, CurrentFont.Size, CurrentFont.Style, CurrentFont.Unit, CurrentFont.GdiCharSet, CurrentFont.GdiVerticalFont)
@@ -112,12 +102,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             _value = New String(ChrW(0), MaxChars)
         End Sub
 
-        ''' <summary>A string of MaxChars characters holding InitialValue (padded or cut).</summary>
-        Public Sub New(ByVal MaxChars As Integer, ByVal InitialValue As String)
-            Me.New(MaxChars)
-            Value = InitialValue
-        End Sub
-
         ''' <summary>The string, always exactly its length long.</summary>
         Public Property Value() As String
             Get
@@ -146,19 +130,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Private ReadOnly _items As New SortedDictionary(Of Short, T)
 
         Public Event Click As EventHandler
-        Public Event DoubleClick As EventHandler
         Public Event MouseDown As MouseEventHandler
-        Public Event MouseUp As MouseEventHandler
-        Public Event MouseMove As MouseEventHandler
-        Public Event KeyDown As KeyEventHandler
-        Public Event KeyUp As KeyEventHandler
-        Public Event KeyPress As KeyPressEventHandler
-        Public Event TextChanged As EventHandler
-        Public Event Enter As EventHandler
-        Public Event Leave As EventHandler
-        Public Event Resize As EventHandler
-        Public Event Paint As PaintEventHandler
-        Public Event CheckedChanged As EventHandler
 
         ''' <summary>An empty array.</summary>
         Public Sub New()
@@ -191,17 +163,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
                 If Object.ReferenceEquals(kv.Value, o) Then Return kv.Key
             Next
             Return -1
-        End Function
-
-        ''' <summary>Takes a member out of the array.</summary>
-        Public Sub ResetIndex(ByVal o As T)
-            Dim i As Short = GetIndex(o)
-            If i >= 0 Then _items.Remove(i)
-        End Sub
-
-        ''' <summary>Whether the member belongs to the array.</summary>
-        Public Function HasIndex(ByVal o As T) As Boolean
-            Return GetIndex(o) >= 0
         End Function
 
         ''' <summary>How many members the array has.</summary>
@@ -243,28 +204,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Dim c As Control = TryCast(o, Control)
             If c IsNot Nothing Then
                 AddHandler c.Click, Sub(s, e) RaiseEvent Click(s, e)
-                AddHandler c.DoubleClick, Sub(s, e) RaiseEvent DoubleClick(s, e)
                 AddHandler c.MouseDown, Sub(s, e) RaiseEvent MouseDown(s, e)
-                AddHandler c.MouseUp, Sub(s, e) RaiseEvent MouseUp(s, e)
-                AddHandler c.MouseMove, Sub(s, e) RaiseEvent MouseMove(s, e)
-                AddHandler c.KeyDown, Sub(s, e) RaiseEvent KeyDown(s, e)
-                AddHandler c.KeyUp, Sub(s, e) RaiseEvent KeyUp(s, e)
-                AddHandler c.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
-                AddHandler c.TextChanged, Sub(s, e) RaiseEvent TextChanged(s, e)
-                AddHandler c.Enter, Sub(s, e) RaiseEvent Enter(s, e)
-                AddHandler c.Leave, Sub(s, e) RaiseEvent Leave(s, e)
-                AddHandler c.Resize, Sub(s, e) RaiseEvent Resize(s, e)
-                AddHandler c.Paint, Sub(s, e) RaiseEvent Paint(s, e)
             End If
-            Dim cb As CheckBox = TryCast(o, CheckBox)
-            If cb IsNot Nothing Then AddHandler cb.CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
-            Dim rb As RadioButton = TryCast(o, RadioButton)
-            If rb IsNot Nothing Then AddHandler rb.CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
             Dim mi As ToolStripMenuItem = TryCast(o, ToolStripMenuItem)
-            If mi IsNot Nothing Then
-                AddHandler mi.Click, Sub(s, e) RaiseEvent Click(s, e)
-                AddHandler mi.CheckedChanged, Sub(s, e) RaiseEvent CheckedChanged(s, e)
-            End If
+            If mi IsNot Nothing Then AddHandler mi.Click, Sub(s, e) RaiseEvent Click(s, e)
         End Sub
     End Class
 
@@ -301,66 +244,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     ''' <summary>A VB6 control array of menu items.</summary>
     Public Class ToolStripMenuItemArray
         Inherits BaseControlArray(Of ToolStripMenuItem)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal Container As IContainer)
-            MyBase.New(Container)
-        End Sub
-    End Class
-
-    ''' <summary>A VB6 control array of TextBoxes.</summary>
-    Public Class TextBoxArray
-        Inherits BaseControlArray(Of TextBox)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal Container As IContainer)
-            MyBase.New(Container)
-        End Sub
-    End Class
-
-    ''' <summary>A VB6 control array of Buttons.</summary>
-    Public Class ButtonArray
-        Inherits BaseControlArray(Of Button)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal Container As IContainer)
-            MyBase.New(Container)
-        End Sub
-    End Class
-
-    ''' <summary>A VB6 control array of RadioButtons.</summary>
-    Public Class RadioButtonArray
-        Inherits BaseControlArray(Of RadioButton)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal Container As IContainer)
-            MyBase.New(Container)
-        End Sub
-    End Class
-
-    ''' <summary>A VB6 control array of CheckBoxes.</summary>
-    Public Class CheckBoxArray
-        Inherits BaseControlArray(Of CheckBox)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal Container As IContainer)
-            MyBase.New(Container)
-        End Sub
-    End Class
-
-    ''' <summary>A VB6 control array of Panels.</summary>
-    Public Class PanelArray
-        Inherits BaseControlArray(Of Panel)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal Container As IContainer)
-            MyBase.New(Container)
-        End Sub
-    End Class
-
-    ''' <summary>A VB6 control array of RichTextBoxes.</summary>
-    Public Class RichTextBoxArray
-        Inherits BaseControlArray(Of RichTextBox)
         Public Sub New()
         End Sub
         Public Sub New(ByVal Container As IContainer)

@@ -23,21 +23,17 @@ Namespace IDEALSoftware.VpeProfessional
     ''' <summary>How bookmarks are styled.</summary>
     Public Enum BookmarkStyle
         None = 0
-        Bold = 1
-        Italic = 2
     End Enum
 
     ''' <summary>Where a bookmark jumps to.</summary>
     Public Enum BookmarkDestination
         Top = 0
-        Left = 1
     End Enum
 
     ''' <summary>How text that does not fit breaks onto new pages.</summary>
     Public Enum AutoBreakMode
         [On] = 0
         NoLimits = 1
-        [Off] = 2
     End Enum
 
     ''' <summary>Background mode for boxes.</summary>
@@ -105,7 +101,6 @@ Namespace IDEALSoftware.VpeProfessional
         ''' <summary>Bottom margin of the page, in mm.</summary>
         Public Property nBottomMargin As Double = 25.4
         ''' <summary>Coordinates of the last object printed (mm).</summary>
-        Public ReadOnly Property nLeft As Double
         Public ReadOnly Property nTop As Double
         Public ReadOnly Property nRight As Double
         Public ReadOnly Property nBottom As Double
@@ -242,7 +237,7 @@ Namespace IDEALSoftware.VpeProfessional
             If y2 < 0 Then y2 = y - y2
             Dim o As New VpeObject With {.Kind = kind, .X = x, .Y = y, .X2 = x2, .Y2 = y2, .Text = text, .FontName = FontName, .Bold = TextBold, .PenSize = PenSize, .BkgColor = BkgColor, .Solid = (BkgMode = BkgMode.Solid)}
             _pages(_page).Add(o)
-            _nLeft = Math.Min(x, x2) : _nRight = Math.Max(x, x2)
+            _nRight = Math.Max(x, x2)
             _nTop = Math.Min(y, y2) : _nBottom = Math.Max(y, y2)
             Return o
         End Function
@@ -262,7 +257,7 @@ Namespace IDEALSoftware.VpeProfessional
         Public Sub Line(ByVal x As Double, ByVal y As Double, ByVal x2 As Double, ByVal y2 As Double)
             If Not _open Then OpenDoc()
             _pages(_page).Add(New VpeObject With {.Kind = "Line", .X = x, .Y = y, .X2 = x2, .Y2 = y2, .PenSize = PenSize})
-            _nLeft = Math.Min(x, x2) : _nRight = Math.Max(x, x2)
+            _nRight = Math.Max(x, x2)
             _nTop = Math.Min(y, y2) : _nBottom = Math.Max(y, y2)
         End Sub
 

@@ -46,22 +46,34 @@ Public Class PowerPanelTests
         panel.MyActiveControl = box
     End Sub
 
+    ''' <summary>
+    ''' Bold of a field's text (all of it, for rich text).
+    ''' </summary>
+    Private Shared Function IsBold(ByVal c As Control) As Boolean
+        If Not TypeOf c Is RichTextBox Then Return c.Font.Bold
+        CType(c, RichTextBox).SelectAll()
+        Return CType(c, RichTextBox).SelectionFont.Bold
+    End Function
+
     <Theory>
-    <InlineData("Text5")>
-    <InlineData("TXText1")>
-    <InlineData("Task")>
-    Public Sub P1_ToggleBoldFont_SingleBlockByFieldName(ByVal field As String)
+    <InlineData("Text5", 1)>
+    <InlineData("Text3", 1)>
+    <InlineData("TXText1", 0)>
+    <InlineData("Task", 0)>
+    Public Sub P1_ToggleBoldFont_SingleBlockByFieldName(ByVal field As String, ByVal undos As Integer)
         win.ModeBOS = 2
-        Dim target As Control = If(field = "Task", win.Task(2), CallByName(win, field, CallType.Get))
+        Dim target As Control = If(field = "Task", win.Task(2), If(field = "Text3", win.Text3(2), CallByName(win, field, CallType.Get)))
         target.Font = New Font(target.Font, FontStyle.Regular)
+        target.Text = "abc"
+        IsBold(target)
         win.MyActiveControl = target
         Dim undo As Integer = win.UndoList.Count
         panel.ToggleBoldFont()
-        Assert.True(target.Font.Bold)
-        Assert.Equal(If(field = "Text5", undo + 1, undo), win.UndoList.Count)
+        Assert.True(IsBold(target))
+        Assert.Equal(undo + undos, win.UndoList.Count)
         Assert.True(AppSettings.ToggleStateList(win.Tag).Modified)
         panel.ToggleBoldFont()
-        Assert.False(target.Font.Bold)
+        Assert.False(IsBold(target))
         win.ModeBOS = 1
     End Sub
 

@@ -40,10 +40,11 @@ Partial Public Class frmBlocksNew
     Public WithEvents mnuView_Toolbar As CheckBox
 
     ''' <summary>
-    ''' True until the first LoadMe has finished; True while LoadMe runs.
+    ''' True until the window's first load has finished, and while LoadMe runs (IsLoading).
     ''' </summary>
     Public mFirstTimeLoad As Boolean
     Public IsLoading As Boolean
+
     ''' <summary>
     ''' Sizes the settings tables once, when the first blocks window is made at the start.
     ''' </summary>
@@ -81,7 +82,7 @@ Partial Public Class frmBlocksNew
         VScroll1 = New VScrollBar With {.Name = "VScroll1", .Visible = False}
         Command3D5 = New Button With {.Name = "Command3D5", .Size = New Size(17, 17), .Visible = False}
         Timer4 = New Timer With {.Interval = 100}
-        AddHandler Timer4.Tick, Sub(s, e) Timer4.Stop()
+        AddHandler Timer4.Tick, AddressOf Timer4_Tick
         Text5 = New TextBox With {.Name = "Text5", .Location = New Point(8, 8), .Width = 400}
         Splitter.Panel1.Controls.Add(Text5)
         Splitter.Panel1.AutoScroll = True
@@ -90,7 +91,6 @@ Partial Public Class frmBlocksNew
         ReDim Task(T)
         ReDim Text3(T)
         ReDim Text3f(T)
-        Dim rows As Integer = (T + Columns - 1) \ Columns
         For n = 0 To T
             Dim col As Integer = (n - 1) Mod Columns
             Dim row As Integer = (n - 1) \ Columns
@@ -143,6 +143,14 @@ Partial Public Class frmBlocksNew
         frmBlocksNew_Resize(Me, EventArgs.Empty)
         If mode = 3 Then MyActiveControl = TXText1
         If mode = 2 Then MyActiveControl = TXText2
+    End Sub
+
+    ''' <summary>
+    ''' Started when the print preview closes: once, gives the focus back to the active control.
+    ''' </summary>
+    Private Sub Timer4_Tick(sender As Object, e As EventArgs)
+        Timer4.Stop()
+        If MyActiveControl IsNot Nothing AndAlso MyActiveControl.Visible Then MyActiveControl.Focus()
     End Sub
 
     ''' <summary>

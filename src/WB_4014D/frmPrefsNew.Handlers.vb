@@ -140,6 +140,7 @@ Partial Public Class frmPrefsNew
         ShowPage(CInt(sender.Tag))
     End Sub
 
+    'The page strip, the pages and the first page button get a thin frame.
     Private Sub DrawPanelFrame(sender As Object, e As PaintEventArgs) Handles Panel2.Paint, PicButton1.Paint, picPanel1.Paint, picPanel2.Paint, picPanel3.Paint, picPanel4.Paint, picPanel5.Paint
         ControlPaint.DrawBorder(e.Graphics, CType(sender, Control).ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid)
     End Sub
