@@ -318,6 +318,19 @@ Public Class MainWindowTests
         frm.OnClearHeaderClick(Nothing, EventArgs.Empty)
         Assert.Equal("", ConfigState.HeaderText)
         Assert.True(frm.get_IsModified())
+        ' Settings opens the options dialog (closed here as soon as it shows).
+        Dim opened As Boolean = False
+        Dim closer As New Timer With {.Interval = 300}
+        AddHandler closer.Tick, Sub()
+                                    For Each f In Application.OpenForms.OfType(Of WB_4014D.frmPrefsNew)().ToList()
+                                        opened = True
+                                        f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        frm.OnSettingsClick(Nothing, EventArgs.Empty)
+        closer.Stop()
+        Assert.True(opened)
     End Sub
 
 End Class
