@@ -1,10 +1,11 @@
 ' Stands in for TXTextControl (the TX Text Control word-processing control for Windows Forms).
 ' TextControl is a real text editor: a RichTextBox underneath that edits, loads and saves text.
-' Load reads RTF (with its \paperw/\paperh/\margl... page setup), HTML (its text), plain text and
-' Word 97-2003 .doc files. No served package reads .doc on net48 (NPOI has no Word 97 part), so the
-' stand-in reads a .doc itself: its main text through the piece table, and the first section's page
-' size and margins; formatting is not kept. Save writes RTF (with the page setup), HTML or plain
-' text; MSWord saves as RTF, which Word reads. Page sizes and margins are in twips.
+' Load reads RTF (with its \paperw/\paperh/\margl... page setup; it may follow a binary header),
+' HTML (its text), plain text and Word 97-2003 .doc files. No served package reads .doc on net48
+' (NPOI has no Word 97 part), so the stand-in reads a .doc itself: its main text through the piece
+' table, and the first section's page size and margins; formatting is not kept. Save writes RTF
+' (with the page setup), HTML or plain text; MSWord saves as RTF, which Word reads. Page sizes and
+' margins are in twips.
 Option Strict Off
 Option Explicit On
 
@@ -415,15 +416,18 @@ Namespace TXTextControl
             Dim data() As Byte = File.ReadAllBytes(path)
             settings.PageSize = Size.Empty
             settings.PageMargins.Left = 0 : settings.PageMargins.Top = 0 : settings.PageMargins.Right = 0 : settings.PageMargins.Bottom = 0
-            Dim head As String = Encoding.ASCII.GetString(data, 0, Math.Min(data.Length, 512)).TrimStart("?"c, " "c, vbCr(0), vbLf(0), vbTab(0))
+            Dim head As String = Encoding.ASCII.GetString(data, 0, Math.Min(data.Length, 1024))
             Dim ext As String = IO.Path.GetExtension(path).ToLowerInvariant()
-            If head.StartsWith("{\rtf", StringComparison.Ordinal) AndAlso (streamType And (StreamType.RichTextFormat Or StreamType.MSWord)) <> 0 Then
-                Dim rtf As String = Ansi.GetString(data)
+            ' RTF may follow a byte-order mark or a file's own binary header (as in the program's
+            ' manuscript files); the document starts at "{\rtf".
+            Dim rtfStart As Integer = head.IndexOf("{\rtf", StringComparison.Ordinal)
+            If rtfStart >= 0 AndAlso (streamType And (StreamType.RichTextFormat Or StreamType.MSWord)) <> 0 Then
+                Dim rtf As String = Ansi.GetString(data, rtfStart, data.Length - rtfStart)
                 Box.Rtf = rtf
                 ReadRtfPageSetup(rtf, settings)
             ElseIf WordDocument.IsWordFile(data) AndAlso (streamType And StreamType.MSWord) <> 0 Then
                 Box.Text = WordDocument.ReadText(data, settings)
-            ElseIf (streamType And StreamType.HTMLFormat) <> 0 AndAlso (ext = ".htm" OrElse ext = ".html" OrElse Regex.IsMatch(head, "^(<!DOCTYPE html|<html)", RegexOptions.IgnoreCase)) Then
+            ElseIf (streamType And StreamType.HTMLFormat) <> 0 AndAlso (ext = ".htm" OrElse ext = ".html" OrElse Regex.IsMatch(head, "^\W{0,3}\s*(<!DOCTYPE html|<html)", RegexOptions.IgnoreCase)) Then
                 Box.Text = HtmlToText(DecodeText(data))
             Else
                 Box.Text = DecodeText(data)

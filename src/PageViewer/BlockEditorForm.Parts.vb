@@ -27,7 +27,7 @@ Partial Friend Class BlockEditorForm
     ''' </summary>
     Public EyLfBRFfRa As Boolean
     ''' <summary>
-    ''' While False the power panel only hides when asked to close; it is set True when the main
+    ''' While False every close of the power panel is cancelled; it is set True when the main
     ''' window closes, so the panel can close with it.
     ''' </summary>
     Public AllowChildClose As Boolean
