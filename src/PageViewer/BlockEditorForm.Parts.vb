@@ -146,6 +146,7 @@ Partial Friend Class BlockEditorForm
     ''' layout.
     ''' </summary>
     Private Sub BlockEditorForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        SystemPaths.DirectoryPaths.EnsureDataFolder()
         PopulateFontSizes()
         AddStyleItems()
         SetPopupColor(SSActiveToolBars1New.Tools("ID_ColorText"), 0)
@@ -176,7 +177,9 @@ Partial Friend Class BlockEditorForm
         fontMonitoring()
         Select Case Convert.ToString(e.Tool.Key).ToUpper()
             Case "ID_FONT", "ID_FONTSIZE", "ID_COLORTEXT", "ID_STYLE"
-                AppContext.MainFormAccessor.PowerPanelForm().HandleToolClick(sender, e)
+                If AppContext.MainFormAccessor.PowerPanelForm().Visible Then AppContext.MainFormAccessor.PowerPanelForm().HandleToolClick(sender, e)
+            Case "ID_DISPLAYHIDEPOWERPANEL"
+                If AppContext.MainFormAccessor.PowerPanelForm().Visible Then AppContext.MainFormAccessor.PowerPanelForm().Hide() Else AppContext.MainFormAccessor.PowerPanelForm().Show()
             Case "ID_BOLD"
                 AppContext.MainFormAccessor.PowerPanelForm().ToggleBoldFont()
             Case "ID_LEFT"
