@@ -1,3 +1,5 @@
+' Stands in for the Windows API libraries kernel32.dll and user32.dll that the program declares:
+' the small C libraries of stubs/win32/ export the functions and hand each call on to this file.
 Option Strict Off
 Option Explicit On
 
@@ -5,8 +7,6 @@ Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Text
 
-' Stands in for the Windows API libraries kernel32.dll and user32.dll that the program declares:
-' the small C libraries of stubs/win32/ export the functions and hand each call on to this file.
 Namespace Win32Stub
 
     ''' <summary>
