@@ -229,7 +229,7 @@ Module ConfigState
 	''' blocks window, with plain defaults: PageNotes rows 0-6 title font and 23-29 footnote font
 	''' (name, size, bold, italic, underline, strikeout, colour), 22 column colour; BlockTitles
 	''' "0"/"1" option flags (row 2 power panel shown), 22 shadow and 25 background colours;
-	''' BlockMetadata rows 0-2 margins in inches, 12 orientation (1 portrait, 2 landscape);
+	''' BlockMetadata rows 0-3 margins in inches, 12 orientation (1 portrait, 2 landscape);
 	''' CellValues row 1 the block's index, row 2 "on" when the block is selected; ToggleStateList one
 	''' entry per window slot, as long as AppSettings.wGitf4RAl.
 	''' </summary>
@@ -255,7 +255,7 @@ Module ConfigState
 			BlockTitles(11, n) = "10" : BlockTitles(12, n) = "" : BlockTitles(13, n) = "." : BlockTitles(14, n) = "100" : BlockTitles(15, n) = "Medium" : BlockTitles(18, n) = "Thin"
 			BlockTitles(19, n) = "Thin" : BlockTitles(20, n) = "Solid" : BlockTitles(21, n) = "Thin" : BlockTitles(23, n) = "Arrow" : BlockTitles(24, n) = ""
 			For i = 0 To 12 : BlockMetadata(i, n) = 0 : Next
-			BlockMetadata(0, n) = 1 : BlockMetadata(1, n) = 1 : BlockMetadata(2, n) = 1
+			BlockMetadata(0, n) = 1 : BlockMetadata(1, n) = 1 : BlockMetadata(2, n) = 1 : BlockMetadata(3, n) = 1
 			BlockMetadata(12, n) = 1
 		Next
 		ReDim CellValues(2, WB_4014D.frmBlocksNew.DefaultBlockCount)

@@ -18,6 +18,7 @@ Partial Friend Class BlockEditorForm
     ''' </summary>
     Private Shared ReadOnly ToolSpecs() As String = { _
         "M|id_File|&File", "M|id_Edit|&Edit", "M|id_Display|&Display", "M|id_Tools|&Tools", _
+        "B|id_FileNew|New", "B|id_FileOpen|Open...", "B|id_FileSaveAs|Save As...", "S|id_DisplayManuscript|Manuscript", _
         "B|ID_Save|Save", "B|ID_Print|Print Preview", "B|ID_PageSetup|Page Setup", "B|ID_ClearHeader|Clear Header", _
         "B|ID_Close|Close", "B|ID_Exit|Exit", "B|ID_Undo|Undo", "B|id_EditUndo|Undo", "B|ID_Cut|Cut", "B|ID_Copy|Copy", _
         "B|ID_Paste|Paste", "B|ID_Find|Find", "B|ID_Options|Options", "B|id_keyotithesaurus|Thesaurus", _
@@ -246,10 +247,10 @@ Partial Friend Class BlockEditorForm
             tool.SharedProps.Caption = part(2)
             SSActiveToolBars1New.Tools.Add(tool)
         Next
-        AddMenuTools("id_File", "ID_Save", "ID_Print", "ID_PageSetup", "ID_ClearHeader", "ID_Exit")
-        AddMenuTools("id_Edit", "id_EditUndo", "ID_Cut", "ID_Copy", "ID_Paste")
+        AddMenuTools("id_File", "id_FileNew", "id_FileOpen", "ID_Save", "id_FileSaveAs", "ID_Print", "ID_PageSetup", "ID_ClearHeader", "ID_Exit")
+        AddMenuTools("id_Edit", "id_EditUndo", "ID_Cut", "ID_Copy", "ID_Paste", "ID_Find")
         AddMenuTools("id_Display", "id_DisplayHideStandardToolbar", "id_DisplayHideFormattingToolbar", "id_DisplayHidePowerPanel", _
-                     "id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint", "id_DisplayOutlineMode", "id_DisplayQuickView")
+                     "id_DisplayManuscript", "id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint", "id_DisplayOutlineMode", "id_DisplayQuickView")
         AddMenuTools("id_Tools", "ID_Options", "id_OptionsAutoSize", "id_keyotithesaurus")
         Dim menuBar As UltraToolbar = SSActiveToolBars1New.Toolbars.AddToolbar("id_MenuBar")
         menuBar.Text = "Menu"

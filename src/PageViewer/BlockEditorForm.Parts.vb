@@ -199,6 +199,18 @@ Partial Friend Class BlockEditorForm
                 WriterBlocks.DocumentCommands.PasteSelection()
             Case "ID_SAVE"
                 WriterBlocks.DocumentCommands.SaveDocument()
+            Case "ID_FILENEW"
+                WriterBlocks.DocumentCommands.OpenNewDocumentWindow()
+            Case "ID_FILEOPEN"
+                WriterBlocks.DocumentCommands.PromptImportFile("")
+                AppContext.MainFormAccessor.GetBlocksForm().ShowView(3)
+            Case "ID_FILESAVEAS"
+                WriterBlocks.DocumentCommands.SaveDocumentAs()
+            Case "ID_FIND"
+                WriterBlocks.DocumentCommands.ApplyReplaceForMode(0)
+            Case "ID_DISPLAYMANUSCRIPT"
+                AppContext.MainFormAccessor.GetBlocksForm().ShowView(If(CType(e.Tool, StateButtonTool).Checked, 3, 1))
+                AppContext.MainFormAccessor.GetBlocksForm().MenuVisibility()
             Case "ID_ZOOM", "ID_DISPLAYZOOM"
                 AppSettings.ZoomLevel = Val(CType(e.Tool, ComboBoxTool).Text) / 100
                 AppContext.MainFormAccessor.PowerPanelForm().ApplyZoom()

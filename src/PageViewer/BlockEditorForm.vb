@@ -205,7 +205,7 @@ Partial Class BlockEditorForm
         ' Printable height is the page height minus BlockMetadata rows 0 and 1, each given in
         ' inches and turned into millimetres. For example, 297 - 1 * 25.4 - 1 * 25.4 = 246.2.
         ConfigState.cdlgHeight = Me.VpePrinter.PageHeight - (ConfigState.BlockMetadata(0, AppSettings.FontSizeIndex) * 25.4) - (ConfigState.BlockMetadata(1, AppSettings.FontSizeIndex) * 25.4)
-        ConfigState.ExportDpi = Me.VpePrinter.PageWidth - (ConfigState.BlockMetadata(2, AppSettings.FontSizeIndex) * 25.4) - (ConfigState.BlockMetadata(2, AppSettings.FontSizeIndex) * 25.5)
+        ConfigState.ExportDpi = Me.VpePrinter.PageWidth - (ConfigState.BlockMetadata(2, AppSettings.FontSizeIndex) * 25.4) - (ConfigState.BlockMetadata(3, AppSettings.FontSizeIndex) * 25.4)
         Me.VpePrinter.CloseDoc()
         ' When _printState is 1, the preview opens only after the page size and margins above are
         ' stored.
