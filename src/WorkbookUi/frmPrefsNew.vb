@@ -118,6 +118,10 @@ Partial Public Class frmPrefsNew
     Dim _preferencesTable As DataTable
     Dim _layoutTable As DataTable
     Dim _tagValue As Object
+    ''' <summary>
+    ''' Calls on this field are made late-bound through CObj, so its members are resolved at run
+    ''' time.
+    ''' </summary>
     Dim _customColorHost As frmBase
     Dim _activeControl As Control
     ''' <summary>
@@ -126,6 +130,9 @@ Partial Public Class frmPrefsNew
     ''' </summary>
     Dim _fontSettings As String()
     Dim _shortValue9 As Short
+    ''' <summary>
+    ''' A value of 1 means something was changed since the settings were last shown.
+    ''' </summary>
     Dim _preferenceState As Short
     ''' <summary>
     ''' The value 4 is the highest suffix of _imgArrow_0 to _imgArrow_4, not the number of images.
