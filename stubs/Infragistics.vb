@@ -19,9 +19,6 @@ Namespace Infragistics.Win
         Private ReadOnly _owner As Control
         Private _backColor As Color = Color.Empty
 
-        Public Sub New()
-        End Sub
-
         Friend Sub New(ByVal owner As Control)
             _owner = owner
         End Sub
@@ -128,9 +125,6 @@ Namespace Infragistics.Win.Misc
     Public Class UltraPopupControlContainer
         Inherits Component
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
         End Sub
@@ -152,9 +146,6 @@ Namespace Infragistics.Win.UltraWinForm
     Public Class UltraFormManager
         Inherits Component
         Implements ISupportInitialize
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal container As IContainer)
             If container IsNot Nothing Then container.Add(Me)
@@ -317,18 +308,6 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
     End Class
 
-    ''' <summary>A label.</summary>
-    Public Class LabelTool
-        Inherits ToolBase
-        Public Sub New(ByVal key As String)
-            MyBase.New(key)
-        End Sub
-
-        Friend Overrides Function NewItem(ByVal inMenu As Boolean) As ToolStripItem
-            Return New ToolStripLabel()
-        End Function
-    End Class
-
     ''' <summary>A button that stays pressed (checked) until clicked again.</summary>
     Public Class StateButtonTool
         Inherits ToolBase
@@ -363,8 +342,8 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     ''' <summary>
     ''' A combo box: an editable text with a drop-down list of the value list's items. Picking an
-    ''' item raises ToolValueChanged and ToolClick; typing raises ToolKeyDown/ToolKeyPress; closing
-    ''' the list raises AfterToolCloseup.
+    ''' item raises ToolClick; typing raises ToolKeyDown/ToolKeyPress; closing the list raises
+    ''' AfterToolCloseup.
     ''' </summary>
     Public Class ComboBoxTool
         Inherits ToolBase
@@ -431,17 +410,13 @@ Namespace Infragistics.Win.UltraWinToolbars
                                                       _selectedIndex = item.SelectedIndex
                                                       _text = item.Items(item.SelectedIndex).ToString()
                                                       UpdateItems()
-                                                      If Manager IsNot Nothing Then
-                                                          Manager.RaiseToolValueChanged(Me)
-                                                          Manager.RaiseToolClick(Me)
-                                                      End If
+                                                      If Manager IsNot Nothing Then Manager.RaiseToolClick(Me)
                                                   End Sub
             AddHandler item.TextChanged, Sub()
                                              If _updating OrElse item.Text = _text Then Return
                                              ' A pick from the list is reported by SelectedIndexChanged.
                                              If item.SelectedIndex >= 0 AndAlso item.SelectedIndex <> _selectedIndex Then Return
                                              Text = item.Text
-                                             If Manager IsNot Nothing Then Manager.RaiseToolValueChanged(Me)
                                          End Sub
             AddHandler item.KeyDown, Sub(s, e)
                                          If Manager IsNot Nothing Then Manager.RaiseToolKeyDown(Me, e)
@@ -654,20 +629,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Get
         End Property
 
-        ''' <summary>The tool at that position.</summary>
-        Default Public ReadOnly Property Item(ByVal index As Integer) As ToolBase
-            Get
-                Return List()(index)
-            End Get
-        End Property
-
-        ''' <summary>How many tools there are.</summary>
-        Public ReadOnly Property Count As Integer
-            Get
-                Return List().Count
-            End Get
-        End Property
-
         ''' <summary>Whether a tool with that key is here.</summary>
         Public Function Exists(ByVal key As String) As Boolean
             For Each t In List()
@@ -685,13 +646,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             If Exists(tool.Key) Then Throw New ArgumentException("A tool with this key exists already: " & tool.Key)
             tool.Manager = _manager
             _tools.Add(tool)
-        End Sub
-
-        ''' <summary>Adds tools to the manager.</summary>
-        Public Sub AddRange(ByVal tools() As ToolBase)
-            For Each t In tools
-                Add(t)
-            Next
         End Sub
 
         ''' <summary>Adds the manager's tool with that key to this toolbar or menu.</summary>
@@ -826,25 +780,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Get
         End Property
 
-        ''' <summary>The toolbar at that position.</summary>
-        Default Public ReadOnly Property Item(ByVal index As Integer) As UltraToolbar
-            Get
-                Return _list(index)
-            End Get
-        End Property
-
-        ''' <summary>How many toolbars there are.</summary>
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _list.Count
-            End Get
-        End Property
-
-        ''' <summary>Whether a toolbar with that key exists.</summary>
-        Public Function Exists(ByVal key As String) As Boolean
-            Return _list.Exists(Function(t) String.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase))
-        End Function
-
         ''' <summary>Adds a toolbar and shows it.</summary>
         Public Sub Add(ByVal toolbar As UltraToolbar)
             toolbar.Manager = _manager
@@ -959,7 +894,6 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private _initializing As Boolean
 
         Public Event ToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs)
-        Public Event ToolValueChanged(ByVal sender As Object, ByVal e As ToolEventArgs)
         Public Event ToolKeyDown(ByVal sender As Object, ByVal e As ToolKeyEventArgs)
         Public Event ToolKeyPress(ByVal sender As Object, ByVal e As ToolKeyPressEventArgs)
         Public Event AfterToolCloseup(ByVal sender As Object, ByVal e As ToolDropdownEventArgs)
@@ -1083,11 +1017,6 @@ Namespace Infragistics.Win.UltraWinToolbars
             menu.Show(screenLocation)
         End Sub
 
-        ''' <summary>Shows a popup menu tool's tools as a context menu at the mouse pointer.</summary>
-        Public Sub ShowPopup(ByVal popupToolKey As String)
-            ShowPopup(popupToolKey, Cursor.Position)
-        End Sub
-
         ''' <summary>Writes the tools (caption, enabled, visible, checked) and toolbars to an XML file.</summary>
         Public Sub SaveAsXml(ByVal fileName As String, ByVal saveUserCustomizations As Boolean)
             Dim doc As New XmlDocument()
@@ -1113,61 +1042,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             doc.Save(fileName)
         End Sub
 
-        ''' <summary>
-        ''' Reads a file SaveAsXml wrote: tools not yet here are made, every tool gets its saved
-        ''' caption/enabled/visible/checked, toolbars not yet here are made, every toolbar gets its
-        ''' saved text, visibility and row.
-        ''' </summary>
-        Public Sub LoadFromXml(ByVal fileName As String)
-            Dim doc As New XmlDocument()
-            doc.Load(fileName)
-            For Each e As XmlElement In doc.DocumentElement.SelectNodes("Tool")
-                Dim key As String = e.GetAttribute("Key")
-                If Not _tools.Exists(key) Then
-                    Dim t As ToolBase
-                    Select Case e.GetAttribute("Type")
-                        Case "StateButtonTool" : t = New StateButtonTool(key)
-                        Case "ComboBoxTool" : t = New ComboBoxTool(key)
-                        Case "PopupColorPickerTool" : t = New PopupColorPickerTool(key)
-                        Case "PopupMenuTool" : t = New PopupMenuTool(key)
-                        Case "LabelTool" : t = New LabelTool(key)
-                        Case Else : t = New ButtonTool(key)
-                    End Select
-                    _tools.Add(t)
-                End If
-            Next
-            For Each e As XmlElement In doc.DocumentElement.SelectNodes("Tool")
-                Dim t As ToolBase = _tools(e.GetAttribute("Key"))
-                t.SharedProps.Caption = e.GetAttribute("Caption")
-                t.SharedProps.Enabled = Boolean.Parse(e.GetAttribute("Enabled"))
-                t.SharedProps.Visible = Boolean.Parse(e.GetAttribute("Visible"))
-                If TypeOf t Is StateButtonTool AndAlso e.HasAttribute("Checked") Then DirectCast(t, StateButtonTool).Checked = Boolean.Parse(e.GetAttribute("Checked"))
-                If TypeOf t Is PopupMenuTool AndAlso DirectCast(t, PopupMenuTool).Tools.Count = 0 AndAlso e.GetAttribute("Tools") <> "" Then
-                    DirectCast(t, PopupMenuTool).Tools.AddTools(e.GetAttribute("Tools").Split(","c))
-                End If
-            Next
-            For Each e As XmlElement In doc.DocumentElement.SelectNodes("Toolbar")
-                Dim key As String = e.GetAttribute("Key")
-                Dim tb As UltraToolbar
-                If _toolbars.Exists(key) Then
-                    tb = _toolbars(key)
-                Else
-                    tb = New UltraToolbar(key)
-                    If e.GetAttribute("Tools") <> "" Then tb.Tools.AddTools(e.GetAttribute("Tools").Split(","c))
-                    _toolbars.Add(tb)
-                End If
-                tb.Text = e.GetAttribute("Text")
-                tb.DockedRow = Integer.Parse(e.GetAttribute("DockedRow"))
-                tb.Visible = Boolean.Parse(e.GetAttribute("Visible"))
-            Next
-        End Sub
-
         Friend Sub RaiseToolClick(ByVal tool As ToolBase)
             RaiseEvent ToolClick(Me, New ToolClickEventArgs(tool))
-        End Sub
-
-        Friend Sub RaiseToolValueChanged(ByVal tool As ToolBase)
-            RaiseEvent ToolValueChanged(Me, New ToolEventArgs(tool))
         End Sub
 
         Friend Sub RaiseToolKeyDown(ByVal tool As ToolBase, ByVal e As KeyEventArgs)

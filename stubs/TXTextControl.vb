@@ -18,17 +18,15 @@ Namespace TXTextControl
     ''' <summary>Formats Load and Save understand.</summary>
     <Flags>
     Public Enum StreamType
-        PlainAnsiText = 1
         HTMLFormat = 4
         RichTextFormat = 8
         MSWord = 32
         PlainText = 64
-        All = PlainAnsiText Or HTMLFormat Or RichTextFormat Or MSWord Or PlainText
+        All = HTMLFormat Or RichTextFormat Or MSWord Or PlainText
     End Enum
 
-    ''' <summary>How the text is shown: as pages or as one endless sheet.</summary>
+    ''' <summary>How the text is shown: Normal is one endless sheet.</summary>
     Public Enum ViewMode
-        PageView = &H100
         Normal = &H200
     End Enum
 
@@ -223,7 +221,6 @@ Namespace TXTextControl
 
         Private _selection As Selection
         Private _mousePointer As Integer
-        Private _viewMode As ViewMode = ViewMode.PageView
 
         Public Sub New()
             _selection = New Selection(Box)
@@ -320,16 +317,6 @@ Namespace TXTextControl
             End Set
         End Property
 
-        ''' <summary>Page view or normal (endless) view.</summary>
-        Public Property ViewMode As ViewMode
-            Get
-                Return _viewMode
-            End Get
-            Set(ByVal value As ViewMode)
-                _viewMode = value
-            End Set
-        End Property
-
         ''' <summary>Clipboard: 1 cut, 2 copy, 3 paste, 4 delete the selection.</summary>
         Public Sub Clip(ByVal action As Integer)
             Select Case action
@@ -345,24 +332,6 @@ Namespace TXTextControl
                 Case 4
                     Box.SelectedText = ""
             End Select
-        End Sub
-
-        ''' <summary>Selects the whole text.</summary>
-        Public Sub SelectAll()
-            Box.SelectionStart = 0
-            Box.SelectionLength = Box.TextLength
-        End Sub
-
-        ''' <summary>Whether there is an edit to undo.</summary>
-        Public ReadOnly Property CanUndo As Boolean
-            Get
-                Return Box.CanUndo
-            End Get
-        End Property
-
-        ''' <summary>Undoes the last edit.</summary>
-        Public Sub Undo()
-            Box.Undo()
         End Sub
 
         ''' <summary>Opens the find-and-replace dialog over this control's text.</summary>
@@ -449,8 +418,6 @@ Namespace TXTextControl
             Select Case streamType
                 Case StreamType.PlainText
                     File.WriteAllText(path, Box.Text.Replace(vbLf, vbCrLf), Encoding.UTF8)
-                Case StreamType.PlainAnsiText
-                    File.WriteAllText(path, Box.Text.Replace(vbLf, vbCrLf), Ansi)
                 Case StreamType.HTMLFormat
                     Dim body As String = Net.WebUtility.HtmlEncode(Box.Text).Replace(vbLf, "<br>" & vbCrLf)
                     File.WriteAllText(path, "<html><body>" & vbCrLf & body & vbCrLf & "</body></html>" & vbCrLf, Encoding.UTF8)

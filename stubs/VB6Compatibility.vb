@@ -120,21 +120,12 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     End Class
 
     ''' <summary>
-    ''' A VB6 control array: controls (or menu items) with an index; the array raises the events of
-    ''' each member with the member as sender (use GetIndex(sender) to find which one).
+    ''' A VB6 control array: controls (or menu items) kept under an index.
     ''' </summary>
     Public MustInherit Class BaseControlArray(Of T As Component)
         Inherits Component
-        Implements ISupportInitialize, IEnumerable
 
         Private ReadOnly _items As New SortedDictionary(Of Short, T)
-
-        Public Event Click As EventHandler
-        Public Event MouseDown As MouseEventHandler
-
-        ''' <summary>An empty array.</summary>
-        Public Sub New()
-        End Sub
 
         ''' <summary>An empty array owned by the form's components container.</summary>
         Public Sub New(ByVal Container As IContainer)
@@ -150,10 +141,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             End Get
         End Property
 
-        ''' <summary>Puts a control in the array under that index and forwards its events.</summary>
+        ''' <summary>Puts a control in the array under that index (moving it from its old index).</summary>
         Public Sub SetIndex(ByVal o As T, ByVal Index As Short)
             Dim old As Short = GetIndex(o)
-            If old >= 0 Then _items.Remove(old) Else HookUp(o)
+            If old >= 0 Then _items.Remove(old)
             _items(Index) = o
         End Sub
 
@@ -164,58 +155,11 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Next
             Return -1
         End Function
-
-        ''' <summary>How many members the array has.</summary>
-        Public ReadOnly Property Count() As Short
-            Get
-                Return CShort(_items.Count)
-            End Get
-        End Property
-
-        ''' <summary>The lowest index (0 when empty).</summary>
-        Public Function LBound() As Short
-            For Each k In _items.Keys
-                Return k
-            Next
-            Return 0
-        End Function
-
-        ''' <summary>The highest index (-1 when empty).</summary>
-        Public Function UBound() As Short
-            Dim u As Short = -1
-            For Each k In _items.Keys
-                u = k
-            Next
-            Return u
-        End Function
-
-        ''' <summary>Enumerates the members in index order.</summary>
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _items.Values.GetEnumerator()
-        End Function
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
-
-        Private Sub HookUp(ByVal o As T)
-            Dim c As Control = TryCast(o, Control)
-            If c IsNot Nothing Then
-                AddHandler c.Click, Sub(s, e) RaiseEvent Click(s, e)
-                AddHandler c.MouseDown, Sub(s, e) RaiseEvent MouseDown(s, e)
-            End If
-            Dim mi As ToolStripMenuItem = TryCast(o, ToolStripMenuItem)
-            If mi IsNot Nothing Then AddHandler mi.Click, Sub(s, e) RaiseEvent Click(s, e)
-        End Sub
     End Class
 
     ''' <summary>A VB6 control array of PictureBoxes.</summary>
     Public Class PictureBoxArray
         Inherits BaseControlArray(Of PictureBox)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -224,8 +168,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     ''' <summary>A VB6 control array of Labels.</summary>
     Public Class LabelArray
         Inherits BaseControlArray(Of Label)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -234,8 +176,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     ''' <summary>A VB6 control array of GroupBoxes (VB6 frames).</summary>
     Public Class GroupBoxArray
         Inherits BaseControlArray(Of GroupBox)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -244,8 +184,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     ''' <summary>A VB6 control array of menu items.</summary>
     Public Class ToolStripMenuItemArray
         Inherits BaseControlArray(Of ToolStripMenuItem)
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub

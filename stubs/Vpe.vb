@@ -32,13 +32,11 @@ Namespace IDEALSoftware.VpeProfessional
 
     ''' <summary>How text that does not fit breaks onto new pages.</summary>
     Public Enum AutoBreakMode
-        [On] = 0
         NoLimits = 1
     End Enum
 
-    ''' <summary>Background mode for boxes.</summary>
+    ''' <summary>Background mode for boxes: Solid fills them (the default, 0, leaves them clear).</summary>
     Public Enum BkgMode
-        Transparent = 0
         Solid = 1
     End Enum
 
@@ -200,13 +198,6 @@ Namespace IDEALSoftware.VpeProfessional
             Set(ByVal value As Double)
                 _height = value
             End Set
-        End Property
-
-        ''' <summary>How many pages the document has.</summary>
-        Public ReadOnly Property PageCount As Integer
-            Get
-                Return _pages.Count
-            End Get
         End Property
 
         ''' <summary>What is printed on a page (1-based).</summary>

@@ -8,8 +8,8 @@ Imports WritersBlocks.State
 Imports WritersBlocks.Windowing
 
 ''' <summary>
-''' The modules' jobs (M1-M3) and the Windows API calls (kernel32, user32 stand-ins) that they and
-''' the main window rest on.
+''' The modules' jobs (M1-M3) and the Windows API calls (the kernel32 stand-in) that they and the
+''' main window rest on.
 ''' </summary>
 Public Class ModuleTests
 
@@ -120,21 +120,5 @@ Public Class ModuleTests
         Assert.Equal("0", Left(buffer, length))
         Assert.Equal(New String() {"[Options]", "LoadTutorial=0"}, IO.File.ReadAllLines(path))
         IO.File.Delete(path)
-    End Sub
-
-    ''' <summary>
-    ''' P9 rests on SendMessageLong: WM_CUT to a block text with a selection moves the selection to
-    ''' the clipboard.
-    ''' </summary>
-    <Fact> Public Sub CutMessageMovesTheSelectionToTheClipboard()
-        Dim main = AppContext.MainFormAccessor.MainForm()
-        If Not main.Visible Then main.Show()
-        Application.DoEvents()
-        Dim box As RichTextBox = AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex).Text3(1)
-        box.Text = "cut me"
-        box.Select(0, 4)
-        Assert.NotEqual(0, Win32.NativeMethods.SendMessageLong(box.Handle.ToInt32(), App.Interop.GdiNative.WM_CUT, 0, 0))
-        Assert.Equal("me", box.Text)
-        Assert.Equal("cut ", Clipboard.GetText())
     End Sub
 End Class

@@ -97,10 +97,16 @@ End Module
 Public Class DialogHostForm
     Inherits Form
 
+    ''' <summary>
+    ''' The colour, font and open-file dialogs the other forms open.
+    ''' </summary>
     Public ColorPicker As New ColorDialog
     Public FontPicker As New FontDialog
     Public hm As New OpenFileDialog
 
+    ''' <summary>
+    ''' Makes the small host, kept out of the taskbar.
+    ''' </summary>
     Public Sub New()
         Me.Text = "Dialogs"
         Me.ShowInTaskbar = False

@@ -128,16 +128,10 @@ Partial Friend Class BlockEditorForm
     End Sub
 
     ''' <summary>
-    ''' A system metric in pixels: 3 = horizontal scroll bar height (SM_CYHSCROLL), 4 = caption
-    ''' height (SM_CYCAPTION).
+    ''' A system metric in pixels: 4 = caption height (SM_CYCAPTION), the one the scroll bars ask for.
     ''' </summary>
     Private Function GetScreenMetric(ByVal index As Integer) As Integer
-        Select Case index
-            Case 3
-                Return SystemInformation.HorizontalScrollBarHeight
-            Case 4
-                Return SystemInformation.CaptionHeight
-        End Select
+        If index = ScreenMetricIndex Then Return SystemInformation.CaptionHeight
         Return 0
     End Function
 

@@ -16,10 +16,16 @@ End Enum
 Public Class ShowMessage
     Inherits Form
 
+    ''' <summary>
+    ''' The picture, the message text and the OK button.
+    ''' </summary>
     Public picImage As New PictureBox With {.Location = New Point(12, 12), .Size = New Size(32, 32), .SizeMode = PictureBoxSizeMode.CenterImage}
     Public lblMessage As New Label With {.Location = New Point(56, 12), .Size = New Size(320, 60)}
     Public WithEvents cmdOK As New Button With {.Text = "OK", .Location = New Point(300, 80), .DialogResult = DialogResult.OK}
 
+    ''' <summary>
+    ''' Makes the message window: a fixed dialog, centred on the screen, that OK closes.
+    ''' </summary>
     Public Sub New()
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.MinimizeBox = False

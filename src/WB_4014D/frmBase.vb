@@ -41,6 +41,10 @@ Partial Public Class frmBase
     ''' </summary>
     Public Text3() As RichTextBox
 
+    ''' <summary>
+    ''' The window's scroll bars, the button in their corner, and the timer that gives the focus
+    ''' back after the print preview; the blocks window makes them.
+    ''' </summary>
     Public HScroll1 As HScrollBar
     Public VScroll1 As VScrollBar
     Public Splitter As SplitContainer

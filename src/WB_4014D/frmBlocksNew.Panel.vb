@@ -55,13 +55,12 @@ Partial Public Class frmBlocksNew
     End Property
 
     ''' <summary>
-    ''' Makes the popup items, each running mPopUpClick with its index.
+    ''' Makes the popup items, by index as mPopUpClick runs them.
     ''' </summary>
     Private Function MakePopup() As List(Of ToolStripMenuItem)
         MakePopup = New List(Of ToolStripMenuItem)
         For Each caption As String In New String() {"Show &First", "Show &Last", "Show If &Error", "-", "Hide &Footnote", "&Copy Block Text", "Paste &Replace", "-", "Cu&t", "-", "Paste &After"}
-            Dim index As Short = MakePopup.Count
-            MakePopup.Add(New ToolStripMenuItem(caption, Nothing, Sub() mPopUpClick(index)))
+            MakePopup.Add(New ToolStripMenuItem(caption))
         Next
     End Function
 

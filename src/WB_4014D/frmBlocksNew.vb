@@ -52,6 +52,9 @@ Partial Public Class frmBlocksNew
         ApiState.ConfigState.SizeSettingsTables()
     End Sub
 
+    ''' <summary>
+    ''' Makes an untitled window (Tag 0) in the blocks view with its controls.
+    ''' </summary>
     Public Sub New()
         MyBase.New()
         Me.Name = "frmBlocksNew"

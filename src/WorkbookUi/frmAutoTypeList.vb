@@ -23,6 +23,9 @@ Public Class frmAutoTypeList
         End Get
     End Property
 
+    ''' <summary>
+    ''' Makes the dialog (the tree, OK and Cancel) and fills the tree from the list file.
+    ''' </summary>
     Public Sub New()
         Me.Text = "Auto-Type List"
         Me.ClientSize = New Size(320, 360)
