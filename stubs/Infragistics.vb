@@ -342,8 +342,8 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     ''' <summary>
     ''' A combo box: an editable text with a drop-down list of the value list's items. Picking an
-    ''' item raises ToolClick; typing raises ToolKeyDown/ToolKeyPress; closing the list raises
-    ''' AfterToolCloseup.
+    ''' item raises ToolClick; typing raises ToolKeyDown/ToolKeyPress; opening the list raises
+    ''' BeforeToolDropdown, closing it AfterToolCloseup.
     ''' </summary>
     Public Class ComboBoxTool
         Inherits ToolBase
@@ -423,6 +423,7 @@ Namespace Infragistics.Win.UltraWinToolbars
                                          If e.KeyCode = Keys.Enter AndAlso Manager IsNot Nothing Then Manager.RaiseToolClick(Me)
                                      End Sub
             AddHandler item.KeyPress, Sub(s, e) If Manager IsNot Nothing Then Manager.RaiseToolKeyPress(Me, e)
+            AddHandler item.DropDown, Sub() If Manager IsNot Nothing Then Manager.RaiseBeforeToolDropdown(Me)
             AddHandler item.DropDownClosed, Sub() If Manager IsNot Nothing Then Manager.RaiseAfterToolCloseup(Me)
             Return item
         End Function
@@ -831,7 +832,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
     End Class
 
-    ''' <summary>Arguments of AfterToolCloseup (a drop-down closed).</summary>
+    ''' <summary>Arguments of BeforeToolDropdown and AfterToolCloseup (a drop-down opens or closed).</summary>
     Public Class ToolDropdownEventArgs
         Inherits ToolEventArgs
         Public Sub New(ByVal tool As ToolBase)
@@ -897,6 +898,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public Event ToolKeyDown(ByVal sender As Object, ByVal e As ToolKeyEventArgs)
         Public Event ToolKeyPress(ByVal sender As Object, ByVal e As ToolKeyPressEventArgs)
         Public Event AfterToolCloseup(ByVal sender As Object, ByVal e As ToolDropdownEventArgs)
+        Public Event BeforeToolDropdown(ByVal sender As Object, ByVal e As ToolDropdownEventArgs)
         Public Event BeforeToolbarListDropdown(ByVal sender As Object, ByVal e As BeforeToolbarListDropdownEventArgs)
         Public Event BeforeApplicationMenu2010Displayed(ByVal sender As Object, ByVal e As BeforeApplicationMenu2010DisplayedEventArgs)
         Public Event BeforeRibbonTabSelected(ByVal sender As Object, ByVal e As BeforeRibbonTabSelectedEventArgs)
@@ -1057,6 +1059,10 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Friend Sub RaiseAfterToolCloseup(ByVal tool As ToolBase)
             RaiseEvent AfterToolCloseup(Me, New ToolDropdownEventArgs(tool))
+        End Sub
+
+        Friend Sub RaiseBeforeToolDropdown(ByVal tool As ToolBase)
+            RaiseEvent BeforeToolDropdown(Me, New ToolDropdownEventArgs(tool))
         End Sub
     End Class
 

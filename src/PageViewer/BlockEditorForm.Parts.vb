@@ -154,6 +154,7 @@ Partial Friend Class BlockEditorForm
     ''' </summary>
     Private Sub BlockEditorForm_MdiChildActivate(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.MdiChildActivate
         fontMonitoring()
+        If ParentForm IsNot Nothing Then CType(SSActiveToolBars1New.Tools("id_DisplayManuscript"), StateButtonTool).Checked = (ParentForm.ModeBOS = 3)
     End Sub
 
     ''' <summary>
@@ -162,6 +163,17 @@ Partial Friend Class BlockEditorForm
     Private Sub BlockEditorForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         AllowChildClose = True
         LoadStartupOptions()
+    End Sub
+
+    ''' <summary>
+    ''' Before a zoom or style list opens, keeps the combo's text, which AfterToolCloseup gives
+    ''' back when the list closes leaving the combo empty.
+    ''' </summary>
+    Private Sub OnBeforeToolDropdown(ByVal sender As Object, ByVal e As ToolDropdownEventArgs) Handles SSActiveToolBars1New.BeforeToolDropdown
+        Select Case Convert.ToString(e.Tool.Key).ToUpper()
+            Case "ID_ZOOM", "ID_DISPLAYZOOM", "ID_STYLE"
+                SavedEditText = CType(e.Tool, ComboBoxTool).Text
+        End Select
     End Sub
 
     ''' <summary>
@@ -198,11 +210,13 @@ Partial Friend Class BlockEditorForm
             Case "ID_FILEOPEN"
                 WriterBlocks.DocumentCommands.PromptImportFile("")
                 AppContext.MainFormAccessor.GetBlocksForm().ShowView(3)
+                CType(SSActiveToolBars1New.Tools("id_DisplayManuscript"), StateButtonTool).Checked = True
             Case "ID_FILESAVEAS"
                 WriterBlocks.DocumentCommands.SaveDocumentAs()
             Case "ID_FIND"
                 WriterBlocks.DocumentCommands.ApplyReplaceForMode(0)
             Case "ID_DISPLAYMANUSCRIPT"
+                CType(e.Tool, StateButtonTool).Checked = (AppContext.MainFormAccessor.GetBlocksForm().ModeBOS = 1)
                 AppContext.MainFormAccessor.GetBlocksForm().ShowView(If(CType(e.Tool, StateButtonTool).Checked, 3, 1))
                 AppContext.MainFormAccessor.GetBlocksForm().MenuVisibility()
             Case "ID_ZOOM", "ID_DISPLAYZOOM"

@@ -268,7 +268,6 @@ Partial Public Class frmPrefsNew
         CmdCancel = Place(Of Button)(fp, 360, 420, 75, "Cancel", 25)
         CmdRestore = Place(Of Button)(fp, 440, 420, 75, "Restore", 25)
         cmdHelp = Place(Of Button)(fp, 520, 420, 75, "Help", 25)
-        Me.AcceptButton = CmdOK
         Me.CancelButton = CmdCancel
         ' Lists whose choice is not stored start on their first item.
         For Each list As ComboBox In New ComboBox() {cmbAppStyleTheme, cmbFootNoteType, cmbBlockSizeMinimum, cmbBlockSizeMaximum, cmbAspectRatio}
