@@ -398,6 +398,8 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Friend Overrides Function NewItem(ByVal inMenu As Boolean) As ToolStripItem
             Dim item As New ToolStripComboBox()
+            ' No finalizer: disposing the hosted combo box from one after the program ends fails.
+            GC.SuppressFinalize(item)
             item.AutoSize = False
             item.Width = 120
             item.DropDownStyle = ComboBoxStyle.DropDown

@@ -69,6 +69,15 @@ Public Class DocumentTests
         Return path
     End Function
 
+    ''' <summary>
+    ''' Chooses an item of the main window's File menu.
+    ''' </summary>
+    Private Shared Sub FileCommand(ByVal key As String)
+        Dim file = CType(CType(AppContext.MainFormAccessor.MainForm().Controls("id_MenuBar"), ToolStrip).Items("id_File"), ToolStripDropDownButton)
+        file.ShowDropDown()
+        file.DropDownItems(key).PerformClick()
+    End Sub
+
     <Fact>
     Public Sub D1_CutCopyPasteAndSelectAllWorkOnTheManuscriptText()
         Dim tx = BlocksWindow().TXText1
@@ -111,12 +120,15 @@ Public Class DocumentTests
         Assert.Equal(slot, CInt(w.Tag))
         Assert.True(w.Visible)
         Assert.Same(AppContext.MainFormAccessor.MainForm(), w.MdiParent)
+        w.Text5.Text = "closed document"
         w.Close()
         Assert.True(AppSettings.ToggleStateList(slot).IsBold)
         DocumentCommands.OpenNewDocumentWindow()
-        Assert.Same(w, AppSettings.wGitf4RAl(slot))
-        Assert.True(w.Visible)
-        w.Close()
+        Dim reopened = AppSettings.wGitf4RAl(slot)
+        Assert.NotSame(w, reopened)
+        Assert.Equal("", reopened.Text5.Text)
+        Assert.True(reopened.Visible)
+        reopened.Close()
     End Sub
 
     <Fact>
@@ -255,6 +267,53 @@ Public Class DocumentTests
         DocumentCommands.PromptImportFile(wbm)
         Assert.Equal("round trip", w.TXText1.Text.TrimEnd())
         Assert.Equal(300, w.TXText1.PageMargins.Left)
+    End Sub
+
+    <Fact>
+    Public Sub FileOpenCancelledLeavesTheWindowAsItWas()
+        Dim w = BlocksWindow()
+        w.ShowView(1)
+        Dim title As String = w.Text
+        Assert.Contains("Import", Answering(DialogResult.Cancel, Sub() FileCommand("id_FileOpen")))
+        Assert.Equal(title, w.Text)
+        Assert.Equal(1, w.ModeBOS)
+    End Sub
+
+    <Fact>
+    Public Sub DamagedWbmGivesTheLoadMessageAndLeavesFile1Closed()
+        Dim w = BlocksWindow()
+        Dim damaged As String = WbmFile(23, New DocumentCommands.PageSetup2 With {.LeftMargin = 500, .TopMargin = 600})
+        IO.File.WriteAllBytes(damaged, IO.File.ReadAllBytes(damaged).Take(12).ToArray())
+        Assert.Contains("Can't load file: " & damaged, Answering(DialogResult.OK, Sub() DocumentCommands.PromptImportFile(damaged)))
+        Assert.NotEqual(damaged, w.Text)
+        Dim good As String = WbmFile(20, Nothing)
+        DocumentCommands.PromptImportFile(good)
+        Assert.Equal(good, w.Text)
+    End Sub
+
+    <Fact>
+    Public Sub LoadedWbmNamesItsWindow_ReopenIsRefused_SaveWritesIt()
+        Dim w = BlocksWindow()
+        Dim wbm As String = WbmFile(20, Nothing)
+        DocumentCommands.PromptImportFile(wbm)
+        Assert.Equal(wbm, w.Text)
+        Assert.Equal(wbm, AppContext.MainFormAccessor.MainForm().get_LastBlockName())
+        Assert.Contains("is already open", Answering(DialogResult.OK, Sub() DocumentCommands.PromptImportFile(wbm)))
+        w.TXText1.Text = "saved again"
+        Assert.Equal("", Answering(DialogResult.Cancel, Sub() FileCommand("ID_Save")))
+        Assert.Contains("saved again", IO.File.ReadAllText(wbm))
+    End Sub
+
+    <Fact>
+    Public Sub FileSaveAsAlwaysAsks_SaveWritesANamedWindowWithoutAsking()
+        Dim w = BlocksWindow()
+        Dim path As String = TempFile(".txt")
+        w.TXText1.Text = "named"
+        w.Text = path
+        Assert.Contains("Save As", Answering(DialogResult.Cancel, Sub() FileCommand("id_FileSaveAs")))
+        Assert.False(IO.File.Exists(path))
+        Assert.Equal("", Answering(DialogResult.Cancel, Sub() FileCommand("ID_Save")))
+        Assert.Equal("named", IO.File.ReadAllText(path).TrimEnd())
     End Sub
 
 End Class

@@ -204,15 +204,17 @@ Partial Friend Class BlockEditorForm
             Case "ID_PASTE"
                 WriterBlocks.DocumentCommands.PasteSelection()
             Case "ID_SAVE"
-                WriterBlocks.DocumentCommands.SaveDocument()
+                WriterBlocks.DocumentCommands.SaveDocumentAs()
             Case "ID_FILENEW"
                 WriterBlocks.DocumentCommands.OpenNewDocumentWindow()
             Case "ID_FILEOPEN"
-                WriterBlocks.DocumentCommands.PromptImportFile("")
+                Dim openName As String = ""
+                WriterBlocks.DocumentCommands.PromptImportFile(openName)
+                If openName = "" Then Exit Sub
                 AppContext.MainFormAccessor.GetBlocksForm().ShowView(3)
                 CType(SSActiveToolBars1New.Tools("id_DisplayManuscript"), StateButtonTool).Checked = True
             Case "ID_FILESAVEAS"
-                WriterBlocks.DocumentCommands.SaveDocumentAs()
+                WriterBlocks.DocumentCommands.SaveDocument()
             Case "ID_FIND"
                 WriterBlocks.DocumentCommands.ApplyReplaceForMode(0)
             Case "ID_DISPLAYMANUSCRIPT"

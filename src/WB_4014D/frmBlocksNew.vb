@@ -182,14 +182,14 @@ Partial Public Class frmBlocksNew
     End Sub
 
     ''' <summary>
-    ''' Closing an untitled window frees its slot (IsBold): the window hides until
-    ''' FindFreeWindowSlot hands the slot out again.
+    ''' Closing an untitled window frees its slot (IsBold): the window closes, and a new empty one
+    ''' waits in the slot until FindFreeWindowSlot hands the slot out again.
     ''' </summary>
     Private Sub frmBlocksNew_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim slot As Integer = CInt(Me.Tag)
         If e.CloseReason = CloseReason.UserClosing AndAlso slot > 0 AndAlso slot <= UBound(WritersBlocks.State.AppSettings.wGitf4RAl) AndAlso WritersBlocks.State.AppSettings.wGitf4RAl(slot) Is Me Then
-            e.Cancel = True
-            Me.Hide()
+            WritersBlocks.State.AppSettings.wGitf4RAl(slot) = New WB_4014D.frmBlocksNew
+            WritersBlocks.State.AppSettings.wGitf4RAl(slot).MdiParent = Me.MdiParent
             WritersBlocks.State.AppSettings.ToggleStateList(slot).IsBold = True
         End If
     End Sub

@@ -29,7 +29,7 @@ Partial Module DocumentCommands
     ''' <summary>
     ''' Saves the active window's manuscript text to fileName in the format its extension names
     ''' (WBM: the signature 23 and the page setup record, then the text) and makes the name the
-    ''' window's title.
+    ''' window's title and the last document's name.
     ''' </summary>
     Public Sub HMj2v6m6B(ByRef fileName As Object)
         Dim name As String = CStr(fileName)
@@ -62,15 +62,17 @@ Partial Module DocumentCommands
 
         activeForm.Text = name
         LastFilePath = name
+        AppContext.MainFormAccessor.MainForm().set_LastBlockName(name)
     End Sub
 
     ''' <summary>
-    ''' Records a loaded file: the window that holds the text control takes its name as title, and
-    ''' the name goes first in the recent files.
+    ''' Records a loaded file: the window that holds the text control takes its name as title, the
+    ''' name is the last document's name and goes first in the recent files.
     ''' </summary>
     Public Sub rd8P5v97W(ByVal fileName As String, ByVal textControl As TXTextControl.TextControl)
         textControl.FindForm().Text = fileName
         LastFilePath = fileName
+        AppContext.MainFormAccessor.MainForm().set_LastBlockName(fileName)
 
         Dim recent As New List(Of String)
         If AppSettings.RecentFileNames IsNot Nothing Then recent.AddRange(AppSettings.RecentFileNames)

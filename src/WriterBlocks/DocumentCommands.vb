@@ -352,9 +352,7 @@ Partial Module DocumentCommands
             AppContext.MainFormAccessor.xm1gQZlDk().hm.FilterIndex = 1
             AppContext.MainFormAccessor.xm1gQZlDk().hm.CheckFileExists = True
             AppContext.MainFormAccessor.xm1gQZlDk().hm.ShowReadOnly = False ' False makes the default OK button; True makes a Open as Read Only button
-            AppContext.MainFormAccessor.xm1gQZlDk().hm.ShowDialog()
-
-            If Err.Number Then
+            If AppContext.MainFormAccessor.xm1gQZlDk().hm.ShowDialog() <> DialogResult.OK Then
                 Exit Sub
             End If
 
@@ -431,11 +429,15 @@ Partial Module DocumentCommands
 
             'check WBM format
             If fileType = 3 Then
+                ' A file that can't be opened sets Err for the test below. One that can't be read
+                ' goes to loadFailed, which tells why it can't be loaded.
+                On Error Resume Next
                 FileOpen(1, fileName, OpenMode.Binary)
 
                 If Err.Number Then
                     WB_4014D.ShowMessage.ShowMsgBox("Can't open file: " & fileName)
                 Else
+                    On Error GoTo loadFailed
 
                     FileGet(1, fileSig)
                     ' A signature of 23 means a PageSetup2 record follows. A signature of 20 means
@@ -471,8 +473,10 @@ Partial Module DocumentCommands
                         CurrTXT.Load(fileName, TXTextControl.StreamType.All)
 
                         If Err.Number = 0 Then
+                            rd8P5v97W(fileName, CurrTXT)
                             GoTo loadDone
                         End If
+loadFailed:
                         WB_4014D.ShowMessage.ShowMsgBox("Can't load file: " & fileName)
                         WB_4014D.ShowMessage.ShowMsgBox(Err.Description)
                     End If
@@ -480,6 +484,7 @@ Partial Module DocumentCommands
                 FileClose(1)
 
                 CType(AppContext.MainFormAccessor.Ga6Ba3Urj().ActiveMdiChild, WB_4014D.frmBase).Cursor = Cursors.Default
+                AppSettings.Zt1iuHTmj()
 
                 Exit Sub
             End If
