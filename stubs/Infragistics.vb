@@ -308,6 +308,22 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Sub
     End Class
 
+    ''' <summary>The option sets of a manager: groups of state buttons, by key.</summary>
+    Public Class OptionSetsCollection
+        Private ReadOnly _allowAllUp As New Dictionary(Of String, Boolean)
+
+        ''' <summary>Adds an option set; allowAllUp False keeps its checked button checked when clicked.</summary>
+        Public Function Add(ByVal allowAllUp As Boolean, ByVal key As String) As Integer
+            _allowAllUp(key) = allowAllUp
+            Return _allowAllUp.Count - 1
+        End Function
+
+        ''' <summary>Whether a click lets the option set's checked button up.</summary>
+        Friend Function AllowsAllUp(ByVal key As String) As Boolean
+            Return _allowAllUp(key)
+        End Function
+    End Class
+
     ''' <summary>A button that stays pressed (checked) until clicked again.</summary>
     Public Class StateButtonTool
         Inherits ToolBase
@@ -328,8 +344,12 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Set
         End Property
 
+        ''' <summary>Key of the option set the button belongs to; Nothing for none.</summary>
+        Public Property OptionSetKey As String
+
+        ''' <summary>A click checks or unchecks the button; a checked one stays checked while its option set does not allow all up.</summary>
         Friend Overrides Sub OnItemClick()
-            Checked = Not _checked
+            If Not _checked OrElse OptionSetKey Is Nothing OrElse Manager.OptionSets.AllowsAllUp(OptionSetKey) Then Checked = Not _checked
             MyBase.OnItemClick()
         End Sub
 
@@ -933,6 +953,9 @@ Namespace Infragistics.Win.UltraWinToolbars
                 Return _ribbon
             End Get
         End Property
+
+        ''' <summary>The option sets that group state buttons.</summary>
+        Public ReadOnly Property OptionSets As New OptionSetsCollection
 
         ''' <summary>The form (or control) whose top edge shows the toolbars.</summary>
         Public Property DockWithinContainer As Control

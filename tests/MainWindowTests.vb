@@ -42,6 +42,15 @@ Public Class MainWindowTests
         target.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {GetType(EventArgs)}, Nothing).Invoke(target, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Opens a menu of the menu bar and clicks one of its entries.
+    ''' </summary>
+    Private Shared Sub ClickMenu(ByVal frm As Form, ByVal menu As String, ByVal key As String)
+        Dim dropDown = CType(Item(frm, "id_MenuBar", menu), ToolStripDropDownButton)
+        dropDown.ShowDropDown()
+        dropDown.DropDownItems(key).PerformClick()
+    End Sub
+
     <Fact>
     Public Sub J0_StartOpensTheMainWindowWithToolbarsAndABlocksWindow()
         Dim frm = Main()
@@ -331,6 +340,139 @@ Public Class MainWindowTests
         frm.OnSettingsClick(Nothing, EventArgs.Empty)
         closer.Stop()
         Assert.True(opened)
+    End Sub
+
+    <Fact>
+    Public Sub Edit_CutPasteAndAlignActOnTheFocusedTextOfItsView()
+        Dim frm = Main()
+        Dim b = Blocks()
+        Dim panel = AppContext.MainFormAccessor.PowerPanelForm()
+        b.ShowView(1)
+        b.TXText1.Text = "manuscript"
+        b.Text3(1).Text = "alpha beta"
+        b.Text3(1).Focus()
+        b.Text3(1).Select(0, 6)
+        Item(frm, "id_Standard", "ID_Cut").PerformClick()
+        Assert.Equal("beta", b.Text3(1).Text)
+        ' The power panel's field while it has the focus: Paste, and Right aligns it.
+        panel.Show()
+        panel.Text1.Text = "panel"
+        panel.Text1.Focus()
+        panel.Text1.Select(0, 0)
+        Item(frm, "id_Standard", "ID_Paste").PerformClick()
+        Item(frm, "id_Formatting", "ID_Right").PerformClick()
+        Assert.Equal("alpha panel", panel.Text1.Text.TrimEnd())
+        Assert.Equal(HorizontalAlignment.Right, panel.Text1.SelectionAlignment)
+        Assert.Equal("beta", b.Text3(1).Text)
+        ' The manuscript in view 3.
+        b.ShowView(3)
+        b.TXText1.Focus()
+        b.TXText1.Selection.Start = 0
+        b.TXText1.Selection.Length = 0
+        ClickMenu(frm, "id_Edit", "ID_Paste")
+        b.ShowView(1)
+        panel.Hide()
+        Assert.Equal("alpha manuscript", b.TXText1.Text)
+        Assert.Equal("alpha panel", panel.Text1.Text.TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub Display_OutlineModeGoesToView2AndBackAndTheToolsFollowTheView()
+        Dim frm = Main()
+        Dim tools = frm.SSActiveToolBars1New.Tools
+        Blocks().ShowView(1)
+        ClickMenu(frm, "id_Display", "id_DisplayOutlineMode")
+        Assert.Equal(2, CInt(Blocks().ModeBOS))
+        Assert.True(Blocks().TXText2.Visible)
+        Assert.NotEqual("&Outline Mode", tools("id_DisplayOutlineMode").CaptionResolved)
+        Assert.True(tools("id_StyleTX").SharedProps.Visible)
+        Assert.True(tools("id_DisplayLayoutPage").SharedProps.Enabled)
+        ClickMenu(frm, "id_Display", "id_DisplayOutlineMode")
+        Assert.Equal(1, CInt(Blocks().ModeBOS))
+        Assert.Equal("&Outline Mode", tools("id_DisplayOutlineMode").CaptionResolved)
+        Assert.False(tools("id_StyleTX").SharedProps.Visible)
+        Assert.False(tools("id_DisplayLayoutPage").SharedProps.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Edit_UndoRestoresTheBlockFontAfterBold()
+        Dim frm = Main()
+        Dim b = Blocks()
+        b.ShowView(1)
+        b.Text3(4).Text = "make it bold"
+        b.Text3(4).Focus()
+        Item(frm, "id_Formatting", "ID_Bold").PerformClick()
+        Assert.True(b.Text3(4).Font.Bold)
+        ClickMenu(frm, "id_Edit", "id_EditUndo")
+        Assert.False(b.Text3(4).Font.Bold)
+    End Sub
+
+    <Fact>
+    Public Sub DocumentCommandsHaveMenuEntries()
+        Dim frm = Main()
+        Dim b = Blocks()
+        b.ShowView(3)
+        b.TXText1.Text = "first line"
+        b.TXText1.Selection.Start = 0
+        b.TXText1.Selection.Length = 0
+        Clipboard.SetText("pasted ")
+        ClickMenu(frm, "id_Edit", "id_EditPasteText")
+        Assert.Equal("pasted first line", b.TXText1.Text)
+        ClickMenu(frm, "id_Edit", "id_EditSelectAll")
+        Assert.Equal(b.TXText1.Text, b.TXText1.Selection.Text)
+        ClickMenu(frm, "id_Display", "id_DisplayRuler")
+        ClickMenu(frm, "id_Display", "id_DisplayStatusBar")
+        Assert.False(b.TXRuler1.Visible Or b.TXStatusBar1.Visible)
+        ' Each colour entry opens the colour dialog (closed here as soon as it shows).
+        Dim opened As Integer = 0
+        Dim closer As New Timer With {.Interval = 300}
+        AddHandler closer.Tick, Sub()
+                                    For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).ToList()
+                                        opened += 1
+                                        f.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        For Each key As String In New String() {"id_ToolsTextColor", "id_ToolsHighlightColor", "id_ToolsPageColor"}
+            ClickMenu(frm, "id_Tools", key)
+        Next
+        closer.Stop()
+        b.ShowView(1)
+        Assert.Equal(3, opened)
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarBoxHidesAndShowsBothToolbars()
+        Dim frm = Main()
+        Dim b = Blocks()
+        b.ShowView(3)
+        Raise(b.mnuView_Toolbar, "OnClick")
+        Assert.False(frm.Controls("id_Standard").Visible Or frm.Controls("id_Formatting").Visible)
+        Assert.False(CType(frm.SSActiveToolBars1New.Tools("id_DisplayHideStandardToolbar"), StateButtonTool).Checked)
+        Raise(b.mnuView_Toolbar, "OnClick")
+        b.ShowView(1)
+        Assert.True(frm.Controls("id_Standard").Visible And frm.Controls("id_Formatting").Visible)
+        Assert.True(b.mnuView_Toolbar.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub Display_ALayoutEntryStaysTickedAndUnservedEntriesAreOffTheMenus()
+        Dim frm = Main()
+        Dim tools = frm.SSActiveToolBars1New.Tools
+        Blocks().ShowView(3)
+        ClickMenu(frm, "id_Display", "id_DisplayLayoutPage")
+        ClickMenu(frm, "id_Display", "id_DisplayLayoutPage")
+        Assert.True(CType(tools("id_DisplayLayoutPage"), StateButtonTool).Checked)
+        Assert.False(CType(tools("id_DisplayLayoutNormal"), StateButtonTool).Checked)
+        ClickMenu(frm, "id_Display", "id_DisplayLayoutNormal")
+        Blocks().ShowView(1)
+        Assert.True(CType(tools("id_DisplayLayoutNormal"), StateButtonTool).Checked)
+        Assert.Null(CType(Item(frm, "id_MenuBar", "id_Display"), ToolStripDropDownButton).DropDownItems("id_DisplayQuickView"))
+        Dim toolsMenu = CType(Item(frm, "id_MenuBar", "id_Tools"), ToolStripDropDownButton)
+        toolsMenu.ShowDropDown()
+        Assert.Null(toolsMenu.DropDownItems("id_keyotithesaurus"))
+        toolsMenu.HideDropDown()
+        Assert.True(tools.Exists("id_keyotithesaurus") And tools.Exists("id_DisplayQuickView"))
     End Sub
 
 End Class

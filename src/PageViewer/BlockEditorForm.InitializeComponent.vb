@@ -22,6 +22,8 @@ Partial Friend Class BlockEditorForm
         "B|ID_Save|Save", "B|ID_Print|Print Preview", "B|ID_PageSetup|Page Setup", "B|ID_ClearHeader|Clear Header", _
         "B|ID_Close|Close", "B|ID_Exit|Exit", "B|ID_Undo|Undo", "B|id_EditUndo|Undo", "B|ID_Cut|Cut", "B|ID_Copy|Copy", _
         "B|ID_Paste|Paste", "B|ID_Find|Find", "B|ID_Options|Options", "B|id_keyotithesaurus|Thesaurus", _
+        "B|id_EditSelectAll|Select All", "B|id_EditPasteText|Paste as Text", "B|id_DisplayRuler|Ruler", "B|id_DisplayStatusBar|Status Bar", _
+        "B|id_ToolsTextColor|Text Color...", "B|id_ToolsHighlightColor|Highlight Color...", "B|id_ToolsPageColor|Page Color...", _
         "C|ID_Zoom|Zoom", "C|id_DisplayZoom|Zoom", "C|ID_Font|Font", "C|ID_FontSize|Size", "B|ID_Size|Size", _
         "C|ID_Style|Style", "C|id_StyleTX|Style", "S|ID_Bold|Bold", "S|ID_Italic|Italic", "S|ID_Underline|Underline", _
         "P|ID_ColorText|Text Color", "P|ID_Color|Color", "S|ID_Left|Left", "S|ID_Center|Center", "S|ID_Right|Right", _
@@ -250,8 +252,10 @@ Partial Friend Class BlockEditorForm
         AddMenuTools("id_File", "id_FileNew", "id_FileOpen", "ID_Save", "id_FileSaveAs", "ID_Print", "ID_PageSetup", "ID_ClearHeader", "ID_Exit")
         AddMenuTools("id_Edit", "id_EditUndo", "ID_Cut", "ID_Copy", "ID_Paste", "ID_Find")
         AddMenuTools("id_Display", "id_DisplayHideStandardToolbar", "id_DisplayHideFormattingToolbar", "id_DisplayHidePowerPanel", _
-                     "id_DisplayManuscript", "id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint", "id_DisplayOutlineMode", "id_DisplayQuickView")
-        AddMenuTools("id_Tools", "ID_Options", "id_OptionsAutoSize", "id_keyotithesaurus")
+                     "id_DisplayManuscript", "id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint", "id_DisplayOutlineMode", _
+                     "id_DisplayRuler", "id_DisplayStatusBar")
+        AddMenuTools("id_Tools", "ID_Options", "id_OptionsAutoSize", "id_ToolsTextColor", "id_ToolsHighlightColor", "id_ToolsPageColor")
+        AddMenuTools("id_Edit", "id_EditPasteText", "id_EditSelectAll")
         Dim menuBar As UltraToolbar = SSActiveToolBars1New.Toolbars.AddToolbar("id_MenuBar")
         menuBar.Text = "Menu"
         menuBar.DockedRow = 1
@@ -267,6 +271,11 @@ Partial Friend Class BlockEditorForm
         CType(SSActiveToolBars1New.Tools("id_DisplayHideStandardToolbar"), StateButtonTool).Checked = True
         CType(SSActiveToolBars1New.Tools("id_DisplayHideFormattingToolbar"), StateButtonTool).Checked = True
         CType(SSActiveToolBars1New.Tools("id_DisplayLayoutNormal"), StateButtonTool).Checked = True
+        ' The three layout buttons are one option set: a click leaves the checked one checked.
+        SSActiveToolBars1New.OptionSets.Add(False, "Layout")
+        For Each key As String In New String() {"id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint"}
+            CType(SSActiveToolBars1New.Tools(key), StateButtonTool).OptionSetKey = "Layout"
+        Next
         Dim zoom As ComboBoxTool = SSActiveToolBars1New.Tools("ID_Zoom")
         For Each preset As Object In AppSettings.ZoomPresets
             zoom.ValueList.ValueListItems.Add(CStr(preset * 100) & "%", CStr(preset * 100) & "%")

@@ -150,11 +150,12 @@ Partial Friend Class BlockEditorForm
     End Sub
 
     ''' <summary>
-    ''' The blocks window just activated becomes ParentForm, the window the commands act on.
+    ''' The blocks window just activated becomes ParentForm, the window the commands act on; the
+    ''' tools follow its view.
     ''' </summary>
     Private Sub BlockEditorForm_MdiChildActivate(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.MdiChildActivate
         fontMonitoring()
-        If ParentForm IsNot Nothing Then CType(SSActiveToolBars1New.Tools("id_DisplayManuscript"), StateButtonTool).Checked = (ParentForm.ModeBOS = 3)
+        If ParentForm IsNot Nothing Then ParentForm.MenuVisibility()
     End Sub
 
     ''' <summary>
@@ -177,6 +178,29 @@ Partial Friend Class BlockEditorForm
     End Sub
 
     ''' <summary>
+    ''' True while one of the power panel's fields has the focus (the panel takes the typed keys).
+    ''' </summary>
+    Private Function PanelHasFocus() As Boolean
+        Return AppContext.MainFormAccessor.PowerPanelForm().Visible AndAlso AppContext.MainFormAccessor.PowerPanelForm().ContainsFocus
+    End Function
+
+    ''' <summary>
+    ''' Sends an edit message (WM_CUT, WM_COPY, WM_PASTE) to the focused field: the power panel's
+    ''' while it has the focus, else the focused block field in the blocks view. False in views 2
+    ''' and 3, whose text the document commands edit.
+    ''' </summary>
+    Private Function SendEditMessage(ByVal message As Integer) As Boolean
+        If PanelHasFocus() Then
+            AppContext.MainFormAccessor.PowerPanelForm().SendMessageToActiveControl(message)
+        ElseIf ParentForm.ModeBOS = 1 Then
+            Win32.NativeMethods.SendMessageLong(MyActiveControl.Handle.ToInt32(), message, 0, 0)
+        Else
+            Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Hands each toolbar tool's key on to the code that serves it.
     ''' </summary>
     Private Sub OnToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs) Handles SSActiveToolBars1New.ToolClick
@@ -190,19 +214,30 @@ Partial Friend Class BlockEditorForm
                 AppContext.MainFormAccessor.PowerPanelForm().ToggleBoldFont()
             Case "ID_LEFT"
                 CurrentAlignment = HorizontalAlignment.Left
-                ApplyBlockFormatting()
+                If PanelHasFocus() Then AppContext.MainFormAccessor.PowerPanelForm().ApplyAlignment() Else ApplyBlockFormatting()
             Case "ID_CENTER"
                 CurrentAlignment = HorizontalAlignment.Center
-                ApplyBlockFormatting()
+                If PanelHasFocus() Then AppContext.MainFormAccessor.PowerPanelForm().ApplyAlignment() Else ApplyBlockFormatting()
             Case "ID_RIGHT"
                 CurrentAlignment = HorizontalAlignment.Right
-                ApplyBlockFormatting()
+                If PanelHasFocus() Then AppContext.MainFormAccessor.PowerPanelForm().ApplyAlignment() Else ApplyBlockFormatting()
             Case "ID_CUT"
-                WriterBlocks.DocumentCommands.CutSelection()
+                If Not SendEditMessage(App.Interop.GdiNative.WM_CUT) Then WriterBlocks.DocumentCommands.CutSelection()
             Case "ID_COPY"
-                WriterBlocks.DocumentCommands.CopySelection()
+                If Not SendEditMessage(App.Interop.GdiNative.WM_COPY) Then WriterBlocks.DocumentCommands.CopySelection()
             Case "ID_PASTE"
-                WriterBlocks.DocumentCommands.PasteSelection()
+                If Not SendEditMessage(App.Interop.GdiNative.WM_PASTE) Then WriterBlocks.DocumentCommands.PasteSelection()
+            Case "ID_EDITUNDO"
+                Dim undo = AppContext.MainFormAccessor.GetBlocksForm().UndoList
+                If undo.Count > 0 Then
+                    undo.Last().Item1.Font = undo.Last().Item2
+                    If undo.Last().Item3 IsNot Nothing Then CType(undo.Last().Item1, RichTextBox).Rtf = undo.Last().Item3
+                    undo.RemoveAt(undo.Count - 1)
+                End If
+            Case "ID_EDITSELECTALL"
+                WriterBlocks.DocumentCommands.ResetSelectionPointer()
+            Case "ID_EDITPASTETEXT"
+                WriterBlocks.DocumentCommands.PasteClipboardText()
             Case "ID_SAVE"
                 WriterBlocks.DocumentCommands.SaveDocument()
             Case "ID_FILENEW"
@@ -241,6 +276,18 @@ Partial Friend Class BlockEditorForm
                 UpdateViewModeButtons(ByteValueRange)
             Case "ID_DISPLAYLAYOUTPRINT"
                 UpdateViewModeButtons(0)
+            Case "ID_DISPLAYOUTLINEMODE"
+                AppContext.MainFormAccessor.GetBlocksForm().ShowView(If(AppContext.MainFormAccessor.GetBlocksForm().ModeBOS = 2, 1, 2))
+            Case "ID_DISPLAYRULER"
+                WriterBlocks.DocumentCommands.ToggleRuler(AppContext.MainFormAccessor.GetBlocksForm())
+            Case "ID_DISPLAYSTATUSBAR"
+                WriterBlocks.DocumentCommands.ToggleStatusBar(AppContext.MainFormAccessor.GetBlocksForm())
+            Case "ID_TOOLSTEXTCOLOR"
+                WriterBlocks.DocumentCommands.ChooseColor(1)
+            Case "ID_TOOLSHIGHLIGHTCOLOR"
+                WriterBlocks.DocumentCommands.ChooseColor(2)
+            Case "ID_TOOLSPAGECOLOR"
+                WriterBlocks.DocumentCommands.ChooseColor(3)
         End Select
     End Sub
 

@@ -86,15 +86,19 @@ Partial Public Class frmBlocksNew
 
     ''' <summary>
     ''' Shows the main window's tools that fit this window's view: the block style list in view 1,
-    ''' the script style list and the layout tools in the manuscript views.
+    ''' the script style list and the layout and document text tools in the manuscript views; the
+    ''' Manuscript button is checked in view 3, and the Outline Mode tool leads back from view 2.
     ''' </summary>
     Public Overrides Sub MenuVisibility()
         Dim tools = AppContext.MainFormAccessor.GetMdiForm().SSActiveToolBars1New.Tools
         tools("ID_Style").SharedProps.Visible = (ModeBOS = 1)
         tools("id_StyleTX").SharedProps.Visible = (ModeBOS <> 1)
-        For Each key As String In New String() {"id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint"}
+        For Each key As String In New String() {"id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint", "id_EditSelectAll", "id_EditPasteText", _
+                                                "id_DisplayRuler", "id_DisplayStatusBar", "id_ToolsTextColor", "id_ToolsHighlightColor", "id_ToolsPageColor"}
             tools(key).SharedProps.Enabled = (ModeBOS <> 1)
         Next
+        CType(tools("id_DisplayManuscript"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = (ModeBOS = 3)
+        tools("id_DisplayOutlineMode").SharedProps.Caption = If(ModeBOS = 2, "&Blocks View", "&Outline Mode")
     End Sub
 
     ''' <summary>

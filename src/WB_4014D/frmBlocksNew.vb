@@ -132,7 +132,7 @@ Partial Public Class frmBlocksNew
 
     ''' <summary>
     ''' Shows view mode: 1 the blocks, 2 the outline text (TXText2), 3 the manuscript text (TXText1)
-    ''' with its ruler and status bar.
+    ''' with its ruler and status bar; the main window's tools follow the view.
     ''' </summary>
     Public Sub ShowView(ByVal mode As Integer)
         ModeBOS = mode
@@ -146,6 +146,7 @@ Partial Public Class frmBlocksNew
         frmBlocksNew_Resize(Me, EventArgs.Empty)
         If mode = 3 Then MyActiveControl = TXText1
         If mode = 2 Then MyActiveControl = TXText2
+        MenuVisibility()
     End Sub
 
     ''' <summary>
@@ -195,10 +196,16 @@ Partial Public Class frmBlocksNew
     End Sub
 
     ''' <summary>
-    ''' The View menu's Toolbar item shows or hides the main window's toolbar.
+    ''' The View menu's Toolbar item shows or hides the main window's toolbar: the Standard and
+    ''' Formatting toolbars, with their Display menu buttons, follow its tick.
     ''' </summary>
     Private Sub mnuView_Toolbar_Click(sender As Object, e As EventArgs) Handles mnuView_Toolbar.Click
         WriterBlocks.DocumentCommands.ToggleToolbar(Me)
+        Dim manager = AppContext.MainFormAccessor.GetMdiForm().SSActiveToolBars1New
+        CType(manager.Tools("id_DisplayHideStandardToolbar"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = mnuView_Toolbar.Checked
+        CType(manager.Tools("id_DisplayHideFormattingToolbar"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = mnuView_Toolbar.Checked
+        manager.Toolbars("id_Standard").Visible = mnuView_Toolbar.Checked
+        manager.Toolbars("id_Formatting").Visible = mnuView_Toolbar.Checked
     End Sub
 
 End Class
