@@ -224,4 +224,53 @@ Public Class OptionsTests
         Assert.Equal("10", ConfigState.BlockTitles(11, idx))
         Assert.False(prefs.Visible)
     End Sub
+
+    <Fact>
+    Public Sub OkShowsTheSettingsInTheActiveAndANewBlocksWindow()
+        Dim main = AppContext.MainFormAccessor.MainForm()
+        If Not main.Visible Then main.Show()
+        AppSettings.mdiChildBlocks(idx).Activate()
+        Application.DoEvents()
+        Try
+            prefs.ShowPage(2)
+            AnswerNextDialog(Sub(dlg) AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = Color.Blue)
+            prefs.CmdColorBlocks.PerformClick()
+            AnswerNextDialog(Sub(dlg) AppContext.MainFormAccessor.DialogHost().FontPicker.Font = New Font(FontFamily.GenericSansSerif, 12, FontStyle.Bold))
+            prefs.CmdFontText.PerformClick()
+            prefs.TextBlocksPerColumn.Text = "3"
+            prefs.CmdOK.PerformClick()
+            WriterBlocks.DocumentCommands.OpenNewDocumentWindow()
+            For Each w As frmBlocksNew In {AppSettings.mdiChildBlocks(idx), AppContext.MainFormAccessor.GetBlocksForm()}
+                Assert.Equal(Color.Blue.ToArgb(), w.Text3(1).BackColor.ToArgb())
+                Assert.Equal(New Object() {12.0F, True}, New Object() {w.Text3(1).Font.Size, w.Text3(1).Font.Bold})
+                ' Blocks 1-3 fill the first column; block 4 heads the second.
+                Assert.Equal(w.Task(1).Left, w.Task(3).Left)
+                Assert.Equal(New Point(w.Task(1).Left + 190, w.Task(1).Top), w.Task(4).Location)
+            Next
+            AppContext.MainFormAccessor.GetBlocksForm().Close()
+        Finally
+            ConfigState.SizeSettingsTables()
+            AppSettings.mdiChildBlocks(idx).ApplyOptions()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EveryShownSettingIsKeptAndShownOnReopening()
+        prefs.ChkAutoSave.Checked = True
+        prefs.cmbAppStyleTheme.SelectedIndex = 2
+        prefs.ChkStandardTool.Checked = True
+        prefs.ChkFormatTool.Checked = True
+        prefs.chkShowFootnotes.Checked = True
+        prefs.TextFoot2.Text = "b"
+        prefs.chkEnlargeOnly.Checked = True
+        prefs.cmbAspectRatio.SelectedIndex = 1
+        prefs.CmdOK.PerformClick()
+        Dim seen As New List(Of Object)
+        AnswerNextDialog(Sub(dlg)
+                             Dim f As frmPrefsNew = dlg
+                             seen.AddRange({f.ChkAutoSave.Checked, f.cmbAppStyleTheme.Text, f.ChkStandardTool.Checked, f.ChkFormatTool.Checked, f.chkShowFootnotes.Checked, f.TextFoot2.Text, f.chkEnlargeOnly.Checked, f.cmbAspectRatio.Text})
+                         End Sub)
+        AppContext.MainFormAccessor.MainForm().OnSettingsClick(Nothing, EventArgs.Empty)
+        Assert.Equal(New Object() {True, "Dark", True, True, True, "b", True, "16:9"}, seen.ToArray())
+    End Sub
 End Class

@@ -124,10 +124,18 @@ Partial Public Class frmBlocksNew
     End Sub
 
     ''' <summary>
-    ''' A shown window opens in its view.
+    ''' A shown window opens in its view, with its blocks' shadows.
     ''' </summary>
     Private Sub frmBlocksNew_Load(sender As Object, e As EventArgs) Handles Me.Load
+        AddHandler Splitter.Panel1.Paint, AddressOf DrawBlockShadows
         ShowView(ModeBOS)
+    End Sub
+
+    ''' <summary>
+    ''' Each time the window is shown (LoadMe, File > New) it shows its column's stored settings.
+    ''' </summary>
+    Private Sub frmBlocksNew_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then ApplyOptions()
     End Sub
 
     ''' <summary>

@@ -6,11 +6,15 @@ Partial Public Class frmPrefsNew
     Inherits WB_4014D.frmBase
 
     ''' <summary>
-    ''' The entry fields and lists the dialog keeps in ConfigState.BlockTitles, each with its row
-    ''' (the rows the checkboxes, shadow and background colours use are left out).
+    ''' The entry fields, lists and checkboxes the dialog keeps in ConfigState.BlockTitles, each
+    ''' with its row (the rows of the checkboxes SaveCheckboxStates writes, and of the shadow and
+    ''' background colours, are left out). A checkbox is kept as "1" when ticked, else "0".
     ''' </summary>
     Private Function StoredEntries() As Object(,)
-        Return New Object(,) {{AutoSaveText, 3}, {TextBlocksPerColumn, 6}, {TextColumn, 7}, {TextFirstBlock, 8}, {TextFirstColumn, 9}, {TextIncrement, 10}, {TextLastColumn, 11}, {TextPrefix, 12}, {TextSuffix, 13}, {cmbZoomPref, 14}, {cmbScrollSpeed, 15}, {cmbBlockWeight, 18}, {cmbColWeight, 19}, {cmbLinkStyle, 20}, {cmbLinkWeight, 21}, {cmbLinkArrow, 23}, {cboMaxBlockSize, 24}, {cboAutoMaxSize, 0}}
+        Return New Object(,) {{AutoSaveText, 3}, {TextBlocksPerColumn, 6}, {TextColumn, 7}, {TextFirstBlock, 8}, {TextFirstColumn, 9}, {TextIncrement, 10}, {TextLastColumn, 11}, {TextPrefix, 12}, {TextSuffix, 13}, {cmbZoomPref, 14}, {cmbScrollSpeed, 15}, {cmbBlockWeight, 18}, {cmbColWeight, 19}, {cmbLinkStyle, 20}, {cmbLinkWeight, 21}, {cmbLinkArrow, 23}, {cboMaxBlockSize, 24}, {cboAutoMaxSize, 0},
+            {cmbAppStyleTheme, 27}, {TextFoot1, 28}, {TextFoot2, 29}, {TextFoot3, 30}, {TextFoot4, 31}, {cmbAspectRatio, 32}, {cmbFootNoteType, 33}, {cmbBlockSizeMinimum, 34}, {cmbBlockSizeMaximum, 35},
+            {ChkAutoSave, 36}, {ChkStandardTool, 37}, {ChkFormatTool, 38}, {chkShowFootnotes, 39}, {chkEnlargeOnly, 40}, {chkAlwaysLastOpenDocument, 41}, {ChkSaveDefaults, 42}, {chkEnableTouch, 43}, {ChkToolbox, 44},
+            {ChkGuides, 45}, {chkGridShow, 46}, {chkGridSnap, 47}, {chkColumnBreak, 48}, {chkArrange_in_columns, 49}, {chkArrange_in_rows, 50}, {chkLeveling, 51}, {chkAutoMaxSize, 52}}
     End Function
 
     ''' <summary>
@@ -36,7 +40,11 @@ Partial Public Class frmPrefsNew
         Dim entries As Object(,) = StoredEntries()
         For i = 0 To entries.GetUpperBound(0)
             ' An empty cell keeps the field's own default.
-            If VB.Len(ApiState.ConfigState.BlockTitles(entries(i, 1), idx)) > 0 Then entries(i, 0).Text = ApiState.ConfigState.BlockTitles(entries(i, 1), idx)
+            If TypeOf entries(i, 0) Is CheckBox Then
+                entries(i, 0).Checked = (ApiState.ConfigState.BlockTitles(entries(i, 1), idx) = "1")
+            ElseIf VB.Len(ApiState.ConfigState.BlockTitles(entries(i, 1), idx)) > 0 Then
+                entries(i, 0).Text = ApiState.ConfigState.BlockTitles(entries(i, 1), idx)
+            End If
         Next
         shpBackgroundColor.BackColor = ColorTranslator.FromOle(CInt(Val(_backColorValue)))
         shpColorShadow.BackColor = ColorTranslator.FromOle(CInt(Val(_savedStringA)))
@@ -90,7 +98,8 @@ Partial Public Class frmPrefsNew
     Private Sub StoreOptions(sender As Object, e As EventArgs) Handles CmdOK.Click
         '
         'The staged colours and fonts, the entry fields and the checkboxes are written into the
-        'current window's column of the settings tables; then the dialog closes.
+        'current window's column of the settings tables, which the active blocks window then
+        'shows; then the dialog closes.
         '
         Dim i As Integer
         Dim idx As Short = WritersBlocks.State.AppSettings.FontSizeIndex
@@ -101,10 +110,12 @@ Partial Public Class frmPrefsNew
         ApiState.ConfigState.BlockTitles(25, idx) = _backColorValue
         Dim entries As Object(,) = StoredEntries()
         For i = 0 To entries.GetUpperBound(0)
-            ApiState.ConfigState.BlockTitles(entries(i, 1), idx) = entries(i, 0).Text
+            ApiState.ConfigState.BlockTitles(entries(i, 1), idx) = If(TypeOf entries(i, 0) Is CheckBox, IIf(entries(i, 0).Checked, "1", "0"), entries(i, 0).Text)
         Next
         SaveCheckboxStates()
         UpdatePPStats()
+        ' The active blocks window shows the settings just kept.
+        If AppContext.MainFormAccessor.GetBlocksForm() IsNot Nothing Then AppContext.MainFormAccessor.GetBlocksForm().ApplyOptions()
         _preferenceState = 0
         Me.Close()
     End Sub

@@ -269,7 +269,7 @@ Partial Public Class frmPrefsNew
         CmdRestore = Place(Of Button)(fp, 440, 420, 75, "Restore", 25)
         cmdHelp = Place(Of Button)(fp, 520, 420, 75, "Help", 25)
         Me.CancelButton = CmdCancel
-        ' Lists whose choice is not stored start on their first item.
+        ' These lists start on their first item; LoadOptions then shows a stored choice.
         For Each list As ComboBox In New ComboBox() {cmbAppStyleTheme, cmbFootNoteType, cmbBlockSizeMinimum, cmbBlockSizeMaximum, cmbAspectRatio}
             list.SelectedIndex = 0
         Next
