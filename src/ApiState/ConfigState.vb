@@ -235,17 +235,17 @@ Module ConfigState
 	''' </summary>
 	Public Sub SizeSettingsTables()
 		Dim n, i As Integer
-		ReDim BlockTitles(52, MaxBlockWindows)
+		ReDim BlockTitles(37, MaxBlockWindows)
 		ReDim PageNotes(37, MaxBlockWindows)
 		ReDim BlockMetadata(12, MaxBlockWindows)
 		For n = 0 To MaxBlockWindows
-			For i = 0 To 52 : BlockTitles(i, n) = "0" : Next
+			For i = 0 To 37 : BlockTitles(i, n) = "0" : Next
 			BlockTitles(2, n) = "1"
 			BlockTitles(22, n) = CStr(&H808080)
 			BlockTitles(25, n) = CStr(&HFFFFFF)
-			' Options dialog rows 27-35: its other lists and the footnote marks, empty so that each
-			' shows its own default; rows 36-52: its other checkboxes.
-			For i = 27 To 35
+			' Options dialog rows 27-32: its other lists and the footnote marks, empty so that each
+			' shows its own default; rows 33-37: its other checkboxes.
+			For i = 27 To 32
 				BlockTitles(i, n) = ""
 			Next
 			For i = 0 To 37 : PageNotes(i, n) = "False" : Next

@@ -12,9 +12,7 @@ Partial Public Class frmPrefsNew
     ''' </summary>
     Private Function StoredEntries() As Object(,)
         Return New Object(,) {{AutoSaveText, 3}, {TextBlocksPerColumn, 6}, {TextColumn, 7}, {TextFirstBlock, 8}, {TextFirstColumn, 9}, {TextIncrement, 10}, {TextLastColumn, 11}, {TextPrefix, 12}, {TextSuffix, 13}, {cmbZoomPref, 14}, {cmbScrollSpeed, 15}, {cmbBlockWeight, 18}, {cmbColWeight, 19}, {cmbLinkStyle, 20}, {cmbLinkWeight, 21}, {cmbLinkArrow, 23}, {cboMaxBlockSize, 24}, {cboAutoMaxSize, 0},
-            {cmbAppStyleTheme, 27}, {TextFoot1, 28}, {TextFoot2, 29}, {TextFoot3, 30}, {TextFoot4, 31}, {cmbAspectRatio, 32}, {cmbFootNoteType, 33}, {cmbBlockSizeMinimum, 34}, {cmbBlockSizeMaximum, 35},
-            {ChkAutoSave, 36}, {ChkStandardTool, 37}, {ChkFormatTool, 38}, {chkShowFootnotes, 39}, {chkEnlargeOnly, 40}, {chkAlwaysLastOpenDocument, 41}, {ChkSaveDefaults, 42}, {chkEnableTouch, 43}, {ChkToolbox, 44},
-            {ChkGuides, 45}, {chkGridShow, 46}, {chkGridSnap, 47}, {chkColumnBreak, 48}, {chkArrange_in_columns, 49}, {chkArrange_in_rows, 50}, {chkLeveling, 51}, {chkAutoMaxSize, 52}}
+            {cmbAppStyleTheme, 27}, {TextFoot1, 28}, {TextFoot2, 29}, {TextFoot3, 30}, {TextFoot4, 31}, {cmbAspectRatio, 32}, {ChkAutoSave, 33}, {ChkStandardTool, 34}, {ChkFormatTool, 35}, {chkShowFootnotes, 36}, {chkEnlargeOnly, 37}}
     End Function
 
     ''' <summary>

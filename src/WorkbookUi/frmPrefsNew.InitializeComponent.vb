@@ -104,8 +104,6 @@ Partial Public Class frmPrefsNew
         ChkAutoSave = Place(Of CheckBox)(p, 10, 10, 150, "Auto save every")
         AutoSaveText = Place(Of TextBox)(p, 170, 10, 50, "10")
         _Text1_4 = Place(Of Label)(p, 230, 13, 80, "minutes")
-        chkAlwaysLastOpenDocument = Place(Of CheckBox)(p, 10, 38, 300, "Open the last document at start")
-        ChkSaveDefaults = Place(Of CheckBox)(p, 10, 66, 300, "Save settings as defaults")
         _Text1_13 = Place(Of Label)(p, 10, 97, 150, "Zoom (%):")
         cmbZoomPref = Place(Of ComboBox)(p, 170, 94, 80)
         FillList(cmbZoomPref, "50|75|100|125|150|200", True)
@@ -123,10 +121,8 @@ Partial Public Class frmPrefsNew
         ImageMedium.BackColor = Color.Silver
         ImageDark = Place(Of PictureBox)(p, 300, 150, 60, , 40)
         ImageDark.BackColor = Color.DimGray
-        chkEnableTouch = Place(Of CheckBox)(p, 10, 200, 300, "Enable touch")
         ChkStandardTool = Place(Of CheckBox)(p, 10, 228, 150, "Standard toolbar")
         ChkFormatTool = Place(Of CheckBox)(p, 170, 228, 150, "Format toolbar")
-        ChkToolbox = Place(Of CheckBox)(p, 330, 228, 140, "Toolbox")
 
         ' Page 2: Blocks.
         p = picPanel2
@@ -148,9 +144,6 @@ Partial Public Class frmPrefsNew
         Label6 = Place(Of Label)(p, 10, 221, 150, "Block border:")
         cmbBlockWeight = Place(Of ComboBox)(p, 170, 218, 120)
         FillList(cmbBlockWeight, "Thin|Medium|Thick")
-        ChkGuides = Place(Of CheckBox)(p, 10, 250, 150, "Show guides")
-        chkGridShow = Place(Of CheckBox)(p, 170, 250, 150, "Show grid")
-        chkGridSnap = Place(Of CheckBox)(p, 330, 250, 140, "Snap to grid")
 
         ' Page 3: Columns.
         p = picPanel3
@@ -171,9 +164,6 @@ Partial Public Class frmPrefsNew
         _Label4_2 = Place(Of Label)(p, 10, 188, 150, "Column line:")
         cmbColWeight = Place(Of ComboBox)(p, 170, 185, 120)
         FillList(cmbColWeight, "Thin|Medium|Thick")
-        chkColumnBreak = Place(Of CheckBox)(p, 10, 215, 150, "Column break")
-        chkArrange_in_columns = Place(Of CheckBox)(p, 170, 215, 150, "Arrange in columns")
-        chkArrange_in_rows = Place(Of CheckBox)(p, 330, 215, 140, "Arrange in rows")
         ChkAutoArrange = Place(Of CheckBox)(p, 10, 243, 150, "Auto arrange")
         ChkAutoCen = Place(Of CheckBox)(p, 170, 243, 150, "Auto centre")
 
@@ -188,15 +178,11 @@ Partial Public Class frmPrefsNew
         TextIncrement = Place(Of TextBox)(p, 170, 94, 50, "1")
         _Text1_10 = Place(Of Label)(p, 10, 125, 150, "Suffix:")
         TextSuffix = Place(Of TextBox)(p, 170, 122, 100, ".")
-        chkLeveling = Place(Of CheckBox)(p, 10, 150, 300, "Level numbering")
 
         ' Page 5: Footnotes and links, with the link preview.
         p = picPanel5
         chkShowFootnotes = Place(Of CheckBox)(p, 10, 10, 150, "Show footnotes")
         CmdFoot2 = Place(Of Button)(p, 330, 8, 90, "Title Font...", 25)
-        Label25 = Place(Of Label)(p, 10, 41, 150, "Footnote type:")
-        cmbFootNoteType = Place(Of ComboBox)(p, 170, 38, 120)
-        FillList(cmbFootNoteType, "Numbers|Letters|Symbols")
         lblFootnoteFont = Place(Of Label)(p, 10, 71, 310, "Footnote Font:")
         CmdFontFootnote = Place(Of Button)(p, 330, 68, 90, "Font...", 25)
         _Text1_18 = Place(Of Label)(p, 10, 101, 150, "Footnote colour:")
@@ -245,18 +231,11 @@ Partial Public Class frmPrefsNew
         p = picPanel6
         chkAutoSize = Place(Of CheckBox)(p, 10, 10, 300, "Size blocks to their text")
         chkEnlargeOnly = Place(Of CheckBox)(p, 330, 10, 140, "Enlarge only")
-        chkAutoMaxSize = Place(Of CheckBox)(p, 10, 38, 150, "Limit auto size to")
         cboAutoMaxSize = Place(Of ComboBox)(p, 170, 38, 120)
         FillList(cboAutoMaxSize, "")
         lblMaxBlockSize = Place(Of Label)(p, 10, 69, 150, "Maximum block size:")
         cboMaxBlockSize = Place(Of ComboBox)(p, 170, 66, 120)
         FillList(cboMaxBlockSize, "")
-        Label42 = Place(Of Label)(p, 10, 97, 150, "Smallest block:")
-        cmbBlockSizeMinimum = Place(Of ComboBox)(p, 170, 94, 120)
-        FillList(cmbBlockSizeMinimum, "Small|Medium|Large")
-        Label43 = Place(Of Label)(p, 10, 125, 150, "Largest block:")
-        cmbBlockSizeMaximum = Place(Of ComboBox)(p, 170, 122, 120)
-        FillList(cmbBlockSizeMaximum, "Small|Medium|Large")
         Label19 = Place(Of Label)(p, 10, 153, 150, "Aspect ratio:")
         cmbAspectRatio = Place(Of ComboBox)(p, 170, 150, 120)
         FillList(cmbAspectRatio, "4:3|16:9|1:1")
@@ -270,7 +249,7 @@ Partial Public Class frmPrefsNew
         cmdHelp = Place(Of Button)(fp, 520, 420, 75, "Help", 25)
         Me.CancelButton = CmdCancel
         ' These lists start on their first item; LoadOptions then shows a stored choice.
-        For Each list As ComboBox In New ComboBox() {cmbAppStyleTheme, cmbFootNoteType, cmbBlockSizeMinimum, cmbBlockSizeMaximum, cmbAspectRatio}
+        For Each list As ComboBox In New ComboBox() {cmbAppStyleTheme, cmbAspectRatio}
             list.SelectedIndex = 0
         Next
 
