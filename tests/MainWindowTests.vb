@@ -99,10 +99,8 @@ Public Class MainWindowTests
             b.Text3(n).SelectionAlignment = HorizontalAlignment.Center
             ConfigState.CellValues(2, n) = "off"
         Next
-        ConfigState.CellValues(2, 2) = "ON"
-        b.MyActiveControl = b.Text3(1)
+        b.MyActiveControl = b.Text3(2)
         frm.ApplyBlockFormatting()
-        ConfigState.CellValues(2, 2) = "off"
         b.Text3(2).SelectionStart = 0
         b.Text3(3).SelectionStart = 0
         Assert.Equal(HorizontalAlignment.Left, b.Text3(2).SelectionAlignment)

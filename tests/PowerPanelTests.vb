@@ -41,6 +41,13 @@ Public Class PowerPanelTests
         Return main.SSActiveToolBars1New.Tools(key)
     End Function
 
+    ''' <summary>
+    ''' Clicks a tool of the main window's formatting toolbar.
+    ''' </summary>
+    Private Sub Press(ByVal key As String)
+        CType(main.Controls("id_Formatting"), ToolStrip).Items(key).PerformClick()
+    End Sub
+
     Private Sub PanelField(ByVal box As Control, ByVal text As String)
         box.Text = text
         panel.MyActiveControl = box
@@ -78,20 +85,22 @@ Public Class PowerPanelTests
     End Sub
 
     <Fact>
-    Public Sub P1_ToggleBoldFont_MultiBlockOnRows()
+    Public Sub P1_BoldInBlocksView_OnlyTheClickedBlock_TitleBoxKeepsItsText()
         For n As Integer = 1 To win.T
+            win.Text3(n).Font = New Font(win.Text3(n).Font, FontStyle.Regular)
             win.Task(n).Font = New Font(win.Task(n).Font, FontStyle.Regular)
-            ApiState.ConfigState.CellValues(2, n) = "off"
         Next
-        ApiState.ConfigState.CellValues(2, 3) = "on"
-        win.ZClicked = 1
-        win.Text5.Text = "title"
-        win.MyActiveControl = win.Text5
-        panel.ToggleBoldFont()
-        Assert.True(win.Task(1).Font.Bold)
-        Assert.False(win.Task(2).Font.Bold)
-        Assert.True(win.Task(3).Font.Bold)
-        Assert.Equal(win.Task(1).Text, win.Text5.Text)
+        Raise(win.Text3(1), "OnEnter", EventArgs.Empty)
+        Raise(win.Text3(2), "OnEnter", EventArgs.Empty)
+        Press("ID_Bold")
+        Assert.False(win.Text3(1).Font.Bold)
+        Assert.True(win.Text3(2).Font.Bold)
+        win.Text5.Text = "typed title"
+        Raise(win.Text5, "OnEnter", EventArgs.Empty)
+        Press("ID_Bold")
+        Assert.Equal("typed title", win.Text5.Text)
+        Assert.True(win.Task(2).Font.Bold)
+        Assert.False(win.Task(1).Font.Bold)
         Assert.Equal(1, AppContext.MainFormAccessor.ExecuteRecord_SelectBlock().iFirstRecord)
     End Sub
 
@@ -260,6 +269,84 @@ Public Class PowerPanelTests
         panel.Refresh()
         Application.DoEvents()
         Assert.Equal(panel.ClientSize.Width - 118, panel.ppSplitter.Width)
+    End Sub
+
+    <Fact>
+    Public Sub P1_BoldInAClickedColumnLabel()
+        win.ModeBOS = 2
+        win.UserLabel(3).Font = New Font(win.UserLabel(3).Font, FontStyle.Regular)
+        Raise(win.UserLabel(3), "OnClick", EventArgs.Empty)
+        Dim undo As Integer = win.UndoList.Count
+        Press("ID_Bold")
+        win.ModeBOS = 1
+        Assert.True(win.UserLabel(3).Font.Bold)
+        Assert.Same(win.UserLabel(3), win.UndoList(undo).Item1)
+    End Sub
+
+    <Fact>
+    Public Sub P4_FontAndSizeToolsActOnTheUsersSelection()
+        PanelField(panel.Text1, "alpha beta")
+        panel.Text1.SelectAll()
+        panel.Text1.SelectionFont = New Font("DejaVu Sans", 8)
+        panel.Text1.Select(0, 5)
+        CType(Tool("ID_Font"), ComboBoxTool).Text = "DejaVu Serif"
+        panel.HandleToolClick(main, New ToolClickEventArgs(Tool("ID_Font")))
+        Assert.Equal(5, panel.Text1.SelectionLength)
+        panel.Text1.Select(7, 1)
+        Assert.Equal("DejaVu Sans", panel.Text1.SelectionFont.Name)
+        panel.Text1.Select(1, 1)
+        Assert.Equal("DejaVu Serif", panel.Text1.SelectionFont.Name)
+        panel.Text1.Select(3, 0)
+        CType(Tool("ID_FontSize"), ComboBoxTool).Text = "12"
+        panel.HandleToolClick(main, New ToolClickEventArgs(Tool("ID_FontSize")))
+        Assert.Equal(3, panel.Text1.SelectionStart)
+        Assert.Equal(12.0F, panel.Text1.Font.Size)
+    End Sub
+
+    <Fact>
+    Public Sub P10_MenuAndCloseButtonsAtTheirSize_NoMenuItemForTheMenuItself()
+        Assert.Equal(New Size(18, 10), panel.cmdMenu.Size)
+        Assert.Equal(New Size(14, 14), panel.cmdClose.Size)
+        Raise(panel.cmdMenu, "OnClick", EventArgs.Empty)
+        Assert.True(panel.ContextMenu.Visible)
+        Assert.False(panel.ContextMenu.Items.ContainsKey("mnuShowMenu"))
+        panel.ContextMenu.Close()
+        Raise(panel.cmdClose, "OnClick", EventArgs.Empty)
+        Assert.False(panel.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub P10_CopyOfAnEmptyBlock_CutOfNothing_AndALinkLeaveTheProgramRunning()
+        win.Text3(3).Text = ""
+        Raise(win.Text3(3), "OnEnter", EventArgs.Empty)
+        panel.mnuCopyTo.PerformClick()
+        win.Text3(2).Text = "abc"
+        Raise(win.Text3(2), "OnEnter", EventArgs.Empty)
+        win.Text3(2).Select(1, 0)
+        panel.mnuCut.PerformClick()
+        Assert.Equal("abc", win.Text3(2).Text)
+        Dim seen As String = ""
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each f As WB_4014D.ShowMessage In Application.OpenForms.OfType(Of WB_4014D.ShowMessage).ToList()
+                                        seen &= f.lblMessage.Text
+                                        f.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        answer.Start()
+        GetType(RichTextBox).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(panel.Text1, New Object() {New LinkClickedEventArgs("http://example.invalid/")})
+        answer.Stop()
+        Assert.Equal("Can't open link: http://example.invalid/", seen)
+    End Sub
+
+    <Fact>
+    Public Sub P11_TextDraggedOverThePanelOrItsQuickViewIsTaken()
+        For Each target As Control In New Control() {panel, panel.Text1}
+            Dim drag As New DragEventArgs(New DataObject(DataFormats.Text, "dropped"), 0, 0, 0, DragDropEffects.Copy Or DragDropEffects.Move, DragDropEffects.None)
+            Assert.True(target.AllowDrop)
+            Raise(target, "OnDragEnter", drag)
+            Assert.Equal(DragDropEffects.Copy, drag.Effect)
+        Next
     End Sub
 
 End Class

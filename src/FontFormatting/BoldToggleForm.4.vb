@@ -37,6 +37,7 @@ Public Sub HandleToolClick(ByVal e As Object, ByVal k As Infragistics.Win.UltraW
     activeName = MyActiveControl.Name
 	
     SyncActiveForm()
+    PrepareFontChange()
 
 	Select Case toolKey
 		Case "ID_COLORTEXT"

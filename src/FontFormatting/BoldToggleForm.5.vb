@@ -30,11 +30,12 @@ Partial Friend Class BoldToggleForm
     ''' <summary>
     ''' The panel menu's commands (the ContextMenu's items).
     ''' </summary>
-    Friend mnuPopupFirst, mnuQuickLast, mnuQuickIfError, mnuSplitter, mnuCopyTo, mnuPasteReplace, mnuPasteAfter, mnuCut, mnuZoomIn, mnuZoomOut, mnuShowMenu, mnuCancel As System.Windows.Forms.ToolStripMenuItem
+    Friend mnuPopupFirst, mnuQuickLast, mnuQuickIfError, mnuSplitter, mnuCopyTo, mnuPasteReplace, mnuPasteAfter, mnuCut, mnuZoomIn, mnuZoomOut, mnuCancel As System.Windows.Forms.ToolStripMenuItem
 
     ''' <summary>
     ''' Builds the panel: its designed controls, the title/text/footnote boxes in the splitter's two
-    ''' halves, the panel menu, and the handlers of its controls; the zoom starts at the shared one.
+    ''' halves, the panel menu, and the handlers of its controls; the panel and its Quick View take
+    ''' dropped text; the zoom starts at the shared one.
     ''' </summary>
     Public Sub New()
         MyBase.New()
@@ -57,7 +58,6 @@ Partial Friend Class BoldToggleForm
         ContextMenu.Items.Add(New ToolStripSeparator)
         mnuZoomIn = MenuItem("mnuZoomIn", "Zoom &In", AddressOf mnuZoomIn_Click)
         mnuZoomOut = MenuItem("mnuZoomOut", "Zoom &Out", AddressOf mnuZoomOut_Click)
-        mnuShowMenu = MenuItem("mnuShowMenu", "Panel &Menu", AddressOf mnuShowMenu_Click)
         mnuCancel = MenuItem("mnuCancel", "&Close Panel", AddressOf mnuCancel_Click)
         AddHandler Text1.MouseDown, AddressOf Text1_MouseDown
         AddHandler Text1.DragDrop, AddressOf Text1_DragDrop
@@ -70,6 +70,10 @@ Partial Friend Class BoldToggleForm
         AddHandler Timer5.Tick, AddressOf Timer5_Tick
         AddHandler Command3D2.MouseLeave, AddressOf SetNextButtonImage
         AddHandler Me.DragDrop, AddressOf Form_DragDrop
+        AllowDrop = True
+        Text1.AllowDrop = True
+        AddHandler Me.DragEnter, AddressOf AcceptTextDrag
+        AddHandler Text1.DragEnter, AddressOf AcceptTextDrag
         AddHandler Me.VisibleChanged, AddressOf Form_VisibleChanged
         AddHandler Me.FormClosing, AddressOf ConfirmClose
         AddHandler Me.Paint, AddressOf PaintPage
@@ -94,6 +98,13 @@ Partial Friend Class BoldToggleForm
         MenuItem = New ToolStripMenuItem(caption, Nothing, onClick, name)
         ContextMenu.Items.Add(MenuItem)
     End Function
+
+    ''' <summary>
+    ''' Takes text dragged over the panel or its Quick View as a copy, so that its drop arrives.
+    ''' </summary>
+    Private Sub AcceptTextDrag(ByVal sender As Object, ByVal e As DragEventArgs)
+        If e.Data.GetDataPresent(DataFormats.Text) Then e.Effect = DragDropEffects.Copy
+    End Sub
 
     ''' <summary>
     ''' Takes the active blocks window as the one the panel works on; closing the panel then hides it
@@ -122,8 +133,8 @@ Partial Friend Class BoldToggleForm
     End Sub
 
     ''' <summary>
-    ''' Before a size change: keeps the selection of the panel's rich text in the shared selection
-    ''' values, which ApplyFontChange puts back afterwards.
+    ''' Before a font or size change (ApplyFontChange, the toolbar's font tools): keeps the selection
+    ''' of the panel's rich text in the shared selection values, which the change puts back afterwards.
     ''' </summary>
     Private Sub PrepareFontChange()
         If TypeOf MyActiveControl Is RichTextBox Then

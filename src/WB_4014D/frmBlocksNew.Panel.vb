@@ -109,21 +109,20 @@ Partial Public Class frmBlocksNew
 
     ''' <summary>
     ''' Copies the window's blocks into the shared CellValues table before a change to the selected
-    ''' blocks: row 1 each block's index, and the clicked block is among the selected ("on" in row 2).
+    ''' blocks: row 1 each block's index, row 2 "on" for the clicked block and "off" for the others.
     ''' </summary>
     Public Overrides Sub CopySelectDat()
         If UBound(ApiState.ConfigState.CellValues, 2) < T Then ReDim Preserve ApiState.ConfigState.CellValues(2, T)
         For n As Integer = 1 To T
             ApiState.ConfigState.CellValues(1, n) = n
+            ApiState.ConfigState.CellValues(2, n) = If(n = ZClicked, "on", "off")
         Next
-        If ZClicked > 0 Then ApiState.ConfigState.CellValues(2, ZClicked) = "on"
     End Sub
 
     ''' <summary>
-    ''' Brings the title box in step with the clicked block's title (text and font).
+    ''' Brings the title box's font in step with the clicked block's title; its text stays as typed.
     ''' </summary>
     Public Sub edTitle()
-        Text5.Text = Task(ZClicked).Text
         Text5.Font = Task(ZClicked).Font
     End Sub
 
@@ -150,7 +149,8 @@ Partial Public Class frmBlocksNew
     ''' Runs popup item Index: 0, 1, 2 and 4 switch their option; 5 copies the clicked block's
     ''' selected text (all of it when none is selected) to the clipboard; 6 replaces the block's
     ''' text with the clipboard's; 8 cuts the selected text to the clipboard; 10 adds the
-    ''' clipboard's text after the block's text.
+    ''' clipboard's text after the block's text. Copying an empty block, or cutting with nothing
+    ''' selected, does nothing.
     ''' </summary>
     Public Sub mPopUpClick(ByVal Index As Short)
         Dim box As RichTextBox = Text3(ZClicked)
@@ -158,10 +158,11 @@ Partial Public Class frmBlocksNew
             Case 0, 1, 2, 4
                 mPopup.Item(Index).Checked = Not mPopup.Item(Index).Checked
             Case 5
-                Clipboard.SetText(If(box.SelectionLength > 0, box.SelectedText, box.Text))
+                If box.Text <> "" Then Clipboard.SetText(If(box.SelectedText <> "", box.SelectedText, box.Text))
             Case 6
                 box.Text = Clipboard.GetText()
             Case 8
+                If box.SelectedText = "" Then Exit Sub
                 Clipboard.SetText(box.SelectedText)
                 box.SelectedText = ""
             Case 10
@@ -177,10 +178,15 @@ Partial Public Class frmBlocksNew
     End Sub
 
     ''' <summary>
-    ''' Opens a link clicked in the Quick View with the program the system has for it.
+    ''' Opens a link clicked in the Quick View with the program the system has for it; when the
+    ''' system has none, says so.
     ''' </summary>
     Public Sub OpenLink(ByVal link As String)
-        System.Diagnostics.Process.Start(link)
+        Try
+            System.Diagnostics.Process.Start(link)
+        Catch ex As System.ComponentModel.Win32Exception
+            ShowMessage.ShowMsgBox("Can't open link: " & link, ShowMsgImage.Alert)
+        End Try
     End Sub
 
     ''' <summary>

@@ -19,7 +19,7 @@ Partial Public Class frmBlocksNew
     ''' Column labels, block titles and footnotes; index 0 is the design-time control, blocks run
     ''' 1..T (labels 1..Columns). The block texts are frmBase.Text3.
     ''' </summary>
-    Public UserLabel() As Label
+    Public UserLabel() As RichTextBox
     Public Task() As TextBox
     Public Text3f() As RichTextBox
     ''' <summary>
@@ -98,7 +98,7 @@ Partial Public Class frmBlocksNew
             Dim col As Integer = (n - 1) Mod Columns
             Dim row As Integer = (n - 1) \ Columns
             If n <= Columns Then
-                UserLabel(n) = New Label With {.Name = "UserLabel", .Text = "Column " & n, .Tag = n, .Location = New Point(8 + col * 190, 40), .Size = New Size(180, 18), .Visible = n > 0}
+                UserLabel(n) = New RichTextBox With {.Name = "UserLabel", .BorderStyle = BorderStyle.None, .ScrollBars = RichTextBoxScrollBars.None, .Text = "Column " & n, .Tag = n, .Location = New Point(8 + col * 190, 40), .Size = New Size(180, 18), .Visible = n > 0}
                 AddHandler UserLabel(n).Click, AddressOf UserLabel_Click
                 Splitter.Panel1.Controls.Add(UserLabel(n))
             End If
