@@ -398,7 +398,7 @@ Public Class MainWindowTests
         Dim b = Blocks()
         b.ShowView(1)
         b.Text3(4).Text = "make it bold"
-        b.Text3(4).Focus()
+        Raise(b.Text3(4), "OnEnter")
         Item(frm, "id_Formatting", "ID_Bold").PerformClick()
         Assert.True(b.Text3(4).Font.Bold)
         ClickMenu(frm, "id_Edit", "id_EditUndo")
