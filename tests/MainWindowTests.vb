@@ -333,4 +333,29 @@ Public Class MainWindowTests
         Assert.True(opened)
     End Sub
 
+    <Fact>
+    Public Sub W11_FileMenuShowsOneBackstagePageUntilAnotherCommand()
+        Dim frm = Main()
+        Dim file = CType(Item(frm, "id_MenuBar", "id_File"), ToolStripDropDownButton)
+        file.ShowDropDown()
+        file.DropDownItems("id_BStageImport").PerformClick()
+        file.ShowDropDown()
+        file.DropDownItems("id_BStageExport").PerformClick()
+        Assert.True(frm.pnlBStage5Export.Visible)
+        Assert.False(frm.pnlBStage6Import.Visible)
+        frm.cmdBStageExportRTF.PerformClick()
+        frm.cmdBStageExportPDF.PerformClick()
+        Assert.True(frm.lblBStageExportPDF.Visible)
+        Assert.False(frm.lblBStageExportRTF.Visible)
+        ' Show Print Preview puts the blocks' print-out inside the print preview page.
+        file.ShowDropDown()
+        file.DropDownItems("id_BStagePrintPreview").PerformClick()
+        Raise(frm.cmdHidePrevMDIvpePreview, "OnClick")
+        Assert.False(frm.pnlBStage5Export.Visible)
+        Assert.Same(frm.pnlBStage9PrintPreview, frm.VpePrinter.Parent)
+        Assert.True(frm.VpePrinter.Visible)
+        Item(frm, "id_Formatting", "ID_Left").PerformClick()
+        Assert.False(frm.pnlBStage7PrintPreview.Visible)
+    End Sub
+
 End Class

@@ -19,6 +19,7 @@ Partial Friend Class BlockEditorForm
     Private Shared ReadOnly ToolSpecs() As String = { _
         "M|id_File|&File", "M|id_Edit|&Edit", "M|id_Display|&Display", "M|id_Tools|&Tools", _
         "B|id_FileNew|New", "B|id_FileOpen|Open...", "B|id_FileSaveAs|Save As...", "S|id_DisplayManuscript|Manuscript", _
+        "B|id_BStageOpen|Open Page", "B|id_BStageExport|Export", "B|id_BStageImport|Import", "B|id_BStagePrintPreview|Print Preview Page", _
         "B|ID_Save|Save", "B|ID_Print|Print Preview", "B|ID_PageSetup|Page Setup", "B|ID_ClearHeader|Clear Header", _
         "B|ID_Close|Close", "B|ID_Exit|Exit", "B|ID_Undo|Undo", "B|id_EditUndo|Undo", "B|ID_Cut|Cut", "B|ID_Copy|Copy", _
         "B|ID_Paste|Paste", "B|ID_Find|Find", "B|ID_Options|Options", "B|id_keyotithesaurus|Thesaurus", _
@@ -252,6 +253,7 @@ Partial Friend Class BlockEditorForm
         AddMenuTools("id_Display", "id_DisplayHideStandardToolbar", "id_DisplayHideFormattingToolbar", "id_DisplayHidePowerPanel", _
                      "id_DisplayManuscript", "id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint", "id_DisplayOutlineMode", "id_DisplayQuickView")
         AddMenuTools("id_Tools", "ID_Options", "id_OptionsAutoSize", "id_keyotithesaurus")
+        AddMenuTools("id_File", "id_BStageOpen", "id_BStageExport", "id_BStageImport", "id_BStagePrintPreview")
         Dim menuBar As UltraToolbar = SSActiveToolBars1New.Toolbars.AddToolbar("id_MenuBar")
         menuBar.Text = "Menu"
         menuBar.DockedRow = 1

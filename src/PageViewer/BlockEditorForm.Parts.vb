@@ -82,6 +82,17 @@ Partial Friend Class BlockEditorForm
     End Sub
 
     ''' <summary>
+    ''' Shows the backstage page over the blocks windows and hides the other pages; Nothing hides
+    ''' them all.
+    ''' </summary>
+    Private Sub ShowBackstagePage(ByVal page As Panel)
+        For Each ctl As Panel In New Panel() {pnlBStage2Open, pnlBStage5Export, pnlBStage6Import, pnlBStage7PrintPreview}
+            ctl.Visible = ctl Is page
+        Next
+        If page IsNot Nothing Then page.BringToFront()
+    End Sub
+
+    ''' <summary>
     ''' Names the running system; "Vista/Win2008Server" for Windows NT 6.0.
     ''' </summary>
     Private Function osVersionInfo() As String
@@ -181,6 +192,7 @@ Partial Friend Class BlockEditorForm
     ''' </summary>
     Private Sub OnToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs) Handles SSActiveToolBars1New.ToolClick
         fontMonitoring()
+        ShowBackstagePage(Nothing)
         Select Case Convert.ToString(e.Tool.Key).ToUpper()
             Case "ID_FONT", "ID_FONTSIZE", "ID_COLORTEXT", "ID_STYLE"
                 If AppContext.MainFormAccessor.PowerPanelForm().Visible Then AppContext.MainFormAccessor.PowerPanelForm().HandleToolClick(sender, e)
@@ -222,6 +234,14 @@ Partial Friend Class BlockEditorForm
             Case "ID_ZOOM", "ID_DISPLAYZOOM"
                 AppSettings.ZoomLevel = Val(CType(e.Tool, ComboBoxTool).Text) / 100
                 AppContext.MainFormAccessor.PowerPanelForm().ApplyZoom()
+            Case "ID_BSTAGEOPEN"
+                ShowBackstagePage(pnlBStage2Open)
+            Case "ID_BSTAGEEXPORT"
+                ShowBackstagePage(pnlBStage5Export)
+            Case "ID_BSTAGEIMPORT"
+                ShowBackstagePage(pnlBStage6Import)
+            Case "ID_BSTAGEPRINTPREVIEW"
+                ShowBackstagePage(pnlBStage7PrintPreview)
             Case "ID_OPTIONS"
                 OnSettingsClick(sender, e)
             Case "ID_PAGESETUP"
