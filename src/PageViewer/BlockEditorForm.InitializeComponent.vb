@@ -19,6 +19,7 @@ Partial Friend Class BlockEditorForm
     Private Shared ReadOnly ToolSpecs() As String = { _
         "M|id_File|&File", "M|id_Edit|&Edit", "M|id_Display|&Display", "M|id_Tools|&Tools", _
         "B|id_FileNew|New", "B|id_FileOpen|Open...", "B|id_FileSaveAs|Save As...", "S|id_DisplayManuscript|Manuscript", _
+        "B|id_BStageOpen|Open Page", "B|id_BStageExport|Export", "B|id_BStageImport|Import", "B|id_BStagePrintPreview|Print Preview Page", _
         "B|ID_Save|Save", "B|ID_Print|Print Preview", "B|ID_PageSetup|Page Setup", "B|ID_ClearHeader|Clear Header", _
         "B|ID_Close|Close", "B|ID_Exit|Exit", "B|ID_Undo|Undo", "B|id_EditUndo|Undo", "B|ID_Cut|Cut", "B|ID_Copy|Copy", _
         "B|ID_Paste|Paste", "B|ID_Find|Find", "B|ID_Options|Options", "B|id_keyotithesaurus|Thesaurus", _
@@ -249,13 +250,13 @@ Partial Friend Class BlockEditorForm
             tool.SharedProps.Caption = part(2)
             SSActiveToolBars1New.Tools.Add(tool)
         Next
-        AddMenuTools("id_File", "id_FileNew", "id_FileOpen", "ID_Save", "id_FileSaveAs", "ID_Print", "ID_PageSetup", "ID_ClearHeader", "ID_Exit")
-        AddMenuTools("id_Edit", "id_EditUndo", "ID_Cut", "ID_Copy", "ID_Paste", "ID_Find")
+        AddMenuTools("id_File", "id_FileNew", "id_FileOpen", "ID_Save", "id_FileSaveAs", "id_BStageOpen", "id_BStageExport", "id_BStageImport", _
+                     "id_BStagePrintPreview", "ID_Print", "ID_PageSetup", "ID_ClearHeader", "ID_Exit")
+        AddMenuTools("id_Edit", "id_EditUndo", "ID_Cut", "ID_Copy", "ID_Paste", "id_EditPasteText", "id_EditSelectAll", "ID_Find")
         AddMenuTools("id_Display", "id_DisplayHideStandardToolbar", "id_DisplayHideFormattingToolbar", "id_DisplayHidePowerPanel", _
                      "id_DisplayManuscript", "id_DisplayLayoutNormal", "id_DisplayLayoutPage", "id_DisplayLayoutPrint", "id_DisplayOutlineMode", _
                      "id_DisplayRuler", "id_DisplayStatusBar")
         AddMenuTools("id_Tools", "ID_Options", "id_OptionsAutoSize", "id_ToolsTextColor", "id_ToolsHighlightColor", "id_ToolsPageColor")
-        AddMenuTools("id_Edit", "id_EditPasteText", "id_EditSelectAll")
         Dim menuBar As UltraToolbar = SSActiveToolBars1New.Toolbars.AddToolbar("id_MenuBar")
         menuBar.Text = "Menu"
         menuBar.DockedRow = 1
