@@ -1,9 +1,9 @@
 ' Stands in for TXTextControl (the TX Text Control word-processing control for Windows Forms).
 ' TextControl is a real text editor: a RichTextBox underneath that edits, loads and saves text.
 ' Load reads RTF (with its \paperw/\paperh/\margl... page setup; it may follow a binary header),
-' HTML (its text), plain text and Word 97-2003 .doc files. No served package reads .doc on net48
-' (NPOI has no Word 97 part), so the stand-in reads a .doc itself: its main text through the piece
-' table, and the first section's page size and margins; formatting is not kept. Save writes RTF
+' HTML (its text), plain text and Word 97-2003 .doc files. A .doc is read by the stand-in itself:
+' its main text through the piece table, and the first section's page size and margins;
+' formatting is not kept. Save writes RTF
 ' (with the page setup), HTML or plain text; MSWord saves as RTF, which Word reads. Page sizes and
 ' margins are in twips.
 Option Strict Off

@@ -10,7 +10,7 @@ Imports System.Text
 Namespace Win32Stub
 
     ''' <summary>
-    ''' The kernel32 functions the program calls: the Windows and system folders and INI files.
+    ''' The kernel32 functions the program calls: the Windows and system folders and writing INI files.
     ''' </summary>
     Public NotInheritable Class Kernel32
 
@@ -51,26 +51,8 @@ Namespace Win32Stub
         End Function
 
         ''' <summary>
-        ''' GetPrivateProfileStringA: copies the key's value from the section of the INI file (or
-        ''' the default when it is missing) into the buffer, cut to size - 1 characters, and
-        ''' returns the number of characters copied.
-        ''' </summary>
-        Public Shared Function GetPrivateProfileString(ByVal section As IntPtr, ByVal key As IntPtr, ByVal defaultValue As IntPtr, ByVal buffer As IntPtr, ByVal size As Integer, ByVal fileName As IntPtr) As Integer
-            Dim lines As List(Of String) = ReadIni(Marshal.PtrToStringAnsi(fileName))
-            Dim index As Integer = FindKey(lines, FindSection(lines, Marshal.PtrToStringAnsi(section)), Marshal.PtrToStringAnsi(key))
-            Dim value As String = Marshal.PtrToStringAnsi(defaultValue)
-            If index >= 0 Then value = lines(index).Substring(lines(index).IndexOf("="c) + 1).Trim()
-            Dim bytes() As Byte = Encoding.Default.GetBytes(If(value, ""))
-            Dim count As Integer = Math.Min(bytes.Length, size - 1)
-            Marshal.Copy(bytes, 0, buffer, count)
-            Marshal.WriteByte(buffer, count, 0)
-            Return count
-        End Function
-
-        ''' <summary>
         ''' WritePrivateProfileStringA: sets the key in the section of the INI file (making the
-        ''' section and the file when missing); a Nothing key removes the section and a Nothing value
-        ''' removes the key. Returns 0 when the file cannot be written, else 1.
+        ''' section and the file when missing). Returns 0 when the file cannot be written, else 1.
         ''' </summary>
         Public Shared Function WritePrivateProfileString(ByVal section As IntPtr, ByVal key As IntPtr, ByVal value As IntPtr, ByVal fileName As IntPtr) As Integer
             Dim path As String = Marshal.PtrToStringAnsi(fileName)
@@ -80,11 +62,7 @@ Namespace Win32Stub
             Dim text As String = Marshal.PtrToStringAnsi(value)
             Dim start As Integer = FindSection(lines, sectionName)
             Dim index As Integer = FindKey(lines, start, keyName)
-            If keyName Is Nothing Then
-                If start >= 0 Then lines.RemoveRange(start, SectionEnd(lines, start) - start)
-            ElseIf text Is Nothing Then
-                If index >= 0 Then lines.RemoveAt(index)
-            ElseIf index >= 0 Then
+            If index >= 0 Then
                 lines(index) = keyName & "=" & text
             Else
                 If start < 0 Then
@@ -135,7 +113,7 @@ Namespace Win32Stub
         ''' The line index of key=value in the section starting at line start, or -1.
         ''' </summary>
         Private Shared Function FindKey(ByVal lines As List(Of String), ByVal start As Integer, ByVal key As String) As Integer
-            If start < 0 OrElse key Is Nothing Then Return -1
+            If start < 0 Then Return -1
             For index As Integer = start + 1 To SectionEnd(lines, start) - 1
                 Dim equals As Integer = lines(index).IndexOf("="c)
                 If equals > 0 AndAlso String.Equals(lines(index).Substring(0, equals).Trim(), key, StringComparison.OrdinalIgnoreCase) Then Return index
@@ -151,13 +129,11 @@ Namespace Win32Stub
         Const WM_CUT As Integer = &H300
         Const WM_COPY As Integer = &H301
         Const WM_PASTE As Integer = &H302
-        Const EM_CANUNDO As Integer = &HC6
         Const EM_UNDO As Integer = &HC7
 
         ''' <summary>
-        ''' Delivers cut, copy, paste, can-undo and undo to the TextBox or RichTextBox whose handle
-        ''' it gets and returns 1 when done (EM_CANUNDO: 1 when it can undo); returns 0 for any other
-        ''' handle or message.
+        ''' Delivers cut, copy, paste and undo to the TextBox or RichTextBox whose handle it gets and
+        ''' returns 1 when done; returns 0 for any other handle or message.
         ''' </summary>
         Public Shared Function SendMessage(ByVal hwnd As Integer, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
             Dim box As TextBoxBase = TryCast(Control.FromHandle(New IntPtr(hwnd)), TextBoxBase)
@@ -169,8 +145,6 @@ Namespace Win32Stub
                     box.Copy()
                 Case WM_PASTE
                     box.Paste()
-                Case EM_CANUNDO
-                    Return If(box.CanUndo, 1, 0)
                 Case EM_UNDO
                     If Not box.CanUndo Then Return 0
                     box.Undo()

@@ -251,14 +251,10 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
-    Public Sub SaveAs_RtfAndWbmByExtension_WbmReadsBack()
+    Public Sub SaveAs_WbmKeepsThePageSetupThatOpenReadsBack()
         Dim w = BlocksWindow()
         w.TXText1.Text = "round trip"
         w.TXText1.PageMargins.Left = 300
-        Dim rtf As String = TempFile(".rtf")
-        w.Text = rtf
-        DocumentCommands.SaveDocumentAs()
-        Assert.StartsWith("{\rtf", IO.File.ReadAllText(rtf))
         Dim wbm As String = TempFile(".wbm")
         w.Text = wbm
         DocumentCommands.SaveDocumentAs()

@@ -214,7 +214,7 @@ Public Class MainWindowTests
         Dim frm = Main()
         frm.set_LastBlockName("chapter1.wbm")
         frm.LoadStartupOptions()
-        Dim ini As String = IO.File.ReadAllText("/Writer's Blocks/WBLOCKS_Startup.INI")
+        Dim ini As String = IO.File.ReadAllText(Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & "\Writer's Blocks\WBLOCKS_Startup.INI")
         Assert.Contains("[Options]", ini)
         Assert.Contains("LastAccessedDocumentName=chapter1.wbm", ini)
         Assert.Contains("LoadTutorial=0", ini)

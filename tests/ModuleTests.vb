@@ -105,20 +105,4 @@ Public Class ModuleTests
         Assert.IsType(Of WB_4014D.frmBlocksNew)(main.ActiveMdiChild)
         WindowHelper.CheckActiveRichText()
     End Sub
-
-    ''' <summary>
-    ''' The startup options (W7) are written at every close: writing a key again replaces its value
-    ''' in the INI file (a backslash path), and the read gives it back.
-    ''' </summary>
-    <Fact> Public Sub IniKeyWrittenAgainIsReplaced()
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".INI")
-        Dim iniFile As String = path.Replace("/", "\")
-        Assert.NotEqual(0, ConfigState.WritePrivateProfileString("Options", "LoadTutorial", "1", iniFile))
-        Assert.NotEqual(0, ConfigState.WritePrivateProfileString("Options", "LoadTutorial", "0", iniFile))
-        Dim buffer As String = New String(Chr(0), 100)
-        Dim length As Integer = ConfigState.GetPrivateProfileString("Options", "LoadTutorial", "", buffer, 100, iniFile)
-        Assert.Equal("0", Left(buffer, length))
-        Assert.Equal(New String() {"[Options]", "LoadTutorial=0"}, IO.File.ReadAllLines(path))
-        IO.File.Delete(path)
-    End Sub
 End Class

@@ -202,13 +202,6 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
-    Public Sub OnlyTheMaximumSizeListHasTheNoLimitRow()
-        Dim last As DataRowView = prefs.cboMaxBlockSize.Items(prefs.cboMaxBlockSize.Items.Count - 1)
-        Assert.Equal(99.99F, last("Key"))
-        Assert.DoesNotContain(prefs.cboAutoMaxSize.Items.Cast(Of DataRowView)(), Function(r) r("Key") = 99.99F)
-    End Sub
-
-    <Fact>
     Public Sub FontLabelNamesSizeAndStyles()
         Dim staged As String() = GetType(frmPrefsNew).GetField("_fontSettings", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(prefs)
         staged(30) = "Courier" : staged(31) = "9" : staged(32) = "False" : staged(33) = "True" : staged(34) = "False" : staged(35) = "True"

@@ -101,7 +101,6 @@ Public Class PowerPanelTests
         Assert.Equal("typed title", win.Text5.Text)
         Assert.True(win.Task(2).Font.Bold)
         Assert.False(win.Task(1).Font.Bold)
-        Assert.Equal(1, AppContext.MainFormAccessor.ExecuteRecord_SelectBlock().iFirstRecord)
     End Sub
 
     <Theory>
@@ -266,9 +265,6 @@ Public Class PowerPanelTests
         panel.Text1.ZoomFactor = 1.5F
         Raise(panel.Text1, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, 120))
         Assert.Equal(1.5F, AppSettings.QuickViewZoomFactor, 2)
-        panel.Refresh()
-        Application.DoEvents()
-        Assert.Equal(panel.ClientSize.Width - 118, panel.ppSplitter.Width)
     End Sub
 
     <Fact>

@@ -212,7 +212,7 @@ Module ConfigState
 	''' </summary>
 	Public Declare Function GetModuleFileName Lib "kernel32" Alias "GetModuleFileNameA" (ByVal moduleHandle As Integer, ByVal fileName As String, ByVal size As Integer) As Integer
 
-	' ---- Added (core): members the code reads but no file declared, and the tables' sizing ----
+	' ---- The printer's page values, and the sizing of the settings tables ----
 
 	''' <summary>
 	''' Printable page height (mm) that the printer setup computes from the page and the margins.

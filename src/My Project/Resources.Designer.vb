@@ -3,8 +3,8 @@ Option Explicit On
 
 Namespace My.Resources
     ''' <summary>
-    ''' The program's images (My Project/Resources.resx). Art that the first commit does not hold is a
-    ''' blank placeholder.
+    ''' The program's images (My Project/Resources.resx). Missing art is a blank placeholder, sized
+    ''' as the control that shows it.
     ''' </summary>
     Friend Module Resources
         Private resourceMan As Global.System.Resources.ResourceManager

@@ -1,5 +1,5 @@
 /* Stands in for the Windows kernel32.dll functions the program calls (the Windows and system
-   folders, INI file access); each one forwards to Win32Stub.Kernel32 in the Stubs assembly. */
+   folders, INI file writing); each one forwards to Win32Stub.Kernel32 in the Stubs assembly. */
 #include "forward.h"
 
 int GetWindowsDirectoryA(char *buffer, int size) {
@@ -11,12 +11,6 @@ int GetWindowsDirectoryA(char *buffer, int size) {
 int GetSystemDirectoryA(char *buffer, int size) {
     FORWARD_METHOD(m, "Kernel32", "GetSystemDirectory", 2);
     P args[2] = { &buffer, &size };
-    return invoke_int(m, args);
-}
-
-int GetPrivateProfileStringA(const char *section, const char *key, const char *def, char *buffer, int size, const char *file) {
-    FORWARD_METHOD(m, "Kernel32", "GetPrivateProfileString", 6);
-    P args[6] = { &section, &key, &def, &buffer, &size, &file };
     return invoke_int(m, args);
 }
 

@@ -147,7 +147,7 @@ Module AppSettings
 		Dim IsUnderline As Boolean
 		Dim IsStrikethrough As Boolean
 		Dim IsHighlighted As Boolean
-		' Added (core): the flags the forms mark on a window's entry.
+		' The flags the forms mark on a window's entry.
 		Dim IsEnabled As Boolean
 		Dim IsModified As Boolean
 		Dim NeedsRefresh As Boolean
@@ -186,7 +186,7 @@ Module AppSettings
 		MultiplyByTen = result
 	End Function
 	
-	' ---- Added (core): members the code reads but no file declared ----
+	' ---- The program's windows and the values its forms share ----
 	
 	''' <summary>
 	''' The blocks windows the main window opens, indexed by AppSettings.FontSizeIndex (their Tag).
