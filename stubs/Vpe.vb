@@ -20,6 +20,13 @@ Namespace IDEALSoftware.VpeProfessional
         Landscape = 2
     End Enum
 
+    ''' <summary>How text lines up in its rectangle.</summary>
+    Public Enum TextAlignment
+        Left = 0
+        Right = 1
+        Center = 2
+    End Enum
+
     ''' <summary>How bookmarks are styled.</summary>
     Public Enum BookmarkStyle
         None = 0
@@ -58,6 +65,7 @@ Namespace IDEALSoftware.VpeProfessional
         Public PenSize As Double
         Public BkgColor As Color
         Public Solid As Boolean
+        Public Alignment As TextAlignment
     End Class
 
     ''' <summary>
@@ -96,6 +104,8 @@ Namespace IDEALSoftware.VpeProfessional
         Public Property BkgMode As BkgMode
         Public Property BkgColor As Color = Color.White
         Public Property PenSize As Double = 0.03
+        ''' <summary>Alignment of the text printed next (Print, Write, WriteBox).</summary>
+        Public Property TextAlignment As TextAlignment
         ''' <summary>Bottom margin of the page, in mm.</summary>
         Public Property nBottomMargin As Double = 25.4
         ''' <summary>Coordinates of the last object printed (mm).</summary>
@@ -207,6 +217,23 @@ Namespace IDEALSoftware.VpeProfessional
             End Get
         End Property
 
+        ''' <summary>Number of pages in the document.</summary>
+        Public ReadOnly Property PageCount As Integer
+            Get
+                Return _pages.Count
+            End Get
+        End Property
+
+        ''' <summary>The page printed on next (1-based).</summary>
+        Public Property CurrentPage As Integer
+            Get
+                Return _page + 1
+            End Get
+            Set(ByVal value As Integer)
+                _page = value - 1
+            End Set
+        End Property
+
         ''' <summary>Starts a new page.</summary>
         Public Sub PageBreak()
             If Not _open Then OpenDoc()
@@ -226,7 +253,7 @@ Namespace IDEALSoftware.VpeProfessional
             If Not _open Then OpenDoc()
             If x2 < 0 Then x2 = x - x2
             If y2 < 0 Then y2 = y - y2
-            Dim o As New VpeObject With {.Kind = kind, .X = x, .Y = y, .X2 = x2, .Y2 = y2, .Text = text, .FontName = FontName, .Bold = TextBold, .PenSize = PenSize, .BkgColor = BkgColor, .Solid = (BkgMode = BkgMode.Solid)}
+            Dim o As New VpeObject With {.Kind = kind, .X = x, .Y = y, .X2 = x2, .Y2 = y2, .Text = text, .FontName = FontName, .Bold = TextBold, .PenSize = PenSize, .BkgColor = BkgColor, .Solid = (BkgMode = BkgMode.Solid), .Alignment = TextAlignment}
             _pages(_page).Add(o)
             _nRight = Math.Max(x, x2)
             _nTop = Math.Min(y, y2) : _nBottom = Math.Max(y, y2)
@@ -242,6 +269,11 @@ Namespace IDEALSoftware.VpeProfessional
         ''' <summary>Prints text in a box from x, y to x2, y2 (negative x2/y2: width/height).</summary>
         Public Function WriteBox(ByVal x As Double, ByVal y As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal text As String) As Double
             Return Add("Box", x, y, x2, y2, text).Y2
+        End Function
+
+        ''' <summary>Prints text in the rectangle from x, y to x2, y2 (negative: width/height), unframed.</summary>
+        Public Function Write(ByVal x As Double, ByVal y As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal text As String) As Double
+            Return Add("Write", x, y, x2, y2, text).Y2
         End Function
 
         ''' <summary>Draws a line from x, y to x2, y2.</summary>
@@ -334,8 +366,8 @@ Namespace IDEALSoftware.VpeProfessional
                             If o.Solid Then Using b As New SolidBrush(o.BkgColor) : g.FillRectangle(b, r) : End Using
                             g.DrawRectangle(Pens.Black, r.X, r.Y, r.Width, r.Height)
                         End If
-                        Using f As New Font(If(o.FontName, "Arial"), Math.Max(1.0F, 3.5F * scale), If(o.Bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Pixel)
-                            g.DrawString(o.Text, f, Brushes.Black, r)
+                        Using f As New Font(If(o.FontName, "Arial"), Math.Max(1.0F, 3.5F * scale), If(o.Bold, FontStyle.Bold, FontStyle.Regular), GraphicsUnit.Pixel), sf As New StringFormat With {.Alignment = If(o.Alignment = TextAlignment.Center, StringAlignment.Center, If(o.Alignment = TextAlignment.Right, StringAlignment.Far, StringAlignment.Near))}
+                            g.DrawString(o.Text, f, Brushes.Black, r, sf)
                         End Using
                 End Select
             Next

@@ -164,11 +164,13 @@ Public Class MainWindowTests
     <Fact>
     Public Sub W5_PrinterSetupComputesThePrintableArea()
         Dim frm = Main()
-        For row As Integer = 0 To 2
+        Dim saved = ConfigState.BlockMetadata.Clone()
+        For row As Integer = 0 To 3
             ConfigState.BlockMetadata(row, 0) = 1
         Next
         ConfigState.BlockMetadata(12, 0) = 1
         frm.ConfigurePrinter()
+        ConfigState.BlockMetadata = saved
         Assert.Equal(297.0, frm.VpePrinter.PageHeight)
         Assert.Equal(246.2, ConfigState.cdlgHeight, 3)
         Assert.Equal(159, ConfigState.ExportDpi)
@@ -178,11 +180,12 @@ Public Class MainWindowTests
     Public Sub W5_LandscapeSwapsThePageAndPrintState1OpensThePreview()
         Dim frm = Main()
         Blocks().ModeBOS = 1
+        Dim saved = ConfigState.BlockMetadata.Clone()
         ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 2
         frm._printState = 1
         frm.ConfigurePrinter()
         frm._printState = 0
-        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 1
+        ConfigState.BlockMetadata = saved
         Assert.Equal(297.0, frm.VpePrinter.PageWidth)
         Assert.Equal(210.0, frm.VpePrinter.PageHeight)
         Assert.True(frm.PrevBox.Visible)
@@ -331,6 +334,49 @@ Public Class MainWindowTests
         frm.OnSettingsClick(Nothing, EventArgs.Empty)
         closer.Stop()
         Assert.True(opened)
+    End Sub
+
+    <Fact>
+    Public Sub ClearHeaderEmptiesTheHeaderOfTheNextPreview()
+        Dim frm = Main()
+        Blocks().ModeBOS = 1
+        Dim saved = ConfigState.BlockMetadata(6, 0)
+        ConfigState.BlockMetadata(6, 0) = "Draft"
+        Dim file = CType(Item(frm, "id_MenuBar", "id_File"), ToolStripDropDownButton)
+        file.ShowDropDown()
+        file.DropDownItems("ID_ClearHeader").PerformClick()
+        Item(frm, "id_Standard", "ID_Print").PerformClick()
+        Raise(frm.cmdHidePrev, "OnClick")
+        Dim header = frm.VpePrinter.PageObjects(1)(frm.VpePrinter.PageObjects(1).Count - 2)
+        Assert.Equal("", ConfigState.BlockMetadata(6, 0))
+        Assert.Equal(0.5 * 25.4, header.Y, 3)
+        Assert.Equal("", header.Text)
+        ConfigState.BlockMetadata(6, 0) = saved
+    End Sub
+
+    <Fact>
+    Public Sub AClickOnAPreviewPageZoomsIt()
+        Dim frm = Main()
+        Blocks().ModeBOS = 3
+        Item(frm, "id_Standard", "ID_Print").PerformClick()
+        Blocks().ModeBOS = 1
+        Dim width As Integer = frm.picPage1.Width
+        ' A left click on the page: it grows to 75% of its size, still smaller than the view.
+        frm.picPage1.GetType().GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm.picPage1, New Object() {New MouseEventArgs(MouseButtons.Left, 1, width \ 2, 10, 0)})
+        Assert.True(frm.picPage1.Width > width)
+        Assert.True(frm.scrollV.Visible)
+        Raise(frm.cmdHidePrev, "OnClick")
+    End Sub
+
+    <Fact>
+    Public Sub ClosePreviewIsInFrontOfThePreviewPage()
+        Dim frm = Main()
+        Blocks().ModeBOS = 3
+        Item(frm, "id_Standard", "ID_Print").PerformClick()
+        Blocks().ModeBOS = 1
+        Dim centre As Point = frm.PrevBox.PointToClient(frm.cmdHidePrev.PointToScreen(New Point(frm.cmdHidePrev.Width \ 2, frm.cmdHidePrev.Height \ 2)))
+        Assert.Same(frm.PrevCntrl, frm.PrevBox.GetChildAtPoint(centre))
+        Raise(frm.cmdHidePrev, "OnClick")
     End Sub
 
 End Class

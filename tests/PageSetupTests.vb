@@ -166,6 +166,8 @@ Public Class PageSetupTests
     <Fact>
     Public Sub OneUpShowsItsThumbnailAndTheMarginBoxFromTheMargins()
         Dim f = OpenDialog()
+        f._Text1_0.Text = "1.5"
+        f._Text1_2.Text = "2"
         f._optOrient_1.Checked = True
         f._optOrient_4.Checked = True
         f._optOrient_2.Checked = True
@@ -173,7 +175,8 @@ Public Class PageSetupTests
         Assert.True(f._Check1_0.Visible)
         Assert.True(f.SSTab1.TabPages(1).Enabled)
         Assert.False(f._imgColWidth_0.Visible)
-        Dim expected As New Rectangle(TwipsToPixelsX(140 * 0.75 + 10), TwipsToPixelsY(140 * 0.75), TwipsToPixelsX(1410 - 140 * 0.75 - (140 * 0.75 + 10)), TwipsToPixelsY(1890 - 140 * 0.75 - 140 * 0.75))
+        ' Portrait: x from the left margin, y from the top one.
+        Dim expected As New Rectangle(TwipsToPixelsX(140 * 2 + 10), TwipsToPixelsY(140 * 1.5), TwipsToPixelsX(1410 - 140 * 0.75 - (140 * 2 + 10)), TwipsToPixelsY(1890 - 140 * 0.75 - 140 * 1.5))
         Assert.Equal(expected, f.picMargins.Bounds)
         f.Close()
     End Sub
@@ -243,6 +246,71 @@ Public Class PageSetupTests
         Assert.Equal(New Size(TwipsToPixelsX(1455), TwipsToPixelsY(1935)), f._Picture2_0.Size)
         Assert.Same(f._Frame1_0, f._Picture2_0.Parent)
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PageSetupOpensWithTheKeptValuesAndOkKeepsThem()
+        ' The start's defaults for a window are the dialog's own: OK without a change keeps them.
+        Dim column As Integer = AppSettings.FontSizeIndex
+        For row As Integer = 0 To 12
+            ConfigState.BlockMetadata(row, column) = ConfigState.BlockMetadata(row, ConfigState.MaxBlockWindows)
+        Next
+        Dim f = OpenDialog()
+        f.Command1.PerformClick()
+        For row As Integer = 0 To 12
+            Assert.Equal(ConfigState.BlockMetadata(row, ConfigState.MaxBlockWindows), Metadata(row))
+        Next
+        f = OpenDialog()
+        f._Text1_2.Text = "2"
+        f.txtHeader.Text = "Chapter &[Page]"
+        f._JustHeader_2.Checked = True
+        f._optOrient_1.Checked = True
+        f.Command1.PerformClick()
+        f = OpenDialog()
+        Assert.Equal("2.0""", f._Text1_2.Text)
+        Assert.Equal(20, f._HScroll1_2.Value)
+        Assert.Equal("Chapter &[Page]", f.txtHeader.Text)
+        Assert.True(f._JustHeader_2.Checked)
+        Assert.True(f._optOrient_1.Checked)
+        f.Command1.PerformClick()
+        Assert.Equal(1, CInt(Metadata(12)))
+        Assert.Equal(2.0, CDbl(Metadata(2)))
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreviewFollowsThePageSetup()
+        Dim main = AppContext.MainFormAccessor.MainForm()
+        AppContext.MainFormAccessor.GetBlocksForm().ModeBOS = 1
+        Dim f = OpenDialog()
+        f._optOrient_0.Checked = True
+        f._Text1_0.Text = "1.5"
+        f._Text1_1.Text = "0.5"
+        f._Text1_2.Text = "2"
+        f._Text1_3.Text = "1"
+        f.txtHeader.Text = "Chapter &[Page] of &[Pages]"
+        f.txtFooter.Text = "&[Date] &[Time] &[File]"
+        f._JustHeader_1.Checked = True
+        f._JustFooter_2.Checked = True
+        f.Command1.PerformClick()
+        FindItem(main, "Print Preview").PerformClick()
+        Dim vpe = main.VpePrinter
+        Dim page = vpe.PageObjects(1)
+        Dim header = page(page.Count - 2)
+        Dim footer = page(page.Count - 1)
+        Raise(main.cmdHidePrev, "OnClick", EventArgs.Empty)
+        ' A landscape page; the blocks within the margins; header and footer at 0.5" from the edges.
+        Assert.Equal(297.0, vpe.PageWidth)
+        Assert.Equal(New Double() {2 * 25.4, 1.5 * 25.4}, New Double() {page(0).X, page(0).Y})
+        Assert.InRange(page(1).X2, 297 - 25.4 - 1, 297 - 25.4 + 1)
+        Assert.InRange(page(page.Count - 3).Y2, 0, 210 - 0.5 * 25.4)
+        Assert.Equal("Chapter 1 of " & vpe.PageCount, header.Text)
+        Assert.Equal(0.5 * 25.4, header.Y, 3)
+        Assert.Equal(IDEALSoftware.VpeProfessional.TextAlignment.Center, header.Alignment)
+        Assert.StartsWith(Today.ToShortDateString(), footer.Text)
+        Assert.EndsWith(" " & AppContext.MainFormAccessor.GetBlocksForm().Text, footer.Text)
+        Assert.DoesNotContain("&[", footer.Text)
+        Assert.Equal(210 - 0.5 * 25.4, footer.Y2, 3)
+        Assert.Equal(IDEALSoftware.VpeProfessional.TextAlignment.Right, footer.Alignment)
     End Sub
 
 End Class

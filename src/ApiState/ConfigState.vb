@@ -254,9 +254,9 @@ Module ConfigState
 			BlockTitles(0, n) = "" : BlockTitles(3, n) = "10" : BlockTitles(6, n) = "5" : BlockTitles(7, n) = "Column" : BlockTitles(8, n) = "1" : BlockTitles(9, n) = "1" : BlockTitles(10, n) = "1"
 			BlockTitles(11, n) = "10" : BlockTitles(12, n) = "" : BlockTitles(13, n) = "." : BlockTitles(14, n) = "100" : BlockTitles(15, n) = "Medium" : BlockTitles(18, n) = "Thin"
 			BlockTitles(19, n) = "Thin" : BlockTitles(20, n) = "Solid" : BlockTitles(21, n) = "Thin" : BlockTitles(23, n) = "Arrow" : BlockTitles(24, n) = ""
-			For i = 0 To 12 : BlockMetadata(i, n) = 0 : Next
-			BlockMetadata(0, n) = 1 : BlockMetadata(1, n) = 1 : BlockMetadata(2, n) = 1 : BlockMetadata(3, n) = 1
-			BlockMetadata(12, n) = 1
+			For i = 0 To 12
+				BlockMetadata(i, n) = Choose(i + 1, 0.75, 0.75, 0.75, 0.75, 0.5, 0.5, "", "", 0, 0, 1.0, 1.0, 2)
+			Next
 		Next
 		ReDim CellValues(2, WB_4014D.frmBlocksNew.DefaultBlockCount)
 		For n = 0 To WB_4014D.frmBlocksNew.DefaultBlockCount

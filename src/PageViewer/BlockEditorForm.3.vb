@@ -213,9 +213,10 @@ Partial Friend Class BlockEditorForm
 				picPage1.Height = Compatibility.VB6.TwipsToPixelsY(_pageHeight)
 			End If
 			
-			' LayoutViewport recomputes these ranges whenever the page overflows the view.
-			scrollV.Maximum = Compatibility.VB6.PixelsToTwipsY(picPage1.Height) + 200 - Compatibility.VB6.PixelsToTwipsY(PicMain.Height)
-			scrollH.Maximum = Compatibility.VB6.PixelsToTwipsX(picPage1.Width) + 200 - Compatibility.VB6.PixelsToTwipsX(PicMain.Width)
+			' LayoutViewport recomputes these ranges whenever the page overflows the view; a page
+			' smaller than the view gets no range to scroll.
+			scrollV.Maximum = Math.Max(0, Compatibility.VB6.PixelsToTwipsY(picPage1.Height) + 200 - Compatibility.VB6.PixelsToTwipsY(PicMain.Height))
+			scrollH.Maximum = Math.Max(0, Compatibility.VB6.PixelsToTwipsX(picPage1.Width) + 200 - Compatibility.VB6.PixelsToTwipsX(PicMain.Width))
 			
 		End If
 		

@@ -114,7 +114,8 @@ Partial Friend Class BlockEditorForm
         PrevPage.SetIndex(_PrevPage_0, 0)
         PrevShdw.SetIndex(_PrevShdw_0, 0)
         VpePrinter = New IDEALSoftware.VpeProfessional.VpeControl With {.Name = "VpePrinter", .Top = 64, .Visible = False}
-        PrevBox.Controls.AddRange(New Control() {PrevTxText1, _PrevPage_0, _PrevShdw_0, VpePrinter, PrevCntrl})
+        ' The page and its shadow lie behind the control strip, so they never cover Close Preview.
+        PrevBox.Controls.AddRange(New Control() {PrevTxText1, VpePrinter, PrevCntrl, _PrevPage_0, _PrevShdw_0})
         PrevTxText1.BringToFront()
 
         ' Backstage panels (New, Open, Save, Save As, Export, Import, Print Preview and one more).

@@ -120,10 +120,11 @@ Partial Friend Class BlockEditorForm
     End Sub
 
     ''' <summary>
-    ''' Sets the page header text of the document and marks the document modified.
+    ''' Sets the page header text that Page Setup keeps for the active blocks window (BlockMetadata
+    ''' row 6) and marks the document modified.
     ''' </summary>
     Private Sub W8l1rO3uV(ByVal text As String)
-        ConfigState.HeaderText = text
+        ConfigState.BlockMetadata(6, AppSettings.FontSizeIndex) = text
         IsModified = True
     End Sub
 

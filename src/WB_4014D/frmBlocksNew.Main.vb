@@ -1,6 +1,10 @@
 Option Strict Off
 Option Explicit On
 
+Imports ApiState
+Imports IDEALSoftware.VpeProfessional
+Imports WritersBlocks.State
+
 Namespace WB_4014D
 ''' <summary>
 ''' The blocks window's members that only the main window calls: the print previews, the text
@@ -16,11 +20,11 @@ Partial Public Class frmBlocksNew
     ''' </summary>
     Public Overrides Sub menuFPrintPreview_()
         Dim main As PageViewer.BlockEditorForm = AppContext.MainFormAccessor.GetMdiForm()
+        ShowBlocksPreview(main, main.PrevBox)
         main.PrevBox.Visible = True
         main.PrevBox.BringToFront()
         main.PrevTxText1.Visible = False
         main.SizePreviewPage()
-        ShowBlocksPreview(main, main.PrevBox)
         main.SetEditCommandsEnabled(False)
     End Sub
 
@@ -37,20 +41,39 @@ Partial Public Class frmBlocksNew
 
     ''' <summary>
     ''' Prints the blocks 1..T (title, then text in a box; millimetres on the page) into the main
-    ''' window's VPE control, shows it in the host and ends the main window's wait.
+    ''' window's VPE control, within the margins of the window's page setup (BlockMetadata) on the
+    ''' page and printable area that the main window's ConfigurePrinter sets, unless that is what
+    ''' opened this preview. Every page then gets the header and footer (rows 6 and 7) at their
+    ''' distance from the edge (rows 4 and 5), with their justification (rows 8 and 9) and with the
+    ''' page, pages, date, time and file codes filled in. Shows it in the host and ends the main
+    ''' window's wait.
     ''' </summary>
     Private Sub ShowBlocksPreview(ByVal main As PageViewer.BlockEditorForm, ByVal host As Control)
-        Dim y As Double = 20
+        If main._printState <> 1 Then main.ConfigurePrinter()
+        Dim setup(,) As Object = ConfigState.BlockMetadata
+        Dim column As Integer = AppSettings.FontSizeIndex
+        Dim leftMargin As Double = setup(2, column) * 25.4
+        Dim topMargin As Double = setup(0, column) * 25.4
+        Dim y As Double = topMargin
         With main.VpePrinter
             .OpenDoc()
+            .TextAlignment = TextAlignment.Left
             For n As Integer = 1 To T
-                If y > .PageHeight - 60 Then
+                If y > topMargin And y + 46 > topMargin + ConfigState.cdlgHeight Then
                     .PageBreak()
-                    y = 20
+                    y = topMargin
                 End If
-                .Print(20, y, Task(n).Text)
-                .WriteBox(20, y + 6, -(.PageWidth - 40), -40, Text3(n).Text)
+                .Print(leftMargin, y, Task(n).Text)
+                .WriteBox(leftMargin, y + 6, -ConfigState.ExportDpi, -40, Text3(n).Text)
                 y = y + 50
+            Next
+            For page As Integer = 1 To .PageCount
+                .CurrentPage = page
+                For row As Integer = 6 To 7
+                    .TextAlignment = Choose(setup(row + 2, column) + 1, TextAlignment.Left, TextAlignment.Center, TextAlignment.Right)
+                    y = IIf(row = 6, setup(4, column) * 25.4, .PageHeight - setup(5, column) * 25.4 - 5)
+                    .Write(leftMargin, y, -ConfigState.ExportDpi, -5, CStr(setup(row, column)).Replace("&[Pages]", CStr(.PageCount)).Replace("&[Page]", CStr(page)).Replace("&[Date]", Today.ToShortDateString()).Replace("&[Time]", TimeOfDay.ToShortTimeString()).Replace("&[File]", Me.Text))
+                Next
             Next
             host.Controls.Add(main.VpePrinter)
             .Visible = True

@@ -158,7 +158,7 @@ Partial Friend Class CardSettingsForm
                 Call picMargins.SetBounds(TwipsToPixelsX((140 * Val(_marginBoxes(2).Text)) + 10), TwipsToPixelsY(140 * Val(_marginBoxes(0).Text)), TwipsToPixelsX(1890 - (140 * Val(_marginBoxes(3).Text)) - ((140 * Val(_marginBoxes(2).Text)) + 10)), TwipsToPixelsY(1410 - (140 * Val(_marginBoxes(1).Text)) - (140 * Val(_marginBoxes(0).Text))))
             Else
                 ' 2 up
-                Call picMargins.SetBounds(TwipsToPixelsX((140 * Val(_marginBoxes(0).Text)) + 10), TwipsToPixelsY(140 * Val(_marginBoxes(2).Text)), TwipsToPixelsX(1410 - (140 * Val(_marginBoxes(3).Text)) - ((140 * Val(_marginBoxes(2).Text)) + 10)), TwipsToPixelsY(1890 - (140 * Val(_marginBoxes(1).Text)) - (140 * Val(_marginBoxes(0).Text))))
+                Call picMargins.SetBounds(TwipsToPixelsX((140 * Val(_marginBoxes(2).Text)) + 10), TwipsToPixelsY(140 * Val(_marginBoxes(0).Text)), TwipsToPixelsX(1410 - (140 * Val(_marginBoxes(3).Text)) - ((140 * Val(_marginBoxes(2).Text)) + 10)), TwipsToPixelsY(1890 - (140 * Val(_marginBoxes(1).Text)) - (140 * Val(_marginBoxes(0).Text))))
             End If
 
         End If
@@ -629,6 +629,28 @@ Partial Friend Class CardSettingsForm
         ApiState.ConfigState.BlockMetadata(10, column) = Val(_spacingBoxes(0).Text)
         ApiState.ConfigState.BlockMetadata(11, column) = Val(_spacingBoxes(1).Text)
         ApiState.ConfigState.BlockMetadata(12, column) = IIf(_modeRadios(0).Checked, 2, 1)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the values kept in ConfigState.BlockMetadata for the active blocks window, in the
+    ''' rows StoreFormValues writes; the orientation radio comes last, as it stores the form.
+    ''' </summary>
+    Private Sub LoadFormValues()
+        Dim k As Integer
+        Dim column As Integer = WritersBlocks.State.AppSettings.FontSizeIndex
+        For k = 0 To 5
+            _textBoxSet(k).Text = Format(ApiState.ConfigState.BlockMetadata(k, column), "0.0#") & """"
+        Next
+        txtHeader.Text = ApiState.ConfigState.BlockMetadata(6, column)
+        txtFooter.Text = ApiState.ConfigState.BlockMetadata(7, column)
+        _radioButtonSet2(ApiState.ConfigState.BlockMetadata(8, column)).Checked = True
+        _radioButtonSet1(ApiState.ConfigState.BlockMetadata(9, column)).Checked = True
+        txtHeader.TextAlign = _justification(ApiState.ConfigState.BlockMetadata(8, column))
+        txtFooter.TextAlign = _justification(ApiState.ConfigState.BlockMetadata(9, column))
+        For k = 0 To 1
+            _spacingBoxes(k).Text = Format(ApiState.ConfigState.BlockMetadata(10 + k, column), "0.0#") & """"
+        Next
+        _modeRadios(IIf(ApiState.ConfigState.BlockMetadata(12, column) = 2, 0, 1)).Checked = True
     End Sub
 
     ''' <summary>

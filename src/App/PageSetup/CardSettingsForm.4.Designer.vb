@@ -215,6 +215,7 @@ Partial Friend Class CardSettingsForm
         Next
         _marginBoxes = New TextBox() {_Text1_0, _Text1_1, _Text1_2, _Text1_3}
         _linkedForm = AppContext.MainFormAccessor.GetBlocksForm()
+        Call LoadFormValues()
         ' Each margin and edge scroll bar starts at the value its box shows.
         For k = 0 To _scrollBarSetUpper
             Call FollowBoxValue(_textBoxSet(k), _scrollBarSet(k))
