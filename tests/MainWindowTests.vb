@@ -260,28 +260,6 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub W11_BackstageButtonsHighlightOneChoice()
-        Dim frm = Main()
-        frm.pnlBStage5Export.Visible = True
-        frm.pnlBStage2Open.Visible = True
-        frm.cmdBStageExportRTF.PerformClick()
-        frm.cmdBStageOpenComputer.PerformClick()
-        Assert.Equal(Color.LightSteelBlue, frm.cmdBStageExportRTF.Appearance.BackColor)
-        Assert.True(frm.lblBStageExportRTF.Visible)
-        Assert.False(frm.lblBStageExportPDF.Visible)
-        Assert.Equal(Color.LightSteelBlue, frm.cmdBStageOpenComputer.Appearance.BackColor)
-        Assert.Equal(New Color, frm.cmdBStageOpenRecentFiles.Appearance.BackColor)
-        frm.pnlBStage2Open.Visible = False
-        frm.pnlBStage5Export.Visible = False
-        ' The backstage print preview shows the blocks' print-out in its panel.
-        Blocks().Task(1).Text = "Opening"
-        Raise(frm.cmdHidePrevMDIvpePreview, "OnClick")
-        Assert.True(frm.pnlBStage7PrintPreview.Visible)
-        Assert.Contains(frm.VpePrinter.PageObjects(1), Function(o) o.Text = "Opening")
-        frm.pnlBStage7PrintPreview.Visible = False
-    End Sub
-
-    <Fact>
     Public Sub W12_ToolbarsFollowTheDisplayMenuAndEmptyCombosGetTheirText()
         Dim frm = Main()
         Dim display = CType(Item(frm, "id_MenuBar", "id_Display"), ToolStripDropDownButton)
@@ -491,6 +469,11 @@ Public Class MainWindowTests
         frm.cmdBStageExportPDF.PerformClick()
         Assert.True(frm.lblBStageExportPDF.Visible)
         Assert.False(frm.lblBStageExportRTF.Visible)
+        file.ShowDropDown()
+        file.DropDownItems("id_BStageOpen").PerformClick()
+        frm.cmdBStageOpenComputer.PerformClick()
+        Assert.Equal(Color.LightSteelBlue, frm.cmdBStageOpenComputer.Appearance.BackColor)
+        Assert.Equal(New Color, frm.cmdBStageOpenRecentFiles.Appearance.BackColor)
         ' Show Print Preview puts the blocks' print-out inside the print preview page.
         file.ShowDropDown()
         file.DropDownItems("id_BStagePrintPreview").PerformClick()

@@ -213,11 +213,19 @@ Partial Friend Class BlockEditorForm
     End Function
 
     ''' <summary>
-    ''' Hands each toolbar tool's key on to the code that serves it.
+    ''' The tools that run while no blocks window is open; the others act on the active one.
+    ''' </summary>
+    Private Shared ReadOnly WindowFreeTools() As String = {"ID_FILENEW", "ID_EXIT", "ID_OPTIONS", "ID_PAGESETUP", "ID_DISPLAYHIDEPOWERPANEL", _
+        "ID_DISPLAYHIDESTANDARDTOOLBAR", "ID_DISPLAYHIDEFORMATTINGTOOLBAR", "ID_BSTAGEOPEN", "ID_BSTAGEEXPORT", "ID_BSTAGEIMPORT", "ID_BSTAGEPRINTPREVIEW"}
+
+    ''' <summary>
+    ''' Hands each toolbar tool's key on to the code that serves it; while no blocks window is open,
+    ''' only the tools that need none run.
     ''' </summary>
     Private Sub OnToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs) Handles SSActiveToolBars1New.ToolClick
         fontMonitoring()
         ShowBackstagePage(Nothing)
+        If AppContext.MainFormAccessor.GetBlocksForm() Is Nothing AndAlso Array.IndexOf(WindowFreeTools, Convert.ToString(e.Tool.Key).ToUpper()) < 0 Then Exit Sub
         Select Case Convert.ToString(e.Tool.Key).ToUpper()
             Case "ID_FONT", "ID_FONTSIZE", "ID_COLORTEXT", "ID_STYLE"
                 If AppContext.MainFormAccessor.PowerPanelForm().Visible Then AppContext.MainFormAccessor.PowerPanelForm().HandleToolClick(sender, e)
