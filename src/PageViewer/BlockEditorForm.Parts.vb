@@ -268,7 +268,6 @@ Partial Friend Class BlockEditorForm
                 WriterBlocks.DocumentCommands.PromptImportFile(openName)
                 If openName = "" Then Exit Sub
                 AppContext.MainFormAccessor.GetBlocksForm().ShowView(3)
-                CType(SSActiveToolBars1New.Tools("id_DisplayManuscript"), StateButtonTool).Checked = True
             Case "ID_FILESAVEAS"
                 WriterBlocks.DocumentCommands.SaveDocument()
             Case "ID_FIND"
@@ -276,7 +275,6 @@ Partial Friend Class BlockEditorForm
             Case "ID_DISPLAYMANUSCRIPT"
                 CType(e.Tool, StateButtonTool).Checked = (AppContext.MainFormAccessor.GetBlocksForm().ModeBOS = 1)
                 AppContext.MainFormAccessor.GetBlocksForm().ShowView(If(CType(e.Tool, StateButtonTool).Checked, 3, 1))
-                AppContext.MainFormAccessor.GetBlocksForm().MenuVisibility()
             Case "ID_ZOOM", "ID_DISPLAYZOOM"
                 AppSettings.ZoomLevel = Val(CType(e.Tool, ComboBoxTool).Text) / 100
                 AppContext.MainFormAccessor.PowerPanelForm().ApplyZoom()
