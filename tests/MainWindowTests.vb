@@ -66,6 +66,16 @@ Public Class MainWindowTests
         ' RestoreToolbarLayout at the start shows ID_Zoom and ID_Style, hides their twins.
         Assert.True(frm.SSActiveToolBars1New.Tools("ID_Zoom").SharedProps.Visible)
         Assert.False(frm.SSActiveToolBars1New.Tools("id_StyleTX").SharedProps.Visible)
+        ' A data folder holding rtf.atb but no wblocks.atb restores the layout all the same.
+        Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & "\Writer's Blocks\"
+        IO.File.WriteAllText(folder & "rtf.atb", "")
+        IO.File.Delete(folder & "wblocks.atb")
+        Try
+            frm.GetType().GetMethod("RestoreToolbarLayout", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+        Finally
+            IO.File.Delete(folder & "rtf.atb")
+        End Try
+        Assert.True(frm.SSActiveToolBars1New.Tools("ID_Style").SharedProps.Visible)
     End Sub
 
     <Fact>
@@ -98,7 +108,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub W1_InMultiBlockModeOnlyTheOnRowsAreLeftAligned()
+    Public Sub W1_InMultiBlockModeOnlyTheOnRowsTakeTheChosenAlignment()
         Dim frm = Main()
         Dim b = Blocks()
         b.ModeBOS = 1
@@ -109,10 +119,11 @@ Public Class MainWindowTests
             ConfigState.CellValues(2, n) = "off"
         Next
         b.MyActiveControl = b.Text3(2)
+        frm.CurrentAlignment = HorizontalAlignment.Right
         frm.ApplyBlockFormatting()
         b.Text3(2).SelectionStart = 0
         b.Text3(3).SelectionStart = 0
-        Assert.Equal(HorizontalAlignment.Left, b.Text3(2).SelectionAlignment)
+        Assert.Equal(HorizontalAlignment.Right, b.Text3(2).SelectionAlignment)
         Assert.Equal(HorizontalAlignment.Center, b.Text3(3).SelectionAlignment)
     End Sub
 
@@ -196,6 +207,7 @@ Public Class MainWindowTests
         Assert.Equal(297.0, frm.VpePrinter.PageWidth)
         Assert.Equal(210.0, frm.VpePrinter.PageHeight)
         Assert.True(frm.PrevBox.Visible)
+        Assert.InRange(frm.PrevPage(0).Right, frm.PrevPage(0).Width, Screen.PrimaryScreen.Bounds.Width)
         Raise(frm.cmdHidePrev, "OnClick")
     End Sub
 

@@ -14,10 +14,9 @@ Imports WritersBlocks.Windowing
 Public Class ModuleTests
 
     ''' <summary>
-    ''' M1: a save pops every item top first and a load pushes them back in file order, so the old
-    ''' top comes back at the bottom.
+    ''' M1: a save pops every item top first and a load puts them back as they were, top on top.
     ''' </summary>
-    <Fact> Public Sub StringStackSaveThenLoadSwapsTopAndBottom()
+    <Fact> Public Sub StringStackSaveThenLoadKeepsTheOrder()
         DirectoryPaths.EnsureDataFolder()
         StringStack.Reset()
         StringStack.Push("bottom")
@@ -27,9 +26,9 @@ Public Class ModuleTests
         Assert.Equal(0S, StringStack.GetCount())
         StringStack.LoadFromFile()
         Assert.Equal(3S, StringStack.GetCount())
-        Assert.Equal("bottom", StringStack.Pop())
-        Assert.Equal("middle", StringStack.Pop())
         Assert.Equal("top", StringStack.Pop())
+        Assert.Equal("middle", StringStack.Pop())
+        Assert.Equal("bottom", StringStack.Pop())
         Assert.Equal(0S, StringStack.GetCount())
     End Sub
 
@@ -66,6 +65,15 @@ Public Class ModuleTests
         Assert.Equal("b", StringStack.Pop())
         Assert.Equal("a", StringStack.Pop())
         Assert.Equal(0S, StringStack.GetCount())
+    End Sub
+
+    ''' <summary>
+    ''' The LOGFONTA given to CreateFontIndirectA holds its 32-byte face name inline, after the 28
+    ''' bytes of numbers: 60 bytes in all.
+    ''' </summary>
+    <Fact> Public Sub LogFontHoldsItsFaceNameInline()
+        Assert.Equal(60, Runtime.InteropServices.Marshal.SizeOf(GetType(App.Interop.GdiNative.LogFont)))
+        Assert.Equal(New IntPtr(28), Runtime.InteropServices.Marshal.OffsetOf(GetType(App.Interop.GdiNative.LogFont), "FaceName"))
     End Sub
 
     ''' <summary>

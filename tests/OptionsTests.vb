@@ -116,6 +116,12 @@ Public Class OptionsTests
         prefs.CmdFontText.PerformClick()
         Dim name As String = FontFamily.GenericSansSerif.Name
         Assert.Equal("Text Font:  " & name & ", 12 pt, Bold", prefs.lblTextFont.Text)
+        Dim title As String = prefs.lblTitleFont.Text
+        AnswerNextDialog(Sub(dlg) AppContext.MainFormAccessor.DialogHost().FontPicker.Font = New Font(FontFamily.GenericSansSerif, 12, FontStyle.Bold))
+        prefs.ShowPage(5)
+        prefs.CmdFoot2.PerformClick()
+        Assert.Equal("Footnote Font:  " & name & ", 12 pt, Bold", prefs.lblFootnoteFont.Text)
+        Assert.Equal(title, prefs.lblTitleFont.Text)
         prefs.CmdOK.PerformClick()
         Assert.Equal(name, ConfigState.PageNotes(7, idx))
         Assert.Equal("True", ConfigState.PageNotes(9, idx))

@@ -85,6 +85,22 @@ Public Class PowerPanelTests
     End Sub
 
     <Fact>
+    Public Sub P1_BoldOfASelectionOverTwoFontsKeepsTheSelection()
+        win.ModeBOS = 2
+        Dim box As RichTextBox = win.Text3(2)
+        box.Font = New Font("DejaVu Sans", 8)
+        box.Text = "alpha beta"
+        box.Select(0, 5)
+        box.SelectionFont = New Font("DejaVu Serif", 8)
+        box.Select(3, 4)
+        win.MyActiveControl = box
+        panel.ToggleBoldFont()
+        win.ModeBOS = 1
+        Assert.Equal({3, 4}, {box.SelectionStart, box.SelectionLength})
+        Assert.True(box.SelectionFont.Bold)
+    End Sub
+
+    <Fact>
     Public Sub P1_BoldInBlocksView_OnlyTheClickedBlock_TitleBoxKeepsItsText()
         For n As Integer = 1 To win.T
             win.Text3(n).Font = New Font(win.Text3(n).Font, FontStyle.Regular)
@@ -297,6 +313,17 @@ Public Class PowerPanelTests
         panel.HandleToolClick(main, New ToolClickEventArgs(Tool("ID_FontSize")))
         Assert.Equal(3, panel.Text1.SelectionStart)
         Assert.Equal(12.0F, panel.Text1.Font.Size)
+        ' A selection over two fonts takes the new size too, in the text and in the footnote.
+        For Each box As RichTextBox In {panel.Text1, panel.Text1f}
+            PanelField(box, "alpha beta")
+            box.Select(0, 5)
+            box.SelectionFont = New Font("DejaVu Serif", 8)
+            box.Select(3, 4)
+            CType(Tool("ID_FontSize"), ComboBoxTool).Text = "16"
+            panel.HandleToolClick(main, New ToolClickEventArgs(Tool("ID_FontSize")))
+            box.Select(6, 1)
+            Assert.Equal(16.0F, box.SelectionFont.Size)
+        Next
     End Sub
 
     <Fact>

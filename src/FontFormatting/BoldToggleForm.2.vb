@@ -97,17 +97,19 @@ Partial Friend Class BoldToggleForm
 
                             ecfmPuNot0.UndoRedo = 0
                             ecfmPuNot0.Undo_BlockTextFont()
+                            selStart = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart
+                            selLen = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength
 
 
-                            ' The new value is the inverse of Bold at the caret or selection
-                            ' start, so the first character decides the result.
+                            ' The new value is the inverse of Bold at the caret or in the
+                            ' selection; a selection in several fonts takes the box's font.
                             If CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength = 0 Then
 
                                 'font bold opposite of selection start
                                 oCtl.SelectionFont = VB6.FontChangeBold(oCtl.SelectionFont, Not CType(oCtl, RichTextBox).SelectionFont.Bold)
 
                             Else
-                                oCtl.SelectionFont = VB6.FontChangeBold(oCtl.SelectionFont, Not CType(oCtl, RichTextBox).SelectionFont.Bold)
+                                oCtl.SelectionFont = VB6.FontChangeBold(If(oCtl.SelectionFont, oCtl.Font), Not If(CType(oCtl, RichTextBox).SelectionFont, oCtl.Font).Bold)
                             End If
 
                             CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart = selStart
@@ -120,6 +122,8 @@ Partial Friend Class BoldToggleForm
 
                             ecfmPuNot0.UndoRedo = 0
                             ecfmPuNot0.Undo_BlockFootNoteFont()
+                            selStart = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart
+                            selLen = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength
 
                             If CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength = 0 Then
 
@@ -127,7 +131,7 @@ Partial Friend Class BoldToggleForm
                                 oCtl.Font = VB6.FontChangeBold(oCtl.Font, Not CType(oCtl, RichTextBox).SelectionFont.Bold)
 
                             Else
-                                oCtl.Font = VB6.FontChangeBold(oCtl.Font, Not CType(oCtl, RichTextBox).SelectionFont.Bold)
+                                oCtl.Font = VB6.FontChangeBold(oCtl.Font, Not If(CType(oCtl, RichTextBox).SelectionFont, oCtl.Font).Bold)
                             End If
 
                             CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart = selStart

@@ -174,7 +174,7 @@ Partial Friend Class BoldToggleForm
 
                 Else
 
-                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeName(CType(MyActiveControl, RichTextBox).SelectionFont, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), ComboBoxTool).Text)
+                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeName(If(CType(MyActiveControl, RichTextBox).SelectionFont, MyActiveControl.Font), CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), ComboBoxTool).Text)
                     If Err.Number = 380 Then
                         MessageBox.Show("Writers Block - " + Err.Description)
                     End If
@@ -198,7 +198,7 @@ Partial Friend Class BoldToggleForm
                     RestoreSelection()
 
                 Else
-                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeName(CType(MyActiveControl, RichTextBox).SelectionFont, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), ComboBoxTool).Text)
+                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeName(If(CType(MyActiveControl, RichTextBox).SelectionFont, MyActiveControl.Font), CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), ComboBoxTool).Text)
                     If Err.Number = 380 Then
                         MessageBox.Show("Writers Block - " + Err.Description)
                     End If
@@ -247,7 +247,7 @@ FontNameError:
 
                 Else
 
-                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeSize(CType(MyActiveControl, RichTextBox).SelectionFont, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
+                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, RichTextBox).SelectionFont, MyActiveControl.Font), CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
 
 
                 End If
@@ -267,7 +267,7 @@ FontNameError:
                     RestoreSelection()
                 Else
 
-                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeSize(CType(MyActiveControl, RichTextBox).SelectionFont, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
+                    CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, RichTextBox).SelectionFont, MyActiveControl.Font), CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
 
                 End If
                 CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth

@@ -82,10 +82,10 @@ Partial Friend Class BoldToggleForm
 						' then collapsed so nothing stays highlighted.
 						If CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = 0 Then
 							CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectAll()
-							CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, AppContext.MainFormAccessor.MainEditor().FontSize)
+							CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, MyActiveControl.Font), AppContext.MainFormAccessor.MainEditor().FontSize)
 							CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = 0
 						Else
-							CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, AppContext.MainFormAccessor.MainEditor().FontSize)
+							CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, MyActiveControl.Font), AppContext.MainFormAccessor.MainEditor().FontSize)
 						End If
 						' The selection is reset from the shared AppSettings values, not from the
 						' selection the user had before.
@@ -104,10 +104,10 @@ Partial Friend Class BoldToggleForm
 						' Same steps as Text1, but the undo snapshot is taken on the owning form.
 						If CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = 0 Then
                             CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectAll()
-                            CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, AppContext.MainFormAccessor.MainEditor().FontSize)
+                            CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, MyActiveControl.Font), AppContext.MainFormAccessor.MainEditor().FontSize)
                             CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = 0
                         Else
-                            CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, AppContext.MainFormAccessor.MainEditor().FontSize)
+                            CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, MyActiveControl.Font), AppContext.MainFormAccessor.MainEditor().FontSize)
                         End If
 						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
 						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex

@@ -53,7 +53,7 @@ Friend Partial Class BlockEditorForm
         VpePrinter.Width = Screen.PrimaryScreen.Bounds.Width
         VpePrinter.Height = TwipsToPixelsY(PixelsToTwipsY(Screen.PrimaryScreen.Bounds.Height) - 1000)
 
-        PrevPage(0).Left = TwipsToPixelsX((PixelsToTwipsX(Screen.PrimaryScreen.Bounds.Width) - PixelsToTwipsX(PrevPage(0).Width)) * 3)
+        PrevPage(0).Left = TwipsToPixelsX((PixelsToTwipsX(Screen.PrimaryScreen.Bounds.Width) - PixelsToTwipsX(PrevPage(0).Width)) / 2)
         PrevPage(0).Top = TwipsToPixelsY(750)
 
         ' The shadow copies the page's size and position, so it must be set after the page.

@@ -179,7 +179,7 @@ Partial Friend Class BlockEditorForm
 			PicMain.Height = Compatibility.VB6.TwipsToPixelsY(Compatibility.VB6.PixelsToTwipsY(PrevTxText1.Height) - Compatibility.VB6.PixelsToTwipsY(scrollH.Height) - 130)
 			PicMain.Width = Compatibility.VB6.TwipsToPixelsX(Compatibility.VB6.PixelsToTwipsX(PrevTxText1.Width) - Compatibility.VB6.PixelsToTwipsX(scrollV.Width) - 130)
 			scrollV.Left = Compatibility.VB6.TwipsToPixelsX(Compatibility.VB6.PixelsToTwipsX(PrevTxText1.Width) - Compatibility.VB6.PixelsToTwipsX(scrollV.Width) - 130)
-			scrollH.Top = Compatibility.VB6.TwipsToPixelsY(Compatibility.VB6.PixelsToTwipsY(PrevTxText1.Height) - -Compatibility.VB6.PixelsToTwipsY(scrollH.Height) - 130)
+			scrollH.Top = Compatibility.VB6.TwipsToPixelsY(Compatibility.VB6.PixelsToTwipsY(PrevTxText1.Height) - Compatibility.VB6.PixelsToTwipsY(scrollH.Height) - 130)
 			
 			RefreshPages()
 		End If

@@ -141,7 +141,7 @@ Partial Class BlockEditorForm
 
 
         If Dir(System.Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & _
-          "\Writer's Blocks\rtf.atb") <> "" Then
+          "\Writer's Blocks\wblocks.atb") <> "" Then
             Dim ver As DateTime = FileDateTime(System.Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & _
                                         "\Writer's Blocks\wblocks.atb")
             ' Only the day of the month is compared, so a file with the same day number in another
@@ -185,6 +185,11 @@ Partial Class BlockEditorForm
 
         Dim Cancel As Short
         Cancel = Me.VpePrinter.SetupPrinter(ConfigState.DefaultLanguage, 0)
+        ' A cancelled printer dialog keeps the page sizes as they were and opens no preview.
+        If Cancel <> 0 Then
+            Me.VpePrinter.CloseDoc()
+            Exit Sub
+        End If
         Me.VpePrinter.PageOrientation = CType(ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex), PageOrientation)
         Me.VpePrinter.PageWidth = Me.VpePrinter.DevPhysPageWidth
         Me.VpePrinter.PageHeight = Me.VpePrinter.DevPhysPageHeight
@@ -249,12 +254,12 @@ Partial Class BlockEditorForm
                         ' Option Compare Text makes this name match ignore case too.
                         Select Case ParentForm.MyActiveControl.Name
                             Case "Text3", "UserLabel"
-                                ' This selects all the text, sets alignment 0 (Left), then
+                                ' This selects all the text, sets the chosen alignment, then
                                 ' collapses the selection, so the caret ends at the start with
                                 ' nothing selected.
                                 ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionStart = 0
                                 ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionLength = (Len(ParentForm.Text3(ConfigState.CellValues(1, n)).Text))
-                                ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionAlignment = 0
+                                ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionAlignment = CurrentAlignment
                                 ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionLength = 0
                         End Select
                     End If
@@ -338,7 +343,7 @@ Partial Class BlockEditorForm
         fontMonitoring()
 
         Dim C As Integer
-        C = Val(ParentForm.Text3(0).SelectionColor)
+        C = ColorTranslator.ToOle(ParentForm.Text3(0).SelectionColor)
         GetRedComponent(C)
         GetGreenComponent(C)
         GetBlueComponent(C)

@@ -221,7 +221,7 @@ cmdColorShadowError:
     End Sub
 
     'Footnote font command button
-    Private Sub PickFootnoteFont(sender As Object, e As EventArgs) Handles CmdFontFootnote.Click
+    Private Sub PickFootnoteFont(sender As Object, e As EventArgs) Handles CmdFontFootnote.Click, CmdFoot2.Click
         On Error GoTo cmdFontFootnoteError
         Me.Text = "Options: Footnote Font"
         AppContext.MainFormAccessor.DialogHost().FontPicker.MinSize = 4
@@ -266,7 +266,7 @@ cmdFontFootnoteError:
     End Sub
 
     'Title font command button
-    Private Sub PickTitleFont(sender As Object, e As EventArgs) Handles CmdFontTitles.Click, CmdFoot2.Click
+    Private Sub PickTitleFont(sender As Object, e As EventArgs) Handles CmdFontTitles.Click
         On Error GoTo cmdFontTitlesError
         Me.Text = "Options: Title Font"
 

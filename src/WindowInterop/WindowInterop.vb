@@ -25,7 +25,7 @@ Module WindowNativeMethods
     Public Const GwlHwndParent As Short = -8
     Public Const BorderStyle As Integer = &H800000
     Public Const ShowWindowFlag As Short = &H40
-    Public Const DialogFrameStyle As Integer = &H200000
+    Public Const DialogFrameStyle As Integer = &H400000
     Public Const HorizontalScrollStyle As Integer = &H100000
     Public Declare Function DefWindowProc Lib "user32" Alias "DefWindowProcA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
     Public Declare Function GetSysColor Lib "user32" Alias "GetSysColor" (ByVal nIndex As Integer) As Integer
@@ -71,10 +71,10 @@ End Structure
 
     Public Const NineteenCode As Short = &H13
     ''' <summary>
-    ''' &amp;HF030S is a Short literal, so its value is -4048. Widened to Integer, it becomes
-    ''' &amp;HFFFFF030.
+    ''' &amp;HF010S is a Short literal, so its value is -4080. Widened to Integer, it becomes
+    ''' &amp;HFFFFF010.
     ''' </summary>
-    Public Const ScMove As Short = &HF030S
+    Public Const ScMove As Short = &HF010S
 
     ''' <summary>
     ''' For the same reason, this value is -4000 as a Short.

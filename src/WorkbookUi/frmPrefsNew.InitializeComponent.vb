@@ -182,7 +182,7 @@ Partial Public Class frmPrefsNew
         ' Page 5: Footnotes and links, with the link preview.
         p = picPanel5
         chkShowFootnotes = Place(Of CheckBox)(p, 10, 10, 150, "Show footnotes")
-        CmdFoot2 = Place(Of Button)(p, 330, 8, 90, "Title Font...", 25)
+        CmdFoot2 = Place(Of Button)(p, 330, 8, 90, "Font...", 25)
         lblFootnoteFont = Place(Of Label)(p, 10, 71, 310, "Footnote Font:")
         CmdFontFootnote = Place(Of Button)(p, 330, 68, 90, "Font...", 25)
         _Text1_18 = Place(Of Label)(p, 10, 101, 150, "Footnote colour:")

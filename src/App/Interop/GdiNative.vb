@@ -50,10 +50,10 @@ Namespace App.Interop
         Declare Function LoadLibraryA Lib "kernel32" Alias "LoadLibraryA" (ByVal p0 As String) As Integer
 
         ''' <summary>
-        ''' CopyObjectData and CopyAddressData bind the same export. One passes variables by
-        ''' reference and the other passes raw addresses.
+        ''' CopyObjectData and CopyAddressData bind the same export. One passes the data of the
+        ''' variables themselves (source, then destination) and the other passes raw addresses.
         ''' </summary>
-        Declare Sub CopyObjectData Lib "apigid32.dll" Alias "agCopyData" (ByRef p0 As Object, ByRef p1 As Object, ByVal p2 As Integer)
+        Declare Sub CopyObjectData Lib "apigid32.dll" Alias "agCopyData" (<MarshalAs(UnmanagedType.AsAny)> ByVal p0 As Object, <[In](), Out(), MarshalAs(UnmanagedType.AsAny)> ByVal p1 As Object, ByVal p2 As Integer)
 
         Declare Sub CopyAddressData Lib "apigid32.dll" Alias "agCopyData" (ByVal p0 As Integer, ByVal p1 As Integer, ByVal p2 As Integer)
 
@@ -176,7 +176,7 @@ Namespace App.Interop
             Dim ClipPrecision As Byte
             Dim Quality As Byte
             Dim PitchAndFamily As Byte
-            <VBFixedArray(LF_FACESIZE - 1)> Dim FaceName() As Byte
+            <VBFixedArray(LF_FACESIZE - 1), MarshalAs(UnmanagedType.ByValArray, SizeConst:=LF_FACESIZE)> Dim FaceName() As Byte
             Sub InitializeFixedArray()
                 ReDim FaceName(LF_FACESIZE - 1)
             End Sub

@@ -64,16 +64,19 @@ Namespace App.Stacking
 
         Public Sub LoadFromFile()
             Dim line, item As String
+            Dim first As Short
+            first = Count + 1
             FileOpen(1, Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & "\Writer's Blocks\ATBStack.dat", OpenMode.Input)
             While Not EOF(1)
                 Input(1, line)
                 item = line
 
-                ' Pushing in file order reverses a saved stack, so a save followed by a load swaps
-                ' top and bottom.
+                ' The file lists the items top first, so they are pushed in file order and then
+                ' turned round, which puts the saved top back on top.
                 Push(item)
             End While
             FileClose(1)
+            If Count > first Then Array.Reverse(Items, first, Count - first + 1)
         End Sub
 
         Public Function GetCount() As Short
