@@ -1,336 +1,162 @@
-Option Strict Off
-Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Namespace WB_4014D
+<Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmPrefsNew
-    Inherits WB_4014D.frmBase
+    Inherits frmBase
 
-    Public Sub UpdatePPStats()
-        '
-        'This function will update the powerpanel view in toolbar list.
-        '
-        Dim i As Short
-        ' The caption and the stored flag follow the panel's visibility at the moment of the call.
-        If AppContext.MainFormAccessor.PowerPanelForm().Visible = False Then
-            ' Index 0 is never visited. The caption is only written when at least one entry is
-            ' disabled, so if none are, it keeps its current text.
-            For i = 1 To VB.UBound(WritersBlocks.State.AppSettings.ToolbarItems)
-                If WritersBlocks.State.AppSettings.ToggleStateList(i).IsEnabled = False Then
-                    AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools("id_DisplayHidePowerPanel").SharedProps.Caption = "Show Power Panel"
-                    ' Row 2 of the config table stores "0" for a hidden panel and "1" for a shown
-                    ' one.
-                    ApiState.ConfigState.BlockTitles(2, i) = "0"
-                End If
-            Next
-        Else
-            For i = 1 To VB.UBound(WritersBlocks.State.AppSettings.ToolbarItems)
-                If WritersBlocks.State.AppSettings.ToggleStateList(i).IsEnabled = False Then
-                    AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools("id_DisplayHidePowerPanel").SharedProps.Caption = "Hide Power Panel"
-                    ApiState.ConfigState.BlockTitles(2, i) = "1"
-                End If
-            Next
-        End If
-    End Sub
+    Private _components As System.ComponentModel.IContainer
 
-    Private Sub MarkSettingsChanged01(sender As Object, e As EventArgs) Handles AutoSaveText.TextChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged02(sender As Object, e As EventArgs) Handles ChkAutoArrange.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged03(sender As Object, e As EventArgs) Handles ChkAutoCen.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged04(sender As Object, e As EventArgs) Handles ChkAutoNumber.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged05(sender As Object, e As EventArgs) Handles ChkAutoSave.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged06(sender As Object, e As EventArgs) Handles ChkAutoScroll.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged07(sender As Object, e As EventArgs) Handles chkAutoType.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged08(sender As Object, e As EventArgs) Handles chkColumnBreak.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged09(sender As Object, e As EventArgs) Handles ChkFormatTool.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged10(sender As Object, e As EventArgs) Handles ChkGuides.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged11(sender As Object, e As EventArgs) Handles chkLeveling.CheckStateChanged
-        _preferenceState = 1
-    End Sub
+#Region "Windows Form Designer generated code "
+    Friend WithEvents picPanel5 As System.Windows.Forms.Panel
+    Friend WithEvents picPanel6 As System.Windows.Forms.Panel
+    Friend WithEvents lblMaxBlockSize As System.Windows.Forms.Label
+    ''' <summary>
+    ''' _Text1_20 is a Label, unlike _Text1_0 to _Text1_2, so setting it only changes displayed text
+    ''' and the user cannot edit it.
+    ''' </summary>
+    Friend WithEvents _Text1_20 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cboAutoMaxSize As System.Windows.Forms.ComboBox
+    Friend WithEvents chkAutoMaxSize As System.Windows.Forms.CheckBox
+    Friend WithEvents cboMaxBlockSize As System.Windows.Forms.ComboBox
+    Friend WithEvents lblScrollSpeed As System.Windows.Forms.Label
+    Friend WithEvents _Label1_0 As System.Windows.Forms.Label
+    Friend WithEvents _Label1_1 As System.Windows.Forms.Label
+    Friend WithEvents ChkAutoArrange As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkAutoCen As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkAutoNumber As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAutoSize As System.Windows.Forms.CheckBox
+    Friend WithEvents chkEnlargeOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbScrollSpeed As System.Windows.Forms.ComboBox
+    Friend WithEvents ChkAutoScroll As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkAutoSave As System.Windows.Forms.CheckBox
+    Friend WithEvents AutoSaveText As System.Windows.Forms.TextBox
+    Friend WithEvents cmdAutoTypeSettings As System.Windows.Forms.Button
+    Friend WithEvents chkAutoType As System.Windows.Forms.CheckBox
+    Friend WithEvents _Text1_4 As System.Windows.Forms.Label
+    Friend WithEvents _Text1_14 As System.Windows.Forms.Label
+    Friend WithEvents _Text1_13 As System.Windows.Forms.Label
+    Friend WithEvents ChkFormatTool As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkStandardTool As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkGuides As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkToolbox As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdColorShadow As System.Windows.Forms.Button
+    Friend WithEvents Picture5 As System.Windows.Forms.Panel
+    Friend WithEvents shpColorShadow As System.Windows.Forms.PictureBox
+    Friend WithEvents cmbZoomPref As System.Windows.Forms.ComboBox
+    Friend WithEvents Picture4 As System.Windows.Forms.Panel
+    Friend WithEvents shpBackgroundColor As System.Windows.Forms.PictureBox
+    Friend WithEvents cmdBackgroundColor As System.Windows.Forms.Button
+    Friend WithEvents chkColumnBreak As System.Windows.Forms.CheckBox
+    Friend WithEvents CmdColorBlocks As System.Windows.Forms.Button
+    Friend WithEvents CmdFontTitles As System.Windows.Forms.Button
+    Friend WithEvents CmdFontText As System.Windows.Forms.Button
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox21 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox10 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox23 As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel14 As System.Windows.Forms.Panel
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox11 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    ''' <summary>
+    ''' UltraFormManager draws the form's own frame through the four dock areas below. Dialog
+    ''' content belongs inside frmBase_Fill_Panel, because controls added to the form directly
+    ''' compete with the dock areas for the edges.
+    ''' </summary>
+    Friend WithEvents UltraFormManager1 As Infragistics.Win.UltraWinForm.UltraFormManager
+    Friend WithEvents frmBase_Fill_Panel As System.Windows.Forms.Panel
+    Friend WithEvents _frmBase_UltraFormManager_Dock_Area_Left As Infragistics.Win.UltraWinForm.UltraFormDockArea
+    Friend WithEvents _frmBase_UltraFormManager_Dock_Area_Right As Infragistics.Win.UltraWinForm.UltraFormDockArea
+    Friend WithEvents _frmBase_UltraFormManager_Dock_Area_Top As Infragistics.Win.UltraWinForm.UltraFormDockArea
+    Friend WithEvents _frmBase_UltraFormManager_Dock_Area_Bottom As Infragistics.Win.UltraWinForm.UltraFormDockArea
+    ''' <summary>
+    ''' The type is unqualified here, unlike the other declarations. It resolves through the
+    ''' project-level import of System.Windows.Forms, so removing that import breaks only these two
+    ''' lines.
+    ''' </summary>
+    Friend WithEvents Panel21 As Panel
+#End Region
 
     ''' <summary>
-    ''' This single handler covers two controls.
+    ''' Every field from here down starts at its type's default: Nothing for objects, arrays and
+    ''' strings, 0 for Short and False for Boolean. Anything read before the form fills it sees
+    ''' those values.
     ''' </summary>
-    Private Sub MarkSettingsChanged12(sender As Object, e As EventArgs) Handles ChkStandardTool.CheckStateChanged, chkEnableTouch.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged13(sender As Object, e As EventArgs) Handles ChkToolbox.CheckStateChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged14(sender As Object, e As EventArgs) Handles cmbBlockWeight.SelectedIndexChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged15(sender As Object, e As EventArgs) Handles cmbColWeight.SelectedIndexChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged16(sender As Object, e As EventArgs) Handles cmbScrollSpeed.SelectedIndexChanged
-        _preferenceState = 1
-    End Sub
+    Dim _lastControl As Control
+    Dim _shortValue1 As Short
+    Dim _shortValue2 As Short
+    Dim _shortValue3 As Short
+    Dim _shortValue4 As Short
+    Dim _shortValue5 As Short
+    Dim _shortValue6 As Short
+    Dim _shortValue7 As Short
+    Dim _shortValue8 As Short
 
     ''' <summary>
-    ''' Picking from the list can fire both TextChanged and SelectedIndexChanged. Both handlers set
-    ''' the same value, so running twice does no harm.
+    ''' The DataTables stay Nothing until assigned, so code that runs before loading must not touch
+    ''' their Rows.
     ''' </summary>
-    Private Sub MarkSettingsChanged17(sender As Object, e As EventArgs) Handles cmbZoomPref.TextChanged
-        _preferenceState = 1
-    End Sub
-
-    Private Sub MarkSettingsChanged18(sender As Object, e As EventArgs) Handles cmbZoomPref.SelectedIndexChanged
-        _preferenceState = 1
-    End Sub
-
-    'Autotype setting
-    Private Sub ShowPowerPanelOptions(sender As Object, e As EventArgs) Handles cmdAutoTypeSettings.Click
-        '
-        'This button event should shpw the autotype list in the form of a treeview.
-        'The user can choose to not correct certain entities if he/she wants to.
-        '
-        AppContext.MainFormAccessor.AutoTypeListForm().ShowDialog()
-        ' The auto-type list is applied however the dialog was closed, because the ShowDialog
-        ' result is not checked.
-        AppContext.MainFormAccessor.ApplyAutoTypeList(Nothing)
-    End Sub
-
-
-    'Background color button
-    Private Sub PickBackgroundColor(sender As Object, e As EventArgs) Handles cmdBackgroundColor.Click, shpBackgroundColor.Click
-
-        ' The caption shows which picker is open, and every exit path resets it to "Options".
-        Me.Text = "Options: Background Color"
-        ' From here on, any error skips the rest of the handler. Only the caption is restored, and
-        ' the custom colours are not written back.
-        On Error GoTo cmdBackgroundColorError
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.RecentDocumentPositions
-        ' The colour is kept as a string holding an OLE value packed as 0x00BBGGRR, so 255 opens
-        ' the picker on pure red and 16711680 on pure blue. Val turns unreadable text into 0,
-        ' which opens the picker on black instead of raising an error.
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(25, WritersBlocks.State.AppSettings.FontSizeIndex))))
-        If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            ' The integer OLE value is stored as a string, for example "255".
-            _backColorValue = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
-            shpBackgroundColor.BackColor = AppContext.MainFormAccessor.DialogHost().ColorPicker.Color
-            _preferenceState = 1
-        End If
-        ' This runs whether the user pressed OK or Cancel, so edits to the custom colour slots are
-        ' kept even when the chosen colour is not.
-        ApiState.ConfigState.RecentDocumentPositions = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
-        ' CustomColorWrite is looked up at run time through CObj. If the member cannot be found,
-        ' the error jumps to the label below and only the caption is restored.
-        CObj(_customColorHost).CustomColorWrite()
-        Me.Text = "Options"
-        AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)
-        Exit Sub
-cmdBackgroundColorError:
-        Me.Text = "Options"
-    End Sub
-
-    'Cancel command button
-    Private Sub CloseOptions(sender As Object, e As EventArgs) Handles CmdCancel.Click
-        '
-        'This button should close (unload) the preferences dialog and not save 
-        'any changes.
-        '
-        AppContext.MainFormAccessor.DiscardPreferenceChanges(Nothing)
-        ' Changes are discarded through the main form before this form closes.
-        Me.Close()
-    End Sub
-
-    'Col color command button
-    Private Sub PickColumnColor(sender As Object, e As EventArgs) Handles CmdColorGuides.Click, shpColorColumn.Click
-        Me.Text = "Options: Column Color"
-        On Error GoTo cmdColorGuidesError
-
-        ' Set initial RGB values
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.RecentDocumentPositions
-        ' The column colour is read from PageNotes row 22. The shadow colour is read from
-        ' BlockTitles row 22 and the background from BlockTitles row 25.
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(22, WritersBlocks.State.AppSettings.FontSizeIndex))))
-
-        ' Show color common dialog
-        If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            ' _fontSettings uses the same row numbers as PageNotes, so it needs at least 30
-            ' elements (0 to 29). The value is only staged here and is not written to ConfigState.
-            _fontSettings(22) = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
-            Me.shpColorColumn.BackColor = AppContext.MainFormAccessor.DialogHost().ColorPicker.Color
-            _preferenceState = 1
-        End If
-        ApiState.ConfigState.RecentDocumentPositions = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
-        CObj(_customColorHost).CustomColorWrite()
-        Me.Text = "Options"
-        Exit Sub
-cmdColorGuidesError:
-        Me.Text = "Options"
-    End Sub
-
-    'Shadow color command button
-    Private Sub PickShadowColor(sender As Object, e As EventArgs) Handles cmdColorShadow.Click, shpColorShadow.Click
-        Me.Text = "Options: Shadow Color"
-        On Error GoTo cmdColorShadowError
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.RecentDocumentPositions
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(22, WritersBlocks.State.AppSettings.FontSizeIndex))))
-        If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            ' The shadow colour is staged in its own field, not in _fontSettings.
-            _savedStringA = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
-            shpColorShadow.BackColor = AppContext.MainFormAccessor.DialogHost().ColorPicker.Color
-            _preferenceState = 1
-        End If
-        ApiState.ConfigState.RecentDocumentPositions = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
-        CObj(_customColorHost).CustomColorWrite()
-        Me.Text = "Options"
-        Exit Sub
-cmdColorShadowError:
-        Me.Text = "Options"
-    End Sub
-
-    Private Sub HandleNoOpClick(sender As Object, e As EventArgs) Handles CmdFontEditor.Click
-    End Sub
-
-    'Footnote font command button
-    Private Sub PickFootnoteFont(sender As Object, e As EventArgs) Handles CmdFontFootnote.Click, CmdFoot2.Click
-        On Error GoTo cmdFontFootnoteError
-        Me.Text = "Options: Footnote Font"
-        AppContext.MainFormAccessor.DialogHost().FontPicker.MinSize = 4
-        AppContext.MainFormAccessor.DialogHost().FontPicker.MaxSize = 48
-
-        ' Initialize font dialog to current footnote font
-        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(23, WritersBlocks.State.AppSettings.FontSizeIndex), CInt(ApiState.ConfigState.PageNotes(24, WritersBlocks.State.AppSettings.FontSizeIndex)), ApiState.ConfigState.PageNotes(25, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(26, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(27, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(28, WritersBlocks.State.AppSettings.FontSizeIndex))
-        ' If BuildFont returns Nothing, the picker keeps whatever font it last held.
-        If Font_Renamed IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = Font_Renamed
-        AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(29, WritersBlocks.State.AppSettings.FontSizeIndex))))
-        AppContext.MainFormAccessor.DialogHost().FontPicker.ShowColor = True
-
-        ' Show font common dialog
-        If AppContext.MainFormAccessor.DialogHost().FontPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            _fontSettings(23) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Name
-            ' Math.Round rounds halves to even, so 10.5 pt is stored as "10" and 11.5 pt as "12".
-            _fontSettings(24) = Math.Round(AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Size, 0)
-            ' These are stored as the strings "True" or "False".
-            _fontSettings(25) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Bold
-            _fontSettings(26) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Italic
-            _fontSettings(27) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Underline
-            _fontSettings(28) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Strikeout
-            _fontSettings(29) = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().FontPicker.Color)
-            ' This produces a label such as "Footnote Font:  Arial, 10 pt, Bold, Italic".
-            Me.lblFootnoteFont.Text = "Footnote Font:  " & Convert.ToString(_fontSettings(23)) & ", " & Convert.ToString(_fontSettings(24)) & " pt"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Bold = True Then Me.lblFootnoteFont.Text = Me.lblFootnoteFont.Text & ", Bold"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Italic = True Then Me.lblFootnoteFont.Text = Me.lblFootnoteFont.Text & ", Italic"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Underline = True Then Me.lblFootnoteFont.Text = Me.lblFootnoteFont.Text & ", Underline"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Strikeout = True Then Me.lblFootnoteFont.Text = Me.lblFootnoteFont.Text & ", Strikethru"
-            _preferenceState = 1
-        End If
-        ' The dialog host is closed and released whether the user pressed OK or Cancel. The error
-        ' path does the same.
-        AppContext.MainFormAccessor.DialogHost().Close()
-        AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)
-        Me.Text = "Options"
-        Exit Sub
-cmdFontFootnoteError:
-        Me.Text = "Options"
-        AppContext.MainFormAccessor.DialogHost().Close()
-        AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)
-    End Sub
-
-    'Title font command button
-    Private Sub PickTitleFont(sender As Object, e As EventArgs) Handles CmdFontTitles.Click
-        On Error GoTo cmdFontTitlesError
-        Me.Text = "Options: Title Font"
-
-        ' Initialize font dialog to current title font
-
-
-        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(0, WritersBlocks.State.AppSettings.FontSizeIndex), CInt(ApiState.ConfigState.PageNotes(1, WritersBlocks.State.AppSettings.FontSizeIndex)), ApiState.ConfigState.PageNotes(2, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(3, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(4, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(5, WritersBlocks.State.AppSettings.FontSizeIndex))
-        If Font_Renamed IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = Font_Renamed
-
-        AppContext.MainFormAccessor.DialogHost().FontPicker.MinSize = 4
-        ' Title fonts are limited to 4 to 12 pt, while footnote fonts allow 4 to 48 pt.
-        AppContext.MainFormAccessor.DialogHost().FontPicker.MaxSize = 12
-        AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(6, WritersBlocks.State.AppSettings.FontSizeIndex))))
-        AppContext.MainFormAccessor.DialogHost().FontPicker.ShowColor = True
-
-        ' Show font common dialog
-        If AppContext.MainFormAccessor.DialogHost().FontPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            _fontSettings(0) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Name
-            _fontSettings(1) = Math.Round(AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Size, 0)
-            _fontSettings(2) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Bold
-            _fontSettings(3) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Italic
-            _fontSettings(4) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Underline
-            _fontSettings(5) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Strikeout
-            _fontSettings(6) = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().FontPicker.Color)
-            Me.lblTitleFont.Text = "Title Font:  " & Convert.ToString(_fontSettings(0)) & ", " & Convert.ToString(_fontSettings(1)) & " pt"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Bold = True Then Me.lblTitleFont.Text = Me.lblTitleFont.Text & ", Bold"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Italic = True Then Me.lblTitleFont.Text = Me.lblTitleFont.Text & ", Italic"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Underline = True Then Me.lblTitleFont.Text = Me.lblTitleFont.Text & ", Underline"
-            If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Strikeout = True Then Me.lblTitleFont.Text = Me.lblTitleFont.Text & ", Strikethru"
-            _preferenceState = 1
-        End If
-        AppContext.MainFormAccessor.DialogHost().Close()
-        AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)
-        Me.Text = "Options"
-        Exit Sub
-cmdFontTitlesError:
-        Me.Text = "Options"
-        AppContext.MainFormAccessor.DialogHost().Close()
-        AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)
-    End Sub
-
+    Dim _preferencesTable As DataTable
+    Dim _layoutTable As DataTable
+    Dim _tagValue As Object
     ''' <summary>
-    ''' Each option is first reset to "0" and then set to "1" when its box is not Unchecked, so an
-    ''' Indeterminate box counts as on. Unlike the pickers, this writes straight into ConfigState
-    ''' for the current FontSizeIndex column.
+    ''' Calls on this field are made late-bound through CObj, so its members are resolved at run
+    ''' time.
     ''' </summary>
-    Private Sub SaveCheckboxStates()
+    Dim _customColorHost As frmBase
+    Dim _activeControl As Control
+    ''' <summary>
+    ''' This array is declared without bounds, so it is Nothing rather than empty until assigned.
+    ''' Check it before reading Length.
+    ''' </summary>
+    Dim _fontSettings As String()
+    Dim _shortValue9 As Short
+    ''' <summary>
+    ''' A value of 1 means something was changed since the settings were last shown.
+    ''' </summary>
+    Dim _preferenceState As Short
+    ''' <summary>
+    ''' The value 4 is the highest suffix of _imgArrow_0 to _imgArrow_4, not the number of images.
+    ''' Used as a Visual Basic upper bound (ReDim ImgArrow(4)), it gives five slots, indices 0 to 4,
+    ''' one per arrow control. Treating it as a count drops _imgArrow_4.
+    ''' </summary>
+    Const ArrowImageCount As Integer = 4
+    ''' <summary>
+    ''' As with the arrow bound, 2 is the top index of _lineLinkStyle_0 to _lineLinkStyle_2. That
+    ''' gives three slots, 0 to 2.
+    ''' </summary>
+    Const LinkStyleCount As Integer = 2
+    ''' <summary>
+    ''' The value 2 is the top index of _lineLinkWeight_0 to _lineLinkWeight_2, giving three slots.
+    ''' Adding a fourth weight label means raising this bound too.
+    ''' </summary>
+    Const LinkWeightCount As Integer = 2
+    Dim _savedStringA As String
+    Dim _backColorValue As String
+    ''' <summary>
+    ''' This flag is False until set. Change handlers that fire while controls are being filled can
+    ''' test it to tell loading apart from user edits.
+    ''' </summary>
+    Dim _isInitialized As Boolean
 
-        '
-        'This function should be written to read the control checkbuttons
-        'into the variables.
-        '
-        ApiState.ConfigState.BlockTitles(1, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoCen.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(1, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(4, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoArrange.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(4, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(5, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoScroll.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(5, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(16, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoNumber.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(16, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(17, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If chkAutoSize.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(17, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(26, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If chkAutoType.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(26, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-    End Sub
 End Class
 End Namespace
