@@ -104,9 +104,9 @@ Public Class DocumentTests
         w.ShowView(1)
         Assert.Equal("", Answering(DialogResult.Cancel, Sub() DocumentCommands.ApplyReplaceForMode(1)))
         w.ShowView(3)
-        AppContext.MainFormAccessor.Ga6Ba3Urj().EyLfBRFfRa = False
+        AppContext.MainFormAccessor.MainForm().ReplaceDialogOpened = False
         Assert.NotEqual("", Answering(DialogResult.Cancel, Sub() DocumentCommands.ApplyReplaceForMode(3)))
-        Assert.True(AppContext.MainFormAccessor.Ga6Ba3Urj().EyLfBRFfRa)
+        Assert.True(AppContext.MainFormAccessor.MainForm().ReplaceDialogOpened)
         w.ShowView(1)
     End Sub
 
@@ -114,8 +114,8 @@ Public Class DocumentTests
     Public Sub D3_NewDocumentWindowIsAnUntitledMdiChild()
         BlocksWindow()
         DocumentCommands.OpenNewDocumentWindow()
-        Dim slot As Integer = UBound(AppSettings.wGitf4RAl)
-        Dim w = AppSettings.wGitf4RAl(slot)
+        Dim slot As Integer = UBound(AppSettings.UntitledWindows)
+        Dim w = AppSettings.UntitledWindows(slot)
         Assert.Equal("Untitled:" & slot, w.Text)
         Assert.Equal(slot, CInt(w.Tag))
         Assert.True(w.Visible)
@@ -124,7 +124,7 @@ Public Class DocumentTests
         w.Close()
         Assert.True(AppSettings.ToggleStateList(slot).IsBold)
         DocumentCommands.OpenNewDocumentWindow()
-        Dim reopened = AppSettings.wGitf4RAl(slot)
+        Dim reopened = AppSettings.UntitledWindows(slot)
         Assert.NotSame(w, reopened)
         Assert.Equal("", reopened.Text5.Text)
         Assert.True(reopened.Visible)
@@ -135,7 +135,7 @@ Public Class DocumentTests
     Public Sub FindFreeWindowSlot_ReusesAFreedSlotElseGrowsBothArrays()
         BlocksWindow()
         Dim slot As Short = DocumentCommands.FindFreeWindowSlot()
-        Assert.Equal(CInt(slot), UBound(AppSettings.wGitf4RAl))
+        Assert.Equal(CInt(slot), UBound(AppSettings.UntitledWindows))
         Assert.Equal(CInt(slot), UBound(AppSettings.ToggleStateList))
         AppSettings.ToggleStateList(slot).IsBold = True
         AppSettings.ToggleStateList(slot).IsUnderline = True
@@ -193,7 +193,7 @@ Public Class DocumentTests
         Assert.Equal(w.ClientRectangle.Height - w.TXRuler1.Height, w.TXText1.Height)
         DocumentCommands.ToggleStatusBar(w)
         Assert.False(w.TXStatusBar1.Visible)
-        Dim toolbar As Control = AppContext.MainFormAccessor.Ga6Ba3Urj().Controls.Item("picToolbar")
+        Dim toolbar As Control = AppContext.MainFormAccessor.MainForm().Controls.Item("picToolbar")
         Dim shown As Boolean = toolbar.Visible
         DocumentCommands.ToggleToolbar(w)
         Assert.Equal(Not shown, toolbar.Visible)

@@ -142,14 +142,14 @@ Public Class MainWindowTests
         Dim frm = Main()
         frm.set_BlockFilePath("Golden Sunrise.isl")
         frm.ApplyThemeColors()
-        Assert.Equal(146, AppSettings.SelectionStart)
-        Assert.Equal(96, AppSettings.TIeaag83fg)
-        Assert.Equal(154, AppSettings.g7usc6sec)
+        Assert.Equal(146, AppSettings.ThemeColor1Red)
+        Assert.Equal(96, AppSettings.ThemeColor1Green)
+        Assert.Equal(154, AppSettings.ThemeColor3Green)
         ' A full path matches no style file name: the default colours.
         frm.set_BlockFilePath("/themes/Golden Sunrise.isl")
         frm.ApplyThemeColors()
-        Assert.Equal(125, AppSettings.SelectionStart)
-        Assert.Equal(75, AppSettings.g7usc6sec)
+        Assert.Equal(125, AppSettings.ThemeColor1Red)
+        Assert.Equal(75, AppSettings.ThemeColor3Green)
     End Sub
 
     <Fact>

@@ -22,7 +22,7 @@ Public Class OptionsTests
     Public Sub New()
         ConfigState.SizeSettingsTables()
         ' Windows a test opened stay open: their states keep the same length as the window list.
-        ReDim Preserve AppSettings.ToggleStateList(UBound(AppSettings.wGitf4RAl))
+        ReDim Preserve AppSettings.ToggleStateList(UBound(AppSettings.UntitledWindows))
         prefs = New frmPrefsNew()
         prefs.Show()
         Application.DoEvents()
@@ -186,8 +186,8 @@ Public Class OptionsTests
 
     <Fact>
     Public Sub O10_PowerPanelStateFollowsThePanel()
-        Dim windows() As frmBlocksNew = AppSettings.wGitf4RAl
-        ReDim AppSettings.wGitf4RAl(1)
+        Dim windows() As frmBlocksNew = AppSettings.UntitledWindows
+        ReDim AppSettings.UntitledWindows(1)
         ReDim AppSettings.ToggleStateList(1)
         Try
             AppContext.MainFormAccessor.PowerPanelForm().Visible = False
@@ -195,7 +195,7 @@ Public Class OptionsTests
             Assert.Equal("0", ConfigState.BlockTitles(2, 1))
             Assert.Equal("Show Power Panel", AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools("id_DisplayHidePowerPanel").SharedProps.Caption)
         Finally
-            AppSettings.wGitf4RAl = windows
+            AppSettings.UntitledWindows = windows
             ReDim AppSettings.ToggleStateList(UBound(windows))
         End Try
     End Sub

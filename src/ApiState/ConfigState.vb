@@ -231,7 +231,7 @@ Module ConfigState
 	''' "0"/"1" option flags (row 2 power panel shown), 22 shadow and 25 background colours;
 	''' BlockMetadata rows 0-3 margins in inches, 12 orientation (1 portrait, 2 landscape);
 	''' CellValues row 1 the block's index, row 2 "on" when the block is selected; ToggleStateList one
-	''' entry per window slot, as long as AppSettings.wGitf4RAl.
+	''' entry per window slot, as long as AppSettings.UntitledWindows.
 	''' </summary>
 	Public Sub SizeSettingsTables()
 		Dim n, i As Integer
@@ -269,7 +269,7 @@ Module ConfigState
 			CellValues(2, n) = "off"
 		Next
 		ReDim RecentDocumentPositions(15)
-		ReDim Preserve WritersBlocks.State.AppSettings.ToggleStateList(UBound(WritersBlocks.State.AppSettings.wGitf4RAl))
+		ReDim Preserve WritersBlocks.State.AppSettings.ToggleStateList(UBound(WritersBlocks.State.AppSettings.UntitledWindows))
 	End Sub
 End Module
 End Namespace

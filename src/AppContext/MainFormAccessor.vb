@@ -25,13 +25,6 @@ Partial Public Module MainFormAccessor
     End Function
 
     ''' <summary>
-    ''' The main window (the MDI parent of the document windows).
-    ''' </summary>
-    Friend Function Ga6Ba3Urj() As PageViewer.BlockEditorForm
-        Return My.Forms.BlockEditorForm
-    End Function
-
-    ''' <summary>
     ''' The main window (its print preview host).
     ''' </summary>
     Friend Function GetMdiForm() As PageViewer.BlockEditorForm
@@ -75,13 +68,6 @@ Partial Public Module MainFormAccessor
     End Function
 
     ''' <summary>
-    ''' The dialog host (its open-file dialog hm).
-    ''' </summary>
-    Public Function xm1gQZlDk() As DialogHostForm
-        Return DialogHost()
-    End Function
-
-    ''' <summary>
     ''' Lets the dialog host go; the next DialogHost call makes a new one.
     ''' </summary>
     Public Sub ReleaseDialogHost(ByVal unused As Object)
@@ -102,7 +88,7 @@ Public Class DialogHostForm
     ''' </summary>
     Public ColorPicker As New ColorDialog
     Public FontPicker As New FontDialog
-    Public hm As New OpenFileDialog
+    Public FilePicker As New OpenFileDialog
 
     ''' <summary>
     ''' Makes the small host, kept out of the taskbar.
@@ -120,7 +106,7 @@ Public Class DialogHostForm
         If disposing Then
             ColorPicker.Dispose()
             FontPicker.Dispose()
-            hm.Dispose()
+            FilePicker.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub

@@ -13,7 +13,7 @@ Partial Friend Class BoldToggleForm
     ''' </summary>
     Public Sub ToggleBoldFont()
 
-        setcolors()
+        SyncBoldTargetWindow()
 
         Dim lngTemp As Object
         Dim strActiveControl As Object
@@ -26,10 +26,10 @@ Partial Friend Class BoldToggleForm
         ' This cast throws if the active form does not inherit frmBase.
         oCtl = CType(ActiveForm, WB_4014D.frmBase).MyActiveControl
         ' -1 (True) sets bold, anything else clears it: the opposite of the focused field's font.
-        lngTemp = CInt(Not ecfmPuNot0.MyActiveControl.Font.Bold)
+        lngTemp = CInt(Not _boldTargetWindow.MyActiveControl.Font.Bold)
 
-        ecfmPuNot0.Setting_Block_Font = 1
-        ecfmPuNot0.Setting_Footnote_Font = 1
+        _boldTargetWindow.Setting_Block_Font = 1
+        _boldTargetWindow.Setting_Footnote_Font = 1
 
 
         Dim intTag As Integer
@@ -37,7 +37,7 @@ Partial Friend Class BoldToggleForm
         Me.Cursor = Cursors.WaitCursor
 
         ' VB Or does not short-circuit, so both operands are always evaluated.
-        If ecfmPuNot0.T = 0 Or ecfmPuNot0.ModeBOS <> 1 Then
+        If _boldTargetWindow.T = 0 Or _boldTargetWindow.ModeBOS <> 1 Then
 
             ' When AutosaveCount is 1, only block titles (Task and Text5) are changed, and only
             ' from a TextBox or RichTextBox other than UserLabel.
@@ -45,65 +45,65 @@ Partial Friend Class BoldToggleForm
 
                 ' A TX Text Control is accepted only in this branch. The multi-block and
                 ' title-only paths test for TextBox and RichTextBox alone.
-                If TypeOf ecfmPuNot0.MyActiveControl Is TextBox Or _
-                    TypeOf ecfmPuNot0.MyActiveControl Is RichTextBox Or _
-                    TypeOf ecfmPuNot0.MyActiveControl Is TXTextControl.TextControl Then
+                If TypeOf _boldTargetWindow.MyActiveControl Is TextBox Or _
+                    TypeOf _boldTargetWindow.MyActiveControl Is RichTextBox Or _
+                    TypeOf _boldTargetWindow.MyActiveControl Is TXTextControl.TextControl Then
 
 
                     ' Dispatch is by control Name, so renaming a control on the form silently
                     ' moves it to Case Else.
-                    Select Case ecfmPuNot0.MyActiveControl.Name
+                    Select Case _boldTargetWindow.MyActiveControl.Name
 
                         Case "UserLabel"
 
                             ' The Undo_ call runs before the font is changed, so whatever it
                             ' records reflects the prior state. Each case keeps this order.
-                            ecfmPuNot0.UndoRedo = 0
-                            ecfmPuNot0.Undo_ColumnFont()
+                            _boldTargetWindow.UndoRedo = 0
+                            _boldTargetWindow.Undo_ColumnFont()
 
                             Select Case lngTemp
 
                                 Case -1
 
-                                    CType(ecfmPuNot0.MyActiveControl, RichTextBox).Font = VB6.FontChangeBold(CType(ecfmPuNot0.MyActiveControl, RichTextBox).Font, True)
+                                    CType(_boldTargetWindow.MyActiveControl, RichTextBox).Font = VB6.FontChangeBold(CType(_boldTargetWindow.MyActiveControl, RichTextBox).Font, True)
 
-                                    ecfmPuNot0.UserLabel(ecfmPuNot0.UClicked).Font = VB6.FontChangeBold(ecfmPuNot0.UserLabel(ecfmPuNot0.UClicked).Font, True)
+                                    _boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font = VB6.FontChangeBold(_boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font, True)
 
                                 Case Else
-                                    ecfmPuNot0.MyActiveControl.Font = VB6.FontChangeBold(ecfmPuNot0.MyActiveControl.Font, False)
-                                    ecfmPuNot0.UserLabel(ecfmPuNot0.UClicked).Font = VB6.FontChangeBold(ecfmPuNot0.UserLabel(ecfmPuNot0.UClicked).Font, False)
+                                    _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, False)
+                                    _boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font = VB6.FontChangeBold(_boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font, False)
 
                             End Select
 
                         Case "Text5"
 
-                            ecfmPuNot0.UndoRedo = 0
-                            ecfmPuNot0.Undo_BlockTitleFont()
+                            _boldTargetWindow.UndoRedo = 0
+                            _boldTargetWindow.Undo_BlockTitleFont()
 
                             Select Case lngTemp
 
                                 Case -1
 
-                                    ecfmPuNot0.MyActiveControl.Font = VB6.FontChangeBold(ecfmPuNot0.MyActiveControl.Font, True)
-                                    ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font, True)
+                                    _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, True)
+                                    _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, True)
 
                                 Case Else
-                                    ecfmPuNot0.MyActiveControl.Font = VB6.FontChangeBold(ecfmPuNot0.MyActiveControl.Font, False)
-                                    ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font, False)
+                                    _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, False)
+                                    _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, False)
 
                             End Select
 
                         Case "Text3"
 
-                            ecfmPuNot0.UndoRedo = 0
-                            ecfmPuNot0.Undo_BlockTextFont()
-                            selStart = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart
-                            selLen = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength
+                            _boldTargetWindow.UndoRedo = 0
+                            _boldTargetWindow.Undo_BlockTextFont()
+                            selStart = CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionStart
+                            selLen = CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionLength
 
 
                             ' The new value is the inverse of Bold at the caret or in the
                             ' selection; a selection in several fonts takes the box's font.
-                            If CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength = 0 Then
+                            If CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionLength = 0 Then
 
                                 'font bold opposite of selection start
                                 oCtl.SelectionFont = VB6.FontChangeBold(oCtl.SelectionFont, Not CType(oCtl, RichTextBox).SelectionFont.Bold)
@@ -112,20 +112,20 @@ Partial Friend Class BoldToggleForm
                                 oCtl.SelectionFont = VB6.FontChangeBold(If(oCtl.SelectionFont, oCtl.Font), Not If(CType(oCtl, RichTextBox).SelectionFont, oCtl.Font).Bold)
                             End If
 
-                            CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart = selStart
-                            CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength = selLen
+                            CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionStart = selStart
+                            CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionLength = selLen
 
 
                         ' Bold is read from the selection, but Font is set on the whole footnote
                         ' box, so all of its text changes together.
                         Case "Text3f"
 
-                            ecfmPuNot0.UndoRedo = 0
-                            ecfmPuNot0.Undo_BlockFootNoteFont()
-                            selStart = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart
-                            selLen = CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength
+                            _boldTargetWindow.UndoRedo = 0
+                            _boldTargetWindow.Undo_BlockFootNoteFont()
+                            selStart = CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionStart
+                            selLen = CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionLength
 
-                            If CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength = 0 Then
+                            If CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionLength = 0 Then
 
                                 'font bold opposite of selection start
                                 oCtl.Font = VB6.FontChangeBold(oCtl.Font, Not CType(oCtl, RichTextBox).SelectionFont.Bold)
@@ -134,47 +134,47 @@ Partial Friend Class BoldToggleForm
                                 oCtl.Font = VB6.FontChangeBold(oCtl.Font, Not If(CType(oCtl, RichTextBox).SelectionFont, oCtl.Font).Bold)
                             End If
 
-                            CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionStart = selStart
-                            CType(ecfmPuNot0.MyActiveControl, RichTextBox).SelectionLength = selLen
+                            CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionStart = selStart
+                            CType(_boldTargetWindow.MyActiveControl, RichTextBox).SelectionLength = selLen
 
 
                         ' No undo state is recorded for TXText1 or TXText2.
                         Case "TXText1"
 
-                            If ecfmPuNot0.TXText1.Font.Bold = False Then
-                                ecfmPuNot0.TXText1.Font = VB6.FontChangeBold(ecfmPuNot0.TXText1.Font, True)
+                            If _boldTargetWindow.TXText1.Font.Bold = False Then
+                                _boldTargetWindow.TXText1.Font = VB6.FontChangeBold(_boldTargetWindow.TXText1.Font, True)
                             Else
-                                ecfmPuNot0.TXText1.Font = VB6.FontChangeBold(ecfmPuNot0.TXText1.Font, False)
+                                _boldTargetWindow.TXText1.Font = VB6.FontChangeBold(_boldTargetWindow.TXText1.Font, False)
                             End If
 
                         Case "TXText2"
 
-                            If ecfmPuNot0.TXText2.FontBold = False Then
-                                ecfmPuNot0.TXText2.Font = VB6.FontChangeBold(ecfmPuNot0.TXText2.Font, True)
+                            If _boldTargetWindow.TXText2.FontBold = False Then
+                                _boldTargetWindow.TXText2.Font = VB6.FontChangeBold(_boldTargetWindow.TXText2.Font, True)
                             Else
-                                ecfmPuNot0.TXText2.Font = VB6.FontChangeBold(ecfmPuNot0.TXText2.Font, False)
+                                _boldTargetWindow.TXText2.Font = VB6.FontChangeBold(_boldTargetWindow.TXText2.Font, False)
                             End If
 
                         Case Else
 
                             'toggle font: bold
 
-                            ecfmPuNot0.UndoRedo = 0
+                            _boldTargetWindow.UndoRedo = 0
 
                             Select Case lngTemp
 
                                 Case -1
 
-                                    ecfmPuNot0.MyActiveControl.Font = VB6.FontChangeBold(ecfmPuNot0.MyActiveControl.Font, True)
+                                    _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, True)
 
                                 Case Else
 
-                                    ecfmPuNot0.MyActiveControl.Font = VB6.FontChangeBold(ecfmPuNot0.MyActiveControl.Font, False)
+                                    _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, False)
 
                             End Select
 
                             ' Val returns 0 when Tag is empty or non-numeric.
-                            intTag = Val(ecfmPuNot0.MyActiveControl.Tag)
+                            intTag = Val(_boldTargetWindow.MyActiveControl.Tag)
 
                     End Select
 
@@ -183,25 +183,25 @@ Partial Friend Class BoldToggleForm
             Else
 
                 ' Only the title controls are changed on this path, whichever field has focus.
-                If TypeOf ecfmPuNot0.MyActiveControl Is TextBox Or _
-                TypeOf ecfmPuNot0.MyActiveControl Is RichTextBox Then
-                    If ecfmPuNot0.MyActiveControl.Name <> "UserLabel" Then
-                        ecfmPuNot0.UndoRedo = 0
-                        ecfmPuNot0.Undo_BlockTitleFont()
+                If TypeOf _boldTargetWindow.MyActiveControl Is TextBox Or _
+                TypeOf _boldTargetWindow.MyActiveControl Is RichTextBox Then
+                    If _boldTargetWindow.MyActiveControl.Name <> "UserLabel" Then
+                        _boldTargetWindow.UndoRedo = 0
+                        _boldTargetWindow.Undo_BlockTitleFont()
 
 
                         Select Case lngTemp
 
                             Case -1
 
-                                ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font, True)
+                                _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, True)
 
-                                ecfmPuNot0.Text5.Font = VB6.FontChangeBold(ecfmPuNot0.Text5.Font, True)
+                                _boldTargetWindow.Text5.Font = VB6.FontChangeBold(_boldTargetWindow.Text5.Font, True)
 
                             Case Else
 
-                                ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ecfmPuNot0.ZClicked).Font, False)
-                                ecfmPuNot0.Text5.Font = VB6.FontChangeBold(ecfmPuNot0.Text5.Font, False)
+                                _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, False)
+                                _boldTargetWindow.Text5.Font = VB6.FontChangeBold(_boldTargetWindow.Text5.Font, False)
 
                         End Select
                     End If
@@ -216,7 +216,7 @@ Partial Friend Class BoldToggleForm
 
             Me.Cursor = Cursors.WaitCursor
 
-            ecfmPuNot0.CopySelectDat()
+            _boldTargetWindow.CopySelectDat()
 
             ' This is set before the loop, on both the normal and title-only routes.
             AppContext.MainFormAccessor.ExecuteRecord_SelectBlock().iFirstRecord = 1
@@ -229,25 +229,25 @@ Partial Friend Class BoldToggleForm
 
             ' When the focused control is neither a TextBox nor a RichTextBox, no undo is
             ' recorded, but the loop below still runs.
-            Select Case TypeOf ecfmPuNot0.MyActiveControl Is TextBox Or _
-            TypeOf ecfmPuNot0.MyActiveControl Is RichTextBox
+            Select Case TypeOf _boldTargetWindow.MyActiveControl Is TextBox Or _
+            TypeOf _boldTargetWindow.MyActiveControl Is RichTextBox
 
                 Case True
-                    strActiveControl = ecfmPuNot0.MyActiveControl.Name
+                    strActiveControl = _boldTargetWindow.MyActiveControl.Name
                     Select Case strActiveControl
 
                         Case "Text5"
-                            ecfmPuNot0.UndoRedo = 0
-                            ecfmPuNot0.Undo_BlockTitleFont()
+                            _boldTargetWindow.UndoRedo = 0
+                            _boldTargetWindow.Undo_BlockTitleFont()
 
                         Case "Text3"
-                            ecfmPuNot0.UndoRedo = 0
-                            ecfmPuNot0.Undo_BlockTextFont()
+                            _boldTargetWindow.UndoRedo = 0
+                            _boldTargetWindow.Undo_BlockTextFont()
 
 
                         Case "Text3f"
-                            ecfmPuNot0.UndoRedo = 0
-                            ecfmPuNot0.Undo_BlockFootNoteFont()
+                            _boldTargetWindow.UndoRedo = 0
+                            _boldTargetWindow.Undo_BlockFootNoteFont()
 
                     End Select
 
@@ -258,14 +258,14 @@ Partial Friend Class BoldToggleForm
 skip1:
 
 
-            ecfmPuNot0.UndoRedo = 0
-            ecfmPuNot0.Undo_BlockTitleFont()
+            _boldTargetWindow.UndoRedo = 0
+            _boldTargetWindow.Undo_BlockTitleFont()
 
 skip2:
 
             ' Column 2 of CellValues marks a selected row with "on". Column 1 holds the index into
             ' the Task, Text3 and Text3f arrays.
-            For i = 1 To ecfmPuNot0.T
+            For i = 1 To _boldTargetWindow.T
 
                 If ApiState.ConfigState.CellValues(2, i) = "on" Then
 
@@ -274,11 +274,11 @@ skip2:
                         GoTo skip5
                     End If
 
-                    Select Case TypeOf ecfmPuNot0.MyActiveControl Is TextBox Or _
-                    TypeOf ecfmPuNot0.MyActiveControl Is RichTextBox
+                    Select Case TypeOf _boldTargetWindow.MyActiveControl Is TextBox Or _
+                    TypeOf _boldTargetWindow.MyActiveControl Is RichTextBox
 
                         Case True
-                            strActiveControl = ecfmPuNot0.MyActiveControl.Name
+                            strActiveControl = _boldTargetWindow.MyActiveControl.Name
 
                             Select Case strActiveControl
 
@@ -288,13 +288,13 @@ skip2:
 
                                         Case -1
 
-                                            ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font, True)
-                                            ecfmPuNot0.Text5.Font = VB6.FontChangeBold(ecfmPuNot0.Text5.Font, True)
+                                            _boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font, True)
+                                            _boldTargetWindow.Text5.Font = VB6.FontChangeBold(_boldTargetWindow.Text5.Font, True)
 
 
                                         Case Else
-                                            ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font, False)
-                                            ecfmPuNot0.Text5.Font = VB6.FontChangeBold(ecfmPuNot0.Text5.Font, False)
+                                            _boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font, False)
+                                            _boldTargetWindow.Text5.Font = VB6.FontChangeBold(_boldTargetWindow.Text5.Font, False)
 
                                     End Select
 
@@ -304,40 +304,40 @@ skip2:
                                     ' The whole text is selected before Font is set, and the
                                     ' selection is collapsed afterwards, so each block's text
                                     ' changes as one unit.
-                                    ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionStart = 0
-                                    ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionLength = Len(ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).Text)
+                                    _boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionStart = 0
+                                    _boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionLength = Len(_boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).Text)
 
                                     Select Case lngTemp
 
                                         Case -1
 
-                                            ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).Font, True)
+                                            _boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).Font, True)
 
 
                                         Case Else
-                                            ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).Font, False)
+                                            _boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).Font, False)
 
                                     End Select
-                                    ecfmPuNot0.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionLength = 0
+                                    _boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionLength = 0
 
                                 Case "Text3f"
 
-                                    ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionStart = 0
-                                    ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionLength = Len(ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).Text)
+                                    _boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionStart = 0
+                                    _boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionLength = Len(_boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).Text)
 
                                     Select Case lngTemp
 
                                         Case -1
 
-                                            ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).Font, True)
+                                            _boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).Font, True)
 
 
                                         Case Else
 
-                                            ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).Font, False)
+                                            _boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).Font, False)
 
                                     End Select
-                                    ecfmPuNot0.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionLength = 0
+                                    _boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionLength = 0
 
                             End Select
 
@@ -351,11 +351,11 @@ skip5:
 
                         Case -1
 
-                            ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font, True)
+                            _boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font, True)
 
                         Case Else
 
-                            ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(ecfmPuNot0.Task(ApiState.ConfigState.CellValues(1, i)).Font, False)
+                            _boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font = VB6.FontChangeBold(_boldTargetWindow.Task(ApiState.ConfigState.CellValues(1, i)).Font, False)
 
                     End Select
 
@@ -364,7 +364,7 @@ skip3:
 
             Next
 
-            ecfmPuNot0.edTitle()
+            _boldTargetWindow.edTitle()
 
 
             Me.Cursor = Cursors.Default
@@ -372,15 +372,15 @@ skip3:
 
         ' The block is marked modified and flagged for redraw on every path, including when no
         ' font was changed.
-        WritersBlocks.State.AppSettings.ToggleStateList(ecfmPuNot0.Tag).Modified = True
-        WritersBlocks.State.AppSettings.ToggleStateList(ecfmPuNot0.Tag).NeedsRedraw = True
+        WritersBlocks.State.AppSettings.ToggleStateList(_boldTargetWindow.Tag).Modified = True
+        WritersBlocks.State.AppSettings.ToggleStateList(_boldTargetWindow.Tag).NeedsRedraw = True
 
-        ecfmPuNot0.MyActiveControl.Focus()
+        _boldTargetWindow.MyActiveControl.Focus()
 
         Me.Cursor = Cursors.Default
 
-        ecfmPuNot0.Setting_Block_Font = 0
-        ecfmPuNot0.Setting_Footnote_Font = 0
+        _boldTargetWindow.Setting_Block_Font = 0
+        _boldTargetWindow.Setting_Footnote_Font = 0
 
 
     End Sub

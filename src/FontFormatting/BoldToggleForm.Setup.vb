@@ -24,9 +24,9 @@ Partial Friend Class BoldToggleForm
     ''' </summary>
     Private Const MinPanelWidth As Integer = MinimumFormWidth
     ''' <summary>
-    ''' The active blocks window that ToggleBoldFont works on (set by setcolors).
+    ''' The active blocks window that ToggleBoldFont works on (set by SyncBoldTargetWindow).
     ''' </summary>
-    Private ecfmPuNot0 As Object
+    Private _boldTargetWindow As Object
     ''' <summary>
     ''' The panel menu's commands (the ContextMenu's items).
     ''' </summary>
@@ -128,8 +128,8 @@ Partial Friend Class BoldToggleForm
     ''' <summary>
     ''' Before ToggleBoldFont: the active blocks window is the one whose fields it sets.
     ''' </summary>
-    Private Sub setcolors()
-        ecfmPuNot0 = AppContext.MainFormAccessor.GetBlocksForm()
+    Private Sub SyncBoldTargetWindow()
+        _boldTargetWindow = AppContext.MainFormAccessor.GetBlocksForm()
     End Sub
 
     ''' <summary>

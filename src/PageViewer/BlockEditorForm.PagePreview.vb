@@ -5,9 +5,9 @@ Namespace PageViewer
 Partial Friend Class BlockEditorForm
 	Inherits WB_4014D.frmBase
 
-	Private o6mfnEFSLE As Integer
+	Private _pageWidth As Integer
 	Private _pageHeight As Integer
-	Private jI3fgab0GV As Integer
+	Private _clickedPageNumber As Integer
 	Private _textControl As TXTextControl.TextControlBase
 	Private _zoomFactor As Short
 	
@@ -126,17 +126,17 @@ Partial Friend Class BlockEditorForm
 			If TwoPageView Then
 				
 				' Each page gets half the width less 400 twips of margins. With a width of 8400,
-				' o6mfnEFSLE 12240 and _pageHeight 15840, lnW is 4000 and lnH is about 5176. If
+				' _pageWidth 12240 and _pageHeight 15840, lnW is 4000 and lnH is about 5176. If
 				' either size is zero, the Integer assignment throws OverflowException.
 				lnW = (Compatibility.VB6.PixelsToTwipsX(PicMain.Width) - 400) / 2
-				lnH = (_pageHeight * lnW) / o6mfnEFSLE
+				lnH = (_pageHeight * lnW) / _pageWidth
 				
 				
 				' When too tall, the height is capped and the width follows the ratio. The spare
 				' width is then split into three equal gaps, left, between and right.
 				If lnH > Compatibility.VB6.PixelsToTwipsY(PicMain.Height) - 300 Then
 					lnH = Compatibility.VB6.PixelsToTwipsY(PicMain.Height) - 300
-					lnW = (o6mfnEFSLE * lnH) / _pageHeight
+					lnW = (_pageWidth * lnH) / _pageHeight
 					picPage1.Left = Compatibility.VB6.TwipsToPixelsX((Compatibility.VB6.PixelsToTwipsX(PicMain.Width) - 2 * lnW) / 3)
 					picPage1.Top = Compatibility.VB6.TwipsToPixelsY(100)
 					picPage2.Left = Compatibility.VB6.TwipsToPixelsX(lnW + 2 * ((Compatibility.VB6.PixelsToTwipsX(PicMain.Width) - 2 * lnW) / 3))
@@ -158,12 +158,12 @@ Partial Friend Class BlockEditorForm
 				
 				' Set Height First
 				lnH = Compatibility.VB6.PixelsToTwipsY(PicMain.Height) - 300
-				lnW = (o6mfnEFSLE * lnH) / _pageHeight
+				lnW = (_pageWidth * lnH) / _pageHeight
 				
 				' Check Width
 				If lnW > Compatibility.VB6.PixelsToTwipsX(PicMain.Width) - 300 Then
 					lnW = Compatibility.VB6.PixelsToTwipsX(PicMain.Width) - 300
-					lnH = (_pageHeight * lnW) / o6mfnEFSLE
+					lnH = (_pageHeight * lnW) / _pageWidth
 					picPage1.Top = Compatibility.VB6.TwipsToPixelsY((Compatibility.VB6.PixelsToTwipsY(PicMain.Height) - lnH) / 2)
 					picPage1.Left = Compatibility.VB6.TwipsToPixelsX(100)
 				Else
@@ -206,10 +206,10 @@ Partial Friend Class BlockEditorForm
 			picPage2.Visible = False
 			
 			If PageStepOffset = 1 Then 
-				picPage1.Width = Compatibility.VB6.TwipsToPixelsX(o6mfnEFSLE * 0.75)
+				picPage1.Width = Compatibility.VB6.TwipsToPixelsX(_pageWidth * 0.75)
 				picPage1.Height = Compatibility.VB6.TwipsToPixelsY(_pageHeight * 0.75)
 			Else
-				picPage1.Width = Compatibility.VB6.TwipsToPixelsX(o6mfnEFSLE)
+				picPage1.Width = Compatibility.VB6.TwipsToPixelsX(_pageWidth)
 				picPage1.Height = Compatibility.VB6.TwipsToPixelsY(_pageHeight)
 			End If
 			
@@ -220,7 +220,7 @@ Partial Friend Class BlockEditorForm
 			
 		End If
 		
-		VqfaiIE43y()
+		ShowCurrentPage()
 		
 		LayoutViewport()
 		RefreshPages()
@@ -243,9 +243,9 @@ Partial Friend Class BlockEditorForm
 	''' </summary>
 	Public Sub AttachTextControl(ByRef TX As TXTextControl.TextControl)
 		_textControl = TX
-		o6mfnEFSLE = _textControl.PageSize.Width
+		_pageWidth = _textControl.PageSize.Width
 		_pageHeight = _textControl.PageSize.Height
-		jI3fgab0GV = 1
+		_clickedPageNumber = 1
 		_zoomFactor = _textControl.ZoomFactor
 		PageStepOffset = 0
 		TwoPageView = False
@@ -253,7 +253,7 @@ Partial Friend Class BlockEditorForm
 		picPage2.Visible = False
 		scrollH.Visible = False
 		scrollV.Visible = False
-		VqfaiIE43y()
+		ShowCurrentPage()
 		LayoutViewport()
 		
 	End Sub
@@ -306,12 +306,12 @@ Partial Friend Class BlockEditorForm
         Dim lnPage1PgHeight As Integer
 
         If nButtons = 1 Then
-            ' Clicking stops advancing once jI3fgab0GV equals the document's page count.
-            If jI3fgab0GV = _textControl.Pages Then Exit Sub
+            ' Clicking stops advancing once _clickedPageNumber equals the document's page count.
+            If _clickedPageNumber = _textControl.Pages Then Exit Sub
             lnPage1PgWidth = Compatibility.VB6.PixelsToTwipsX(picPage1.Width)
             lnPage1PgHeight = Compatibility.VB6.PixelsToTwipsY(picPage1.Height)
             If nShift = 0 Then
-                jI3fgab0GV = jI3fgab0GV + 1
+                _clickedPageNumber = _clickedPageNumber + 1
                 ApplyViewMode((PageStepOffset + 1))
             End If
 
@@ -516,7 +516,7 @@ Partial Friend Class BlockEditorForm
 		
 		sSection = "Options"
 		sKey = "AlwaysOpenLastAccessedDocument"
-		tmpData.Value = CStr(AppContext.MainFormAccessor.Ga6Ba3Urj().get_IsFormattingEnabled())
+		tmpData.Value = CStr(AppContext.MainFormAccessor.MainForm().get_IsFormattingEnabled())
 		sValue = VB.Trim(tmpData.Value)
 		nReturnCode = ApiState.ConfigState.WritePrivateProfileString(sSection, sKey, sValue, sINIFile)
 		

@@ -25,7 +25,7 @@ Partial Friend Class BlockEditorForm
     ''' <summary>
     ''' Set True just before the replace dialog of the active blocks window opens.
     ''' </summary>
-    Public EyLfBRFfRa As Boolean
+    Public ReplaceDialogOpened As Boolean
     ''' <summary>
     ''' While False every close of the power panel is cancelled; it is set True when the main
     ''' window closes, so the panel can close with it.
@@ -67,7 +67,7 @@ Partial Friend Class BlockEditorForm
     ''' Builds the given main window's controls and toolbars (its InitializeComponent); the
     ''' constructor calls it first.
     ''' </summary>
-    Private Sub magiclx(ByVal frm As BlockEditorForm)
+    Private Sub InitializeForm(ByVal frm As BlockEditorForm)
         frm.InitializeComponent()
     End Sub
 
@@ -112,9 +112,9 @@ Partial Friend Class BlockEditorForm
     ''' Reads the page size and zoom of the attached text control again, so the pages drawn next
     ''' follow the document.
     ''' </summary>
-    Private Sub H1KaPokYW8()
+    Private Sub ReloadPageSize()
         If _textControl Is Nothing Then Exit Sub
-        o6mfnEFSLE = _textControl.PageSize.Width
+        _pageWidth = _textControl.PageSize.Width
         _pageHeight = _textControl.PageSize.Height
         _zoomFactor = _textControl.ZoomFactor
     End Sub
@@ -123,7 +123,7 @@ Partial Friend Class BlockEditorForm
     ''' Keeps CurrentPage within the document's pages and shows it in lblPage, before the pages
     ''' are laid out or refreshed.
     ''' </summary>
-    Private Sub VqfaiIE43y()
+    Private Sub ShowCurrentPage()
         Dim pages As Integer = 1
         If _textControl IsNot Nothing Then pages = Math.Max(1, _textControl.Pages)
         CurrentPage = Math.Min(Math.Max(CurrentPage, 1), pages)
@@ -134,7 +134,7 @@ Partial Friend Class BlockEditorForm
     ''' Sets the page header text that Page Setup keeps for the active blocks window (BlockMetadata
     ''' row 6) and marks the document modified.
     ''' </summary>
-    Private Sub W8l1rO3uV(ByVal text As String)
+    Private Sub SetPageHeaderText(ByVal text As String)
         ConfigState.BlockMetadata(6, AppSettings.FontSizeIndex) = text
         IsModified = True
     End Sub

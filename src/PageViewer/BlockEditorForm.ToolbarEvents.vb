@@ -78,7 +78,7 @@ Friend Partial Class BlockEditorForm
 
     End Sub
 
-    Private Sub xara4fZ880_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdHidePrev.MouseUp
+    Private Sub HandlePreviewMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmdHidePrev.MouseUp
 
         Dim button As Short = CInt(e.Button) \ &H100000
         Dim shift As Short = CInt(ModifierKeys) \ 65536
@@ -121,13 +121,13 @@ Friend Partial Class BlockEditorForm
 
     Public Sub OnSettingsClick(ByVal sender As Object, ByVal e As EventArgs)
 
-        AppSettings.aee()
+        AppSettings.ShowOptionsDialog()
 
     End Sub
 
     Public Sub OnClearHeaderClick(ByVal sender As Object, ByVal e As EventArgs)
         ConfigState.HeaderText = ""
-        W8l1rO3uV("")
+        SetPageHeaderText("")
 
     End Sub
 
@@ -144,7 +144,7 @@ Friend Partial Class BlockEditorForm
     ''' </summary>
     Private Sub OnZoomToolDropdown(ByVal sender As Object, ByVal e As ToolDropdownEventArgs) Handles SSActiveToolBars1New.AfterToolCloseup
 
-        H1KaPokYW8()
+        ReloadPageSize()
 
         Dim TBKEY As String
         Dim FirstEntry As Integer
@@ -218,7 +218,7 @@ Friend Partial Class BlockEditorForm
 
         ' The check state is read from the main form's display menu buttons, not from this form's
         ' tools.
-        If DirectCast(AppContext.MainFormAccessor.Ga6Ba3Urj().SSActiveToolBars1New.Tools("id_DisplayHideStandardToolbar"), StateButtonTool).Checked Then
+        If DirectCast(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools("id_DisplayHideStandardToolbar"), StateButtonTool).Checked Then
 
             SSActiveToolBars1New.Toolbars("id_Standard").Visible = True
             ' Docked rows 2 and 3 keep the Standard toolbar above the Formatting toolbar.
@@ -235,7 +235,7 @@ Friend Partial Class BlockEditorForm
             ToolbarsDirty = False
         End If
 
-        If DirectCast(AppContext.MainFormAccessor.Ga6Ba3Urj().SSActiveToolBars1New.Tools("id_DisplayHideFormattingToolbar"), StateButtonTool).Checked Then
+        If DirectCast(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools("id_DisplayHideFormattingToolbar"), StateButtonTool).Checked Then
 
 
             SSActiveToolBars1New.Toolbars("id_Formatting").Visible = True
@@ -262,133 +262,133 @@ Friend Partial Class BlockEditorForm
         themeFile = BlockFilePath
 
         ' Every branch sets the same twelve values, all within 0 to 255. This branch differs from
-        ' the default only in UndoDepth, WordCount and LineCount.
+        ' the default only in the fourth colour.
         If themeFile = "Black Clouds.isl" Then
-            AppSettings.SelectionStart = 125
-            AppSettings.TIeaag83fg = 125
-            AppSettings.LastTimerTicks = 125
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 75
-            AppSettings.g7usc6sec = 75
-            AppSettings.ParagraphCount = 75
+            AppSettings.ThemeColor1Red = 125
+            AppSettings.ThemeColor1Green = 125
+            AppSettings.ThemeColor1Blue = 125
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 75
+            AppSettings.ThemeColor3Green = 75
+            AppSettings.ThemeColor3Blue = 75
 
-            AppSettings.UndoDepth = 238
-            AppSettings.WordCount = 238
-            AppSettings.LineCount = 242
+            AppSettings.ThemeColor4Red = 238
+            AppSettings.ThemeColor4Green = 238
+            AppSettings.ThemeColor4Blue = 242
 
         ElseIf themeFile = "Blue Coral.isl" Then
-            AppSettings.SelectionStart = 66
-            AppSettings.TIeaag83fg = 125
-            AppSettings.LastTimerTicks = 225
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 45
+            AppSettings.ThemeColor1Red = 66
+            AppSettings.ThemeColor1Green = 125
+            AppSettings.ThemeColor1Blue = 225
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 45
             ' BaseColorChannel (88) is used only here.
-            AppSettings.g7usc6sec = BaseColorChannel
-            AppSettings.ParagraphCount = 155
-            AppSettings.UndoDepth = 235
-            AppSettings.WordCount = 235
-            AppSettings.LineCount = 235
+            AppSettings.ThemeColor3Green = BaseColorChannel
+            AppSettings.ThemeColor3Blue = 155
+            AppSettings.ThemeColor4Red = 235
+            AppSettings.ThemeColor4Green = 235
+            AppSettings.ThemeColor4Blue = 235
         ElseIf themeFile = "Desert Sands.isl" Then
-            AppSettings.SelectionStart = 167
-            AppSettings.TIeaag83fg = 146
-            AppSettings.LastTimerTicks = 131
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 124
-            AppSettings.g7usc6sec = 105
-            AppSettings.ParagraphCount = 90
-            AppSettings.UndoDepth = 232
-            AppSettings.WordCount = 225
-            AppSettings.LineCount = 210
+            AppSettings.ThemeColor1Red = 167
+            AppSettings.ThemeColor1Green = 146
+            AppSettings.ThemeColor1Blue = 131
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 124
+            AppSettings.ThemeColor3Green = 105
+            AppSettings.ThemeColor3Blue = 90
+            AppSettings.ThemeColor4Red = 232
+            AppSettings.ThemeColor4Green = 225
+            AppSettings.ThemeColor4Blue = 210
         ElseIf themeFile = "Golden Sunrise.isl" Then
-            AppSettings.SelectionStart = 146
-            AppSettings.TIeaag83fg = 96
-            AppSettings.LastTimerTicks = 0
-            AppSettings.PageCount = 25
-            AppSettings.SelectionLength = 25
-            AppSettings.ScrollOffset = 25
-            AppSettings.RedoDepth = 232
-            AppSettings.g7usc6sec = 154
-            AppSettings.ParagraphCount = 0
-            AppSettings.UndoDepth = 240
-            AppSettings.WordCount = 240
-            AppSettings.LineCount = 240
+            AppSettings.ThemeColor1Red = 146
+            AppSettings.ThemeColor1Green = 96
+            AppSettings.ThemeColor1Blue = 0
+            AppSettings.ThemeColor2Red = 25
+            AppSettings.ThemeColor2Green = 25
+            AppSettings.ThemeColor2Blue = 25
+            AppSettings.ThemeColor3Red = 232
+            AppSettings.ThemeColor3Green = 154
+            AppSettings.ThemeColor3Blue = 0
+            AppSettings.ThemeColor4Red = 240
+            AppSettings.ThemeColor4Green = 240
+            AppSettings.ThemeColor4Blue = 240
 
         ElseIf themeFile = "Golden Sunset.isl" Then
-            AppSettings.SelectionStart = 125
-            AppSettings.TIeaag83fg = 125
-            AppSettings.LastTimerTicks = 125
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 255
-            AppSettings.g7usc6sec = 215
-            AppSettings.ParagraphCount = 0
+            AppSettings.ThemeColor1Red = 125
+            AppSettings.ThemeColor1Green = 125
+            AppSettings.ThemeColor1Blue = 125
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 255
+            AppSettings.ThemeColor3Green = 215
+            AppSettings.ThemeColor3Blue = 0
 
-            AppSettings.UndoDepth = 235
-            AppSettings.WordCount = 235
-            AppSettings.LineCount = 235
+            AppSettings.ThemeColor4Red = 235
+            AppSettings.ThemeColor4Green = 235
+            AppSettings.ThemeColor4Blue = 235
         ElseIf themeFile = "Redwood.isl" Then
-            AppSettings.SelectionStart = 125
-            AppSettings.TIeaag83fg = 125
-            AppSettings.LastTimerTicks = 125
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 118
-            AppSettings.g7usc6sec = 0
-            AppSettings.ParagraphCount = 0
+            AppSettings.ThemeColor1Red = 125
+            AppSettings.ThemeColor1Green = 125
+            AppSettings.ThemeColor1Blue = 125
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 118
+            AppSettings.ThemeColor3Green = 0
+            AppSettings.ThemeColor3Blue = 0
 
-            AppSettings.UndoDepth = 235
-            AppSettings.WordCount = 235
-            AppSettings.LineCount = 235
+            AppSettings.ThemeColor4Red = 235
+            AppSettings.ThemeColor4Green = 235
+            AppSettings.ThemeColor4Blue = 235
         ElseIf themeFile = "Slate Blue.isl" Then
-            AppSettings.SelectionStart = 125
-            AppSettings.TIeaag83fg = 125
-            AppSettings.LastTimerTicks = 125
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 0
-            AppSettings.g7usc6sec = 118
-            AppSettings.ParagraphCount = 141
+            AppSettings.ThemeColor1Red = 125
+            AppSettings.ThemeColor1Green = 125
+            AppSettings.ThemeColor1Blue = 125
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 0
+            AppSettings.ThemeColor3Green = 118
+            AppSettings.ThemeColor3Blue = 141
 
-            AppSettings.UndoDepth = 235
-            AppSettings.WordCount = 235
-            AppSettings.LineCount = 235
+            AppSettings.ThemeColor4Red = 235
+            AppSettings.ThemeColor4Green = 235
+            AppSettings.ThemeColor4Blue = 235
         ElseIf themeFile = "White Office.isl" Then
-            AppSettings.SelectionStart = 125
-            AppSettings.TIeaag83fg = 125
-            AppSettings.LastTimerTicks = 125
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 27
-            AppSettings.g7usc6sec = 72
-            AppSettings.ParagraphCount = 139
+            AppSettings.ThemeColor1Red = 125
+            AppSettings.ThemeColor1Green = 125
+            AppSettings.ThemeColor1Blue = 125
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 27
+            AppSettings.ThemeColor3Green = 72
+            AppSettings.ThemeColor3Blue = 139
 
-            AppSettings.UndoDepth = 235
-            AppSettings.WordCount = 235
-            AppSettings.LineCount = 235
+            AppSettings.ThemeColor4Red = 235
+            AppSettings.ThemeColor4Green = 235
+            AppSettings.ThemeColor4Blue = 235
         Else
-            AppSettings.SelectionStart = 125
-            AppSettings.TIeaag83fg = 125
-            AppSettings.LastTimerTicks = 125
-            AppSettings.PageCount = 225
-            AppSettings.SelectionLength = 225
-            AppSettings.ScrollOffset = 225
-            AppSettings.RedoDepth = 75
-            AppSettings.g7usc6sec = 75
-            AppSettings.ParagraphCount = 75
+            AppSettings.ThemeColor1Red = 125
+            AppSettings.ThemeColor1Green = 125
+            AppSettings.ThemeColor1Blue = 125
+            AppSettings.ThemeColor2Red = 225
+            AppSettings.ThemeColor2Green = 225
+            AppSettings.ThemeColor2Blue = 225
+            AppSettings.ThemeColor3Red = 75
+            AppSettings.ThemeColor3Green = 75
+            AppSettings.ThemeColor3Blue = 75
 
-            AppSettings.UndoDepth = 235
-            AppSettings.WordCount = 235
-            AppSettings.LineCount = 235
+            AppSettings.ThemeColor4Red = 235
+            AppSettings.ThemeColor4Green = 235
+            AppSettings.ThemeColor4Blue = 235
         End If
     End Sub
 
@@ -458,7 +458,7 @@ Friend Partial Class BlockEditorForm
 
         ' The main form's preview box and the VPE control are hidden together when the menus are
         ' restored.
-        AppContext.MainFormAccessor.Ga6Ba3Urj().PrevBox.Visible = False
+        AppContext.MainFormAccessor.MainForm().PrevBox.Visible = False
 
         VpePrinter.Visible = False
 
@@ -468,10 +468,10 @@ Friend Partial Class BlockEditorForm
 
     Private Sub OnPageIncrement(ByVal sender As Object, ByVal e As EventArgs) Handles btnNext.Click
 
-        ' The page number changes before VqfaiIE43y and RefreshPages run, so both see the new
+        ' The page number changes before ShowCurrentPage and RefreshPages run, so both see the new
         ' page.
         CurrentPage += 1
-        VqfaiIE43y()
+        ShowCurrentPage()
 
         RefreshPages()
 
@@ -492,7 +492,7 @@ Friend Partial Class BlockEditorForm
         ' The second page picture is shown only in two-page view.
         picPage2.Visible = TwoPageView
 
-        VqfaiIE43y()
+        ShowCurrentPage()
 
 
         LayoutViewport()
@@ -503,14 +503,14 @@ Friend Partial Class BlockEditorForm
     Private Sub OnPageDecrement(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrevious.Click
 
         CurrentPage -= 1
-        VqfaiIE43y()
+        ShowCurrentPage()
 
         RefreshPages()
 
     End Sub
     Private Sub OnRefreshPreview(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrint.Click
 
-        H1KaPokYW8()
+        ReloadPageSize()
         RefreshPages()
 
     End Sub

@@ -109,7 +109,7 @@ Partial Class BlockEditorForm
     Public Sub New()
         MyBase.New()
 
-        magiclx(Me)
+        InitializeForm(Me)
 
         SavedEditText = ""
         ZoomKeyPressed = False

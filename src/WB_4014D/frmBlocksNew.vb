@@ -196,9 +196,9 @@ Partial Public Class frmBlocksNew
     ''' </summary>
     Private Sub frmBlocksNew_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim slot As Integer = CInt(Me.Tag)
-        If e.CloseReason = CloseReason.UserClosing AndAlso slot > 0 AndAlso slot <= UBound(WritersBlocks.State.AppSettings.wGitf4RAl) AndAlso WritersBlocks.State.AppSettings.wGitf4RAl(slot) Is Me Then
-            WritersBlocks.State.AppSettings.wGitf4RAl(slot) = New WB_4014D.frmBlocksNew
-            WritersBlocks.State.AppSettings.wGitf4RAl(slot).MdiParent = Me.MdiParent
+        If e.CloseReason = CloseReason.UserClosing AndAlso slot > 0 AndAlso slot <= UBound(WritersBlocks.State.AppSettings.UntitledWindows) AndAlso WritersBlocks.State.AppSettings.UntitledWindows(slot) Is Me Then
+            WritersBlocks.State.AppSettings.UntitledWindows(slot) = New WB_4014D.frmBlocksNew
+            WritersBlocks.State.AppSettings.UntitledWindows(slot).MdiParent = Me.MdiParent
             WritersBlocks.State.AppSettings.ToggleStateList(slot).IsBold = True
         End If
     End Sub

@@ -15,7 +15,7 @@ Partial Module DocumentCommands
     ''' <summary>
     ''' Asks for the name to save the document under; "" when the dialog is cancelled.
     ''' </summary>
-    Public Function kdnDCgSqy() As String
+    Public Function AskSaveFileName() As String
         Using dlg As New SaveFileDialog
             dlg.Title = "Save As"
             dlg.Filter = DocumentFilter
@@ -31,7 +31,7 @@ Partial Module DocumentCommands
     ''' (WBM: the signature 23 and the page setup record, then the text) and makes the name the
     ''' window's title and the last document's name.
     ''' </summary>
-    Public Sub HMj2v6m6B(ByRef fileName As Object)
+    Public Sub SaveDocumentFile(ByRef fileName As Object)
         Dim name As String = CStr(fileName)
         Dim CurrTXT As TXTextControl.TextControl = CType(CObj(activeForm).TXText1, TXTextControl.TextControl)
         Dim ext As String = UCase(IO.Path.GetExtension(name))
@@ -69,7 +69,7 @@ Partial Module DocumentCommands
     ''' Records a loaded file: the window that holds the text control takes its name as title, the
     ''' name is the last document's name and goes first in the recent files.
     ''' </summary>
-    Public Sub rd8P5v97W(ByVal fileName As String, ByVal textControl As TXTextControl.TextControl)
+    Public Sub RecordLoadedFile(ByVal fileName As String, ByVal textControl As TXTextControl.TextControl)
         textControl.FindForm().Text = fileName
         LastFilePath = fileName
         AppContext.MainFormAccessor.MainForm().set_LastBlockName(fileName)

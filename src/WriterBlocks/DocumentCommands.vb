@@ -157,10 +157,10 @@ Partial Module DocumentCommands
         ' form flag is set before the replace dialog opens.
         Select Case CObj(activeForm).ModeBOS
             Case 2
-                AppContext.MainFormAccessor.Ga6Ba3Urj().EyLfBRFfRa = True
+                AppContext.MainFormAccessor.MainForm().ReplaceDialogOpened = True
                 CType(activeForm, WB_4014D.frmBlocksNew).TXText2.Replace()
             Case 3
-                AppContext.MainFormAccessor.Ga6Ba3Urj().EyLfBRFfRa = True
+                AppContext.MainFormAccessor.MainForm().ReplaceDialogOpened = True
                 CType(activeForm, WB_4014D.frmBlocksNew).TXText1.Replace()
         End Select
 
@@ -191,9 +191,9 @@ Partial Module DocumentCommands
 
         ' FindFreeWindowSlot always returns at least 1, so this branch runs for every new window.
         If UntitledNum Then
-            AppSettings.wGitf4RAl(UntitledNum).Tag = UntitledNum
-            AppSettings.wGitf4RAl(UntitledNum).Text = "Untitled:" & UntitledNum
-            AppSettings.wGitf4RAl(UntitledNum).Show()
+            AppSettings.UntitledWindows(UntitledNum).Tag = UntitledNum
+            AppSettings.UntitledWindows(UntitledNum).Text = "Untitled:" & UntitledNum
+            AppSettings.UntitledWindows(UntitledNum).Show()
         End If
     End Sub
 
@@ -204,7 +204,7 @@ Partial Module DocumentCommands
     ''' </summary>
     Public Function FindFreeWindowSlot() As Short
         Dim FreeWinID, a As Short
-        FreeWinID = UBound(AppSettings.wGitf4RAl)
+        FreeWinID = UBound(AppSettings.UntitledWindows)
 
         For a = 1 To FreeWinID
             If AppSettings.ToggleStateList(a).IsBold Then
@@ -215,13 +215,13 @@ Partial Module DocumentCommands
             End If
         Next a
 
-        ReDim Preserve AppSettings.wGitf4RAl(FreeWinID + 1)
-        AppSettings.wGitf4RAl(FreeWinID + 1) = New WB_4014D.frmBlocksNew() 'Load a new window at the end of the window array
-        AppSettings.wGitf4RAl(FreeWinID + 1).MdiParent = AppContext.MainFormAccessor.Ga6Ba3Urj()
-        ' ToggleStateList must stay the same length as wGitf4RAl, because the loop above indexes
+        ReDim Preserve AppSettings.UntitledWindows(FreeWinID + 1)
+        AppSettings.UntitledWindows(FreeWinID + 1) = New WB_4014D.frmBlocksNew() 'Load a new window at the end of the window array
+        AppSettings.UntitledWindows(FreeWinID + 1).MdiParent = AppContext.MainFormAccessor.MainForm()
+        ' ToggleStateList must stay the same length as UntitledWindows, because the loop above indexes
         ' both with the same number.
         ReDim Preserve AppSettings.ToggleStateList(FreeWinID + 1)
-        FindFreeWindowSlot = UBound(AppSettings.wGitf4RAl)
+        FindFreeWindowSlot = UBound(AppSettings.UntitledWindows)
     End Function
 
     Public Sub ChooseColor(ByRef bytWhichBackColour As Short)
@@ -336,27 +336,27 @@ Partial Module DocumentCommands
     End Sub
 
     Public Sub ToggleToolbar(ByRef frm As Windows.Forms.Form)
-        AppContext.MainFormAccessor.Ga6Ba3Urj().Controls.Item("picToolbar").Visible = Not AppContext.MainFormAccessor.Ga6Ba3Urj().Controls.Item("picToolbar").Visible
+        AppContext.MainFormAccessor.MainForm().Controls.Item("picToolbar").Visible = Not AppContext.MainFormAccessor.MainForm().Controls.Item("picToolbar").Visible
         ' The menu tick is set from the toolbar's new visibility, so the two cannot drift apart.
-        CObj(frm.Controls.Item("mnuView_Toolbar")).Checked = AppContext.MainFormAccessor.Ga6Ba3Urj().Controls.Item("picToolbar").Visible
-        AppContext.MainFormAccessor.Ga6Ba3Urj().Controls.Item("picToolbar").Top = 0
+        CObj(frm.Controls.Item("mnuView_Toolbar")).Checked = AppContext.MainFormAccessor.MainForm().Controls.Item("picToolbar").Visible
+        AppContext.MainFormAccessor.MainForm().Controls.Item("picToolbar").Top = 0
     End Sub
 
     Public Sub PromptImportFile(ByRef fileName As String)
         ' With an empty name the import dialog supplies one. Because the parameter is ByRef, the
         ' caller sees the chosen path.
         If fileName = "" Then
-            AppContext.MainFormAccessor.xm1gQZlDk().hm.Title = "Import"
-            AppContext.MainFormAccessor.xm1gQZlDk().hm.FileName = "" 'Default is the base directory
-            AppContext.MainFormAccessor.xm1gQZlDk().hm.Filter = "Writer's Blocks Manuscript (*.wbm)|*.wbm|Microsoft Word (*.doc)|*.doc|Rich Text Format (*.rtf)|*.rtf|Hypertext Markup Language (*.htm)|*.htm|Text Documents (*.txt)|*.txt"
-            AppContext.MainFormAccessor.xm1gQZlDk().hm.FilterIndex = 1
-            AppContext.MainFormAccessor.xm1gQZlDk().hm.CheckFileExists = True
-            AppContext.MainFormAccessor.xm1gQZlDk().hm.ShowReadOnly = False ' False makes the default OK button; True makes a Open as Read Only button
-            If AppContext.MainFormAccessor.xm1gQZlDk().hm.ShowDialog() <> DialogResult.OK Then
+            AppContext.MainFormAccessor.DialogHost().FilePicker.Title = "Import"
+            AppContext.MainFormAccessor.DialogHost().FilePicker.FileName = "" 'Default is the base directory
+            AppContext.MainFormAccessor.DialogHost().FilePicker.Filter = "Writer's Blocks Manuscript (*.wbm)|*.wbm|Microsoft Word (*.doc)|*.doc|Rich Text Format (*.rtf)|*.rtf|Hypertext Markup Language (*.htm)|*.htm|Text Documents (*.txt)|*.txt"
+            AppContext.MainFormAccessor.DialogHost().FilePicker.FilterIndex = 1
+            AppContext.MainFormAccessor.DialogHost().FilePicker.CheckFileExists = True
+            AppContext.MainFormAccessor.DialogHost().FilePicker.ShowReadOnly = False ' False makes the default OK button; True makes a Open as Read Only button
+            If AppContext.MainFormAccessor.DialogHost().FilePicker.ShowDialog() <> DialogResult.OK Then
                 Exit Sub
             End If
 
-            fileName = AppContext.MainFormAccessor.xm1gQZlDk().hm.FileName
+            fileName = AppContext.MainFormAccessor.DialogHost().FilePicker.FileName
         End If
 
         'treat a file with quotes around the filename ""
@@ -383,23 +383,23 @@ Partial Module DocumentCommands
     ''' active now. The CType fails if that child is not a frmBase.
     ''' </summary>
     Private Sub Set_UF()
-        activeForm = CType(AppContext.MainFormAccessor.Ga6Ba3Urj().ActiveMdiChild, WB_4014D.frmBase)
+        activeForm = CType(AppContext.MainFormAccessor.MainForm().ActiveMdiChild, WB_4014D.frmBase)
 
         activeFormObject = activeForm
-        activeControl = AppContext.MainFormAccessor.Ga6Ba3Urj().MyActiveControl
+        activeControl = AppContext.MainFormAccessor.MainForm().MyActiveControl
     End Sub
 
     Public Sub SaveDocument()
         Dim StrTitle As String
         Set_UF()
 
-        StrTitle = CStr(kdnDCgSqy())
+        StrTitle = CStr(AskSaveFileName())
 
         If StrTitle <> "" Then
 
             Dim titleArg As Object = StrTitle
 
-            HMj2v6m6B(titleArg)
+            SaveDocumentFile(titleArg)
         End If
     End Sub
 
@@ -414,17 +414,17 @@ Partial Module DocumentCommands
 
         Set_UF()
 
-        AppSettings.aec()
+        AppSettings.ShowWaitCursor()
 
-        WelcomeIndex = AppSettings.RDomQuOrE(fileName)
+        WelcomeIndex = AppSettings.FindOpenWindow(fileName)
 
         ' A nonzero result means this path is already open, so nothing is loaded.
         If WelcomeIndex Then
             WB_4014D.ShowMessage.ShowMsgBox(fileName & " is already open", WB_4014D.ShowMsgImage.Alert, "Writer's Blocks")
-            AppSettings.Zt1iuHTmj()
+            AppSettings.RestoreDefaultCursor()
 
         Else
-            CType(AppContext.MainFormAccessor.Ga6Ba3Urj().ActiveMdiChild, WB_4014D.frmBase).Cursor = Cursors.WaitCursor
+            CType(AppContext.MainFormAccessor.MainForm().ActiveMdiChild, WB_4014D.frmBase).Cursor = Cursors.WaitCursor
             CurrTXT = CType(CObj(activeForm).TXText1, TXTextControl.TextControl)
 
             'check WBM format
@@ -473,7 +473,7 @@ Partial Module DocumentCommands
                         CurrTXT.Load(fileName, TXTextControl.StreamType.All)
 
                         If Err.Number = 0 Then
-                            rd8P5v97W(fileName, CurrTXT)
+                            RecordLoadedFile(fileName, CurrTXT)
                             GoTo loadDone
                         End If
 loadFailed:
@@ -483,8 +483,8 @@ loadFailed:
                 End If
                 FileClose(1)
 
-                CType(AppContext.MainFormAccessor.Ga6Ba3Urj().ActiveMdiChild, WB_4014D.frmBase).Cursor = Cursors.Default
-                AppSettings.Zt1iuHTmj()
+                CType(AppContext.MainFormAccessor.MainForm().ActiveMdiChild, WB_4014D.frmBase).Cursor = Cursors.Default
+                AppSettings.RestoreDefaultCursor()
 
                 Exit Sub
             End If
@@ -493,7 +493,7 @@ loadFailed:
             ' file can be read back below.
             CurrTXT.Load(fileName, TXTextControl.StreamType.All, docLoadSettings)
 
-            rd8P5v97W(fileName, CurrTXT)
+            RecordLoadedFile(fileName, CurrTXT)
 
             Dim newdoc_width, newDoc_height As Single
             'user margins if word doc margins do not exist
@@ -527,7 +527,7 @@ loadFailed:
             End If
 
 loadDone:
-            AppSettings.Zt1iuHTmj()
+            AppSettings.RestoreDefaultCursor()
         End If
 
     End Sub
@@ -540,7 +540,7 @@ loadDone:
         ' A window whose title starts with "Untitled" has no path yet, so a name is requested.
         ' Otherwise the title itself is used as the save path.
         If Left(CStr(CObj(activeForm).Text), 8) = "Untitled" Then 'New file wasn't saved
-            fileName = kdnDCgSqy()
+            fileName = AskSaveFileName()
         Else
             fileName = CObj(activeForm).Text
         End If
@@ -548,7 +548,7 @@ loadDone:
 
         ' An empty name, for example from a cancelled request, skips saving.
         If fileName <> "" Then
-            HMj2v6m6B(fileName)
+            SaveDocumentFile(fileName)
         End If
 
     End Sub

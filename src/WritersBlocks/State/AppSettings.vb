@@ -47,31 +47,31 @@ Module AppSettings
 	
 	
 	Public ZoomPercent As Single 'Zoom % (v4.4+)
-	Public UndoDepth As Integer
+	Public ThemeColor4Red As Integer
 	
-	Public RedoDepth As Integer
+	Public ThemeColor3Red As Integer
 	
-	Public WordCount As Integer
+	Public ThemeColor4Green As Integer
 	Public DecimalPlaces As Integer
 	
-	Public LineCount As Integer
+	Public ThemeColor4Blue As Integer
 	
 	
-	Public ParagraphCount As Integer
-	
-	
-	
-	Public PageCount As Integer
-	
-	
-	Public SelectionStart As Integer
+	Public ThemeColor3Blue As Integer
 	
 	
 	
-	Public SelectionLength As Integer
+	Public ThemeColor2Red As Integer
+	
+	
+	Public ThemeColor1Red As Integer
+	
+	
+	
+	Public ThemeColor2Green As Integer
 	Public CaretPosition As Integer
-	Public ScrollOffset As Integer
-	Public LastTimerTicks As Integer
+	Public ThemeColor2Blue As Integer
+	Public ThemeColor1Blue As Integer
 	Public CurrentFileName As String
 	Public DefaultTemplatePath As String
 	Public ExportFormat As String
@@ -196,12 +196,13 @@ Module AppSettings
 	''' The untitled document windows, indexed by their slot (Tag); slot 0 is never handed out.
 	''' Kept the same length as ToggleStateList.
 	''' </summary>
-	Public wGitf4RAl(0) As WB_4014D.frmBlocksNew
+	Public UntitledWindows(0) As WB_4014D.frmBlocksNew
 	''' <summary>
-	''' Red and green/blue channel values of the theme colours.
+	''' Green channels of the first and third theme colours; ApplyThemeColors sets all twelve
+	''' channels of the four colours.
 	''' </summary>
-	Public TIeaag83fg As Integer
-	Public g7usc6sec As Integer
+	Public ThemeColor1Green As Integer
+	Public ThemeColor3Green As Integer
 	''' <summary>
 	''' Zoom factor of the power panel's text boxes, and the one the Quick View last had.
 	''' </summary>
@@ -213,11 +214,11 @@ Module AppSettings
 	Public MaxBlockSizeChoices() As Object = New Object() {0.5, 0.75, 1, 1.5, 2, 3}
 	
 	''' <summary>
-	''' One entry per window slot, the same range as wGitf4RAl and ToggleStateList.
+	''' One entry per window slot, the same range as UntitledWindows and ToggleStateList.
 	''' </summary>
 	Public ReadOnly Property ToolbarItems() As WB_4014D.frmBlocksNew()
 		Get
-			Return wGitf4RAl
+			Return UntitledWindows
 		End Get
 	End Property
 	
@@ -239,7 +240,7 @@ Module AppSettings
 	''' <summary>
 	''' Opens the options dialog.
 	''' </summary>
-	Public Sub aee()
+	Public Sub ShowOptionsDialog()
 		Dim prefs As New WB_4014D.frmPrefsNew
 		prefs.ShowDialog()
 	End Sub
@@ -247,7 +248,7 @@ Module AppSettings
 	''' <summary>
 	''' Before a file is loaded: the hourglass on the main window.
 	''' </summary>
-	Public Sub aec()
+	Public Sub ShowWaitCursor()
 		AppContext.MainFormAccessor.MainForm.Cursor = Cursors.WaitCursor
 	End Sub
 	
@@ -255,7 +256,7 @@ Module AppSettings
 	''' After a file is loaded (or refused): the normal pointer on the main window and its active
 	''' window again.
 	''' </summary>
-	Public Sub Zt1iuHTmj()
+	Public Sub RestoreDefaultCursor()
 		AppContext.MainFormAccessor.MainForm.Cursor = Cursors.Default
 		If AppContext.MainFormAccessor.MainForm.ActiveMdiChild IsNot Nothing Then AppContext.MainFormAccessor.MainForm.ActiveMdiChild.Cursor = Cursors.Default
 	End Sub
@@ -263,7 +264,7 @@ Module AppSettings
 	''' <summary>
 	''' The 1-based position of the window that already shows fileName (its title), 0 if none.
 	''' </summary>
-	Public Function RDomQuOrE(ByRef fileName As String) As Integer
+	Public Function FindOpenWindow(ByRef fileName As String) As Integer
 		Dim children() As Form = AppContext.MainFormAccessor.MainForm.MdiChildren
 		For i As Integer = 0 To children.Length - 1
 			If String.Equals(children(i).Text, fileName, StringComparison.OrdinalIgnoreCase) Then Return i + 1
