@@ -17,7 +17,7 @@ Public Class DocumentTests
         Dim main = AppContext.MainFormAccessor.MainForm()
         If Not main.Visible Then main.Show()
         Application.DoEvents()
-        AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex).Activate()
+        AppSettings.mdiChildBlocks(AppSettings.BlockWindowIndex).Activate()
         Application.DoEvents()
         Return AppContext.MainFormAccessor.GetBlocksForm()
     End Function

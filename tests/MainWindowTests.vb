@@ -18,7 +18,7 @@ Public Class MainWindowTests
     Private Shared Function Main() As PageViewer.BlockEditorForm
         Dim frm = AppContext.MainFormAccessor.MainForm()
         If Not frm.Visible Then frm.Show()
-        AppSettings.FontSizeIndex = 0
+        AppSettings.BlockWindowIndex = 0
         AppSettings.mdiChildBlocks(0).Activate()
         Application.DoEvents()
         Return frm
@@ -199,7 +199,7 @@ Public Class MainWindowTests
         Dim frm = Main()
         Blocks().ModeBOS = 1
         Dim saved = ConfigState.BlockMetadata.Clone()
-        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 2
+        ConfigState.BlockMetadata(12, AppSettings.BlockWindowIndex) = 2
         frm._printState = 1
         frm.ConfigurePrinter()
         frm._printState = 0
@@ -249,9 +249,9 @@ Public Class MainWindowTests
     <Fact>
     Public Sub W9_ANewBlocksWindowIsAMaximizedMdiChild()
         Dim frm = Main()
-        AppSettings.FontSizeIndex = 1
+        AppSettings.BlockWindowIndex = 1
         frm.OpenNewChildWindow()
-        AppSettings.FontSizeIndex = 0
+        AppSettings.BlockWindowIndex = 0
         Dim child = AppSettings.mdiChildBlocks(1)
         Assert.Equal("frmBlocksNew_1", child.Name)
         Assert.Equal(1, child.Tag)

@@ -84,7 +84,7 @@ Public Class ModuleTests
         Try
             Environment.SetEnvironmentVariable("WINDIR", Nothing)
             Assert.Equal("C:\WINDOWS\", DirectoryPaths.GetWindowsDirectoryPath())
-            Assert.Equal(10.0F, ConfigState.ScreenDpi)
+            Assert.Equal(10.0F, ConfigState.DirectoryPathLength)
             Assert.Equal("C:\WINDOWS\system32\", DirectoryPaths.GetSystemDirectoryPath())
             Environment.SetEnvironmentVariable("WINDIR", "E:\")
             Assert.Equal("E:\", DirectoryPaths.GetWindowsDirectoryPath())
@@ -108,7 +108,7 @@ Public Class ModuleTests
         Dim main = AppContext.MainFormAccessor.MainForm()
         If Not main.Visible Then main.Show()
         Application.DoEvents()
-        AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex).Activate()
+        AppSettings.mdiChildBlocks(AppSettings.BlockWindowIndex).Activate()
         Application.DoEvents()
         Assert.IsType(Of WB_4014D.frmBlocksNew)(main.ActiveMdiChild)
         WindowHelper.CheckActiveRichText()

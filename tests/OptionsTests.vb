@@ -12,7 +12,7 @@ Imports WB_4014D
 Public Class OptionsTests
     Implements IDisposable
 
-    Private ReadOnly idx As Short = AppSettings.FontSizeIndex
+    Private ReadOnly idx As Short = AppSettings.BlockWindowIndex
     Private ReadOnly prefs As frmPrefsNew
 
     ''' <summary>

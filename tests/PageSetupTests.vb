@@ -48,7 +48,7 @@ Public Class PageSetupTests
     End Sub
 
     Private Shared Function Metadata(ByVal row As Integer) As Object
-        Return ConfigState.BlockMetadata(row, AppSettings.FontSizeIndex)
+        Return ConfigState.BlockMetadata(row, AppSettings.BlockWindowIndex)
     End Function
 
     Private Shared Function FindItem(ByVal c As Control, ByVal text As String) As ToolStripItem
@@ -238,10 +238,10 @@ Public Class PageSetupTests
     <Fact>
     Public Sub ArrangePreviewTurnsThePageByTheOrientationFlag()
         Dim f = OpenDialog()
-        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 2
+        ConfigState.BlockMetadata(12, AppSettings.BlockWindowIndex) = 2
         f.ArrangePreview()
         Assert.Equal(New Size(TwipsToPixelsX(1935), TwipsToPixelsY(1455)), f._Picture2_0.Size)
-        ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 1
+        ConfigState.BlockMetadata(12, AppSettings.BlockWindowIndex) = 1
         f.ArrangePreview()
         Assert.Equal(New Size(TwipsToPixelsX(1455), TwipsToPixelsY(1935)), f._Picture2_0.Size)
         Assert.Same(f._Frame1_0, f._Picture2_0.Parent)
@@ -251,7 +251,7 @@ Public Class PageSetupTests
     <Fact>
     Public Sub PageSetupOpensWithTheKeptValuesAndOkKeepsThem()
         ' The start's defaults for a window are the dialog's own: OK without a change keeps them.
-        Dim column As Integer = AppSettings.FontSizeIndex
+        Dim column As Integer = AppSettings.BlockWindowIndex
         For row As Integer = 0 To 12
             ConfigState.BlockMetadata(row, column) = ConfigState.BlockMetadata(row, ConfigState.MaxBlockWindows)
         Next

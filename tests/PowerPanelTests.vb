@@ -22,7 +22,7 @@ Public Class PowerPanelTests
         main = AppContext.MainFormAccessor.MainForm()
         If Not main.Visible Then main.Show()
         Application.DoEvents()
-        AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex).Activate()
+        AppSettings.mdiChildBlocks(AppSettings.BlockWindowIndex).Activate()
         Application.DoEvents()
         win = AppContext.MainFormAccessor.GetBlocksForm()
         win.ModeBOS = 1

@@ -29,7 +29,7 @@ Module ConfigState
 	Public LeftPadding As Single
 	Public RightPadding As Single
 	Public TopPadding As Single
-	Public BottomPadding As Single
+	Public PreviewPageScale As Single
 	Public FontWeight As Short
 	Public FontStyleIndex As Short
 	Public UnderlineIndex As Short
@@ -70,7 +70,7 @@ Module ConfigState
 	Public ExportQuality As Short
 	Public ExportDpi As Integer
 	Public ExportColorDepth As Integer
-	Public DefaultLanguage As String
+	Public PrinterSetupFileName As String
 	Public SpellCheckLevel As Short
 	Public GrammarCheckLevel As Short
 	Public UserDictionaryPath As String
@@ -80,9 +80,9 @@ Module ConfigState
 	Public LastBackupTime As Date
 	Public LastOpenedTime As Date
 	Public OutputMethod As Short
-	Public AutosaveCount As Short
+	Public TitlesOnly As Short
 	Public RecentCount As Short
-	Public ScreenDpi As Single
+	Public DirectoryPathLength As Single
 	Public ScreenScaleMode As Short
 	Public AnimationSpeed As Short
 	Public FadeDuration As Single
@@ -148,7 +148,7 @@ Module ConfigState
 	''' A bound of 100 gives 101 entries, indices 0 to 100.
 	''' </summary>
 	Public RecentDocuments(100) As String
-	Public RecentDocumentPositions() As Integer
+	Public CustomColors() As Integer
 	Public PageTextPositions(,) As Integer
 	Public PageTexts(,) As String
 	Public PageNotes(,) As String
@@ -219,7 +219,7 @@ Module ConfigState
 	''' </summary>
 	Public cdlgHeight As Double
 	''' <summary>
-	''' Columns of the settings tables: one per blocks window slot (AppSettings.FontSizeIndex and
+	''' Columns of the settings tables: one per blocks window slot (AppSettings.BlockWindowIndex and
 	''' the window tags), 0 to this bound.
 	''' </summary>
 	Public Const MaxBlockWindows As Integer = 32
@@ -268,7 +268,7 @@ Module ConfigState
 			CellValues(1, n) = n
 			CellValues(2, n) = "off"
 		Next
-		ReDim RecentDocumentPositions(15)
+		ReDim CustomColors(15)
 		ReDim Preserve WritersBlocks.State.AppSettings.ToggleStateList(UBound(WritersBlocks.State.AppSettings.UntitledWindows))
 	End Sub
 End Module

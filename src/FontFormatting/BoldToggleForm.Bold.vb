@@ -39,9 +39,9 @@ Partial Friend Class BoldToggleForm
         ' VB Or does not short-circuit, so both operands are always evaluated.
         If _boldTargetWindow.T = 0 Or _boldTargetWindow.ModeBOS <> 1 Then
 
-            ' When AutosaveCount is 1, only block titles (Task and Text5) are changed, and only
+            ' When TitlesOnly is 1, only block titles (Task and Text5) are changed, and only
             ' from a TextBox or RichTextBox other than UserLabel.
-            If Not ApiState.ConfigState.AutosaveCount = 1 Then
+            If Not ApiState.ConfigState.TitlesOnly = 1 Then
 
                 ' A TX Text Control is accepted only in this branch. The multi-block and
                 ' title-only paths test for TextBox and RichTextBox alone.
@@ -221,9 +221,9 @@ Partial Friend Class BoldToggleForm
             ' This is set before the loop, on both the normal and title-only routes.
             AppContext.MainFormAccessor.ExecuteRecord_SelectBlock().iFirstRecord = 1
 
-            ' With AutosaveCount 1, only the title undo is recorded, and inside the loop each
+            ' With TitlesOnly 1, only the title undo is recorded, and inside the loop each
             ' selected block goes to skip5 and changes its Task only.
-            If ApiState.ConfigState.AutosaveCount = 1 Then
+            If ApiState.ConfigState.TitlesOnly = 1 Then
                 GoTo skip1
             End If
 
@@ -270,7 +270,7 @@ skip2:
                 If ApiState.ConfigState.CellValues(2, i) = "on" Then
 
 
-                    If ApiState.ConfigState.AutosaveCount = 1 Then
+                    If ApiState.ConfigState.TitlesOnly = 1 Then
                         GoTo skip5
                     End If
 
@@ -342,7 +342,7 @@ skip2:
                             End Select
 
                     End Select
-                    ' This jumps past skip5, so the title-only change runs only when AutosaveCount
+                    ' This jumps past skip5, so the title-only change runs only when TitlesOnly
                     ' is 1.
                     GoTo skip3
 

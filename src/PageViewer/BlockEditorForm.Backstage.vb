@@ -14,10 +14,10 @@ Partial Friend Class BlockEditorForm
 
     ' Subs and Functions Availible Thoughout Primary MDI Form
     Public Sub OpenNewChildWindow()
-        ' The slot for the new window is AppSettings.FontSizeIndex. ReDim Preserve resizes the
+        ' The slot for the new window is AppSettings.BlockWindowIndex. ReDim Preserve resizes the
         ' array so that index is its upper bound. Entries up to it are kept and any above it are
         ' dropped.
-        Dim NewIndex As Integer = AppSettings.FontSizeIndex
+        Dim NewIndex As Integer = AppSettings.BlockWindowIndex
 
         ReDim Preserve AppSettings.mdiChildBlocks(NewIndex) ' Resize the mdiChildBlocks array
         AppSettings.mdiChildBlocks(NewIndex) = New WB_4014D.frmBlocksNew
@@ -49,29 +49,29 @@ Partial Friend Class BlockEditorForm
     End Sub
     Public Sub ArrangeScrollBars()
         ' The text height is set before the bars are measured and placed.
-        ParentForm.SetTextHeight()
-        ParentForm.HScroll1.Visible = True
-        ParentForm.VScroll1.Visible = True
-        ParentForm.HScroll1.Left = ParentForm.Splitter.Left
+        ActiveBlocksForm.SetTextHeight()
+        ActiveBlocksForm.HScroll1.Visible = True
+        ActiveBlocksForm.VScroll1.Visible = True
+        ActiveBlocksForm.HScroll1.Left = ActiveBlocksForm.Splitter.Left
         ' The top edge mixes pixel values with twips from the screen metric and
         ' VB6.TwipsPerPixelY. For example, at 15 twips per pixel with Me.Height 600, a bar height
         ' of 17 and a metric of 20, the result is 600 - 17 + 300 - 30 - 144 = 709. The next line
         ' then moves it to 716.
-        ParentForm.HScroll1.top = Me.Height - ParentForm.HScroll1.Height + (GetScreenMetric(ScreenMetricIndex) * Microsoft.VisualBasic.Compatibility.VB6.TwipsPerPixelY) - (2 * Microsoft.VisualBasic.Compatibility.VB6.TwipsPerPixelY) - 144
-        ParentForm.HScroll1.top = ParentForm.HScroll1.top + 7
-        ParentForm.HScroll1.width = ParentForm.Splitter.splitterdistance - ParentForm.Command3D5.width
+        ActiveBlocksForm.HScroll1.top = Me.Height - ActiveBlocksForm.HScroll1.Height + (GetScreenMetric(ScreenMetricIndex) * Microsoft.VisualBasic.Compatibility.VB6.TwipsPerPixelY) - (2 * Microsoft.VisualBasic.Compatibility.VB6.TwipsPerPixelY) - 144
+        ActiveBlocksForm.HScroll1.top = ActiveBlocksForm.HScroll1.top + 7
+        ActiveBlocksForm.HScroll1.width = ActiveBlocksForm.Splitter.splitterdistance - ActiveBlocksForm.Command3D5.width
         ' The vertical bar, its height and the corner button all read HScroll1's final position,
         ' so the horizontal bar must be placed first.
-        ParentForm.VScroll1.Left = ParentForm.HScroll1.Right
-        ParentForm.vScroll1.height = ParentForm.HScroll1.top
-        ParentForm.Command3D5.Left = ParentForm.vScroll1.Left
-        ParentForm.Command3D5.top = ParentForm.HScroll1.top
+        ActiveBlocksForm.VScroll1.Left = ActiveBlocksForm.HScroll1.Right
+        ActiveBlocksForm.vScroll1.height = ActiveBlocksForm.HScroll1.top
+        ActiveBlocksForm.Command3D5.Left = ActiveBlocksForm.vScroll1.Left
+        ActiveBlocksForm.Command3D5.top = ActiveBlocksForm.HScroll1.top
 
         ' VB's And evaluates both sides, so GetEditorForm is called whatever the first test
         ' returns. The editor width is fitted to the splitter distance less the vertical bar
         ' width.
-        If AppSettings.MultiplyByTen(AppContext.MainFormAccessor.GetEditorForm().Left) < 150 And AppSettings.MultiplyByTen(ParentForm.Splitter.Panel1.Width) > 5000 Then
-            AppContext.MainFormAccessor.GetEditorForm().Width = ParentForm.Splitter.SplitterDistance - ParentForm.vScroll1.Width
+        If AppSettings.MultiplyByTen(AppContext.MainFormAccessor.GetEditorForm().Left) < 150 And AppSettings.MultiplyByTen(ActiveBlocksForm.Splitter.Panel1.Width) > 5000 Then
+            AppContext.MainFormAccessor.GetEditorForm().Width = ActiveBlocksForm.Splitter.SplitterDistance - ActiveBlocksForm.vScroll1.Width
         End If
 
     End Sub
@@ -90,8 +90,8 @@ Partial Friend Class BlockEditorForm
             tool.SharedProps.Enabled = True
         Loop
 
-        ParentForm.MenuVisibility()
-        ParentForm.Timer4.Start()
+        ActiveBlocksForm.MenuVisibility()
+        ActiveBlocksForm.Timer4.Start()
 
 
         ' Hides the preview host and the printer control so the editor shows again.
@@ -149,10 +149,10 @@ Partial Friend Class BlockEditorForm
 #End Region
 #Region "Placeholders"
     ' -Placeholder Events
-    Private Sub OnIdleTick(sender As Object, e As EventArgs) Handles VpePrinter.Load
+    Private Sub OnVpePrinterLoad(sender As Object, e As EventArgs) Handles VpePrinter.Load
     End Sub
 
-    Private Sub OnPaintPlaceholder(sender As Object, e As PaintEventArgs) Handles PrevBox.Paint
+    Private Sub OnPrevBoxPaint(sender As Object, e As PaintEventArgs) Handles PrevBox.Paint
     End Sub
 
     Private Sub OnStageIdle(sender As Object, e As EventArgs)
@@ -164,7 +164,7 @@ Partial Friend Class BlockEditorForm
     '--      BStage  SubFormEvents   --
     '####################################
 
-    Private Sub OnOpenRecentHover(sender As Object, e As EventArgs) Handles cmdBStageOpenRecentFiles.Click
+    Private Sub OnOpenRecentClick(sender As Object, e As EventArgs) Handles cmdBStageOpenRecentFiles.Click
         ' Exactly one open-source button is highlighted. New Color equals Color.Empty, the unset
         ' value, which clears the other buttons' colour.
         cmdBStageOpenRecentFiles.Appearance.BackColor = Color.LightSteelBlue
@@ -173,21 +173,21 @@ Partial Friend Class BlockEditorForm
         cmdBStageOpenTutorialFiles.Appearance.BackColor = New Color
     End Sub
 
-    Private Sub OnOpenComputerHover(sender As Object, e As EventArgs) Handles cmdBStageOpenComputer.Click
+    Private Sub OnOpenComputerClick(sender As Object, e As EventArgs) Handles cmdBStageOpenComputer.Click
         cmdBStageOpenRecentFiles.Appearance.BackColor = New Color
         cmdBStageOpenComputer.Appearance.BackColor = Color.LightSteelBlue
         cmdBStageOpenSampleFiles.Appearance.BackColor = New Color
         cmdBStageOpenTutorialFiles.Appearance.BackColor = New Color
     End Sub
 
-    Private Sub OnOpenSampleHover(sender As Object, e As EventArgs) Handles cmdBStageOpenSampleFiles.Click
+    Private Sub OnOpenSampleClick(sender As Object, e As EventArgs) Handles cmdBStageOpenSampleFiles.Click
         cmdBStageOpenRecentFiles.Appearance.BackColor = New Color
         cmdBStageOpenComputer.Appearance.BackColor = New Color
         cmdBStageOpenSampleFiles.Appearance.BackColor = Color.LightSteelBlue
         cmdBStageOpenTutorialFiles.Appearance.BackColor = New Color
     End Sub
 
-    Private Sub OnOpenTutorialHover(sender As Object, e As EventArgs) Handles cmdBStageOpenTutorialFiles.Click
+    Private Sub OnOpenTutorialClick(sender As Object, e As EventArgs) Handles cmdBStageOpenTutorialFiles.Click
         cmdBStageOpenRecentFiles.Appearance.BackColor = New Color
         cmdBStageOpenComputer.Appearance.BackColor = New Color
         cmdBStageOpenSampleFiles.Appearance.BackColor = New Color
@@ -195,7 +195,7 @@ Partial Friend Class BlockEditorForm
     End Sub
 
 
-    Private Sub OnStageLeave(sender As Object, e As EventArgs) Handles UltraButton6.Click
+    Private Sub OnPrintPreviewBackClick(sender As Object, e As EventArgs) Handles UltraButton6.Click
 
     End Sub
 
@@ -288,71 +288,71 @@ Partial Friend Class BlockEditorForm
 #End Region
 #Region "BStage Export Section"
     '--    Export    --
-    Private Sub OnExportOptionOneClick(sender As Object, e As EventArgs) Handles cmdBStageExportPDF.Click
+    Private Sub OnExportPdfClick(sender As Object, e As EventArgs) Handles cmdBStageExportPDF.Click
         ' The CType throws InvalidCastException if sender is not an UltraButton.
         SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnExportOptionTwoClick(sender As Object, e As EventArgs) Handles cmdBStageExportDocx.Click
+    Private Sub OnExportDocxClick(sender As Object, e As EventArgs) Handles cmdBStageExportDocx.Click
         SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnExportOptionThreeClick(sender As Object, e As EventArgs) Handles cmdBStageExportDoc.Click
+    Private Sub OnExportDocClick(sender As Object, e As EventArgs) Handles cmdBStageExportDoc.Click
         SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnExportOptionFourClick(sender As Object, e As EventArgs) Handles cmdBStageExportRTF.Click
+    Private Sub OnExportRtfClick(sender As Object, e As EventArgs) Handles cmdBStageExportRTF.Click
         SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnExportOptionFiveClick(sender As Object, e As EventArgs) Handles cmdBStageExportHTML.Click
+    Private Sub OnExportHtmlClick(sender As Object, e As EventArgs) Handles cmdBStageExportHTML.Click
         SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnExportOptionSixClick(sender As Object, e As EventArgs) Handles cmdBStageExportTXT.Click
+    Private Sub OnExportTxtClick(sender As Object, e As EventArgs) Handles cmdBStageExportTXT.Click
         SelectExportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 #End Region
 #Region "BStage Import Section"
     '--    Import    --
-    Private Sub OnImportOptionOneClick(sender As Object, e As EventArgs) Handles cmdBStageImportPDF.Click
+    Private Sub OnImportPdfClick(sender As Object, e As EventArgs) Handles cmdBStageImportPDF.Click
         SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnImportOptionTwoClick(sender As Object, e As EventArgs) Handles cmdBStageImportDocx.Click
+    Private Sub OnImportDocxClick(sender As Object, e As EventArgs) Handles cmdBStageImportDocx.Click
         SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnImportOptionThreeClick(sender As Object, e As EventArgs) Handles cmdBStageImportDoc.Click
+    Private Sub OnImportDocClick(sender As Object, e As EventArgs) Handles cmdBStageImportDoc.Click
         SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnImportOptionFourClick(sender As Object, e As EventArgs) Handles cmdBStageImportRTF.Click
+    Private Sub OnImportRtfClick(sender As Object, e As EventArgs) Handles cmdBStageImportRTF.Click
         SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnImportOptionFiveClick(sender As Object, e As EventArgs) Handles cmdBStageImportHTML.Click
+    Private Sub OnImportHtmlClick(sender As Object, e As EventArgs) Handles cmdBStageImportHTML.Click
         SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
 
-    Private Sub OnImportOptionSixClick(sender As Object, e As EventArgs) Handles cmdBStageImportTXT.Click
+    Private Sub OnImportTxtClick(sender As Object, e As EventArgs) Handles cmdBStageImportTXT.Click
         SelectImportOption(CType(sender, Infragistics.Win.Misc.UltraButton))
     End Sub
     Private Sub OnPrintPreviewClick(sender As Object, e As EventArgs)
         ' Mode 1 sets mucPrintPreview and the wait cursor before its preview call. Modes 2 and 3
         ' take the TX path. Any other value does nothing.
-        Select Case ParentForm.ModeBOS
+        Select Case ActiveBlocksForm.ModeBOS
             Case 1
                 mucPrintPreview = 1
                 Me.Cursor = Cursors.WaitCursor
-                ParentForm.menuFPrintPreview_()
+                ActiveBlocksForm.menuFPrintPreview_()
             Case 2, 3
-                ParentForm.TXmnuFile_PrintPreview()
+                ActiveBlocksForm.TXmnuFile_PrintPreview()
 
         End Select
     End Sub
 
-    Private Sub OnChildActivatedIdle(sender As Object, e As EventArgs) Handles pnlBStage7PrintPreview.Click
+    Private Sub OnPrintPreviewPanelClick(sender As Object, e As EventArgs) Handles pnlBStage7PrintPreview.Click
 
     End Sub
 
@@ -364,7 +364,7 @@ Partial Friend Class BlockEditorForm
         ' Same steps as mode 1 in OnPrintPreviewClick, but through the MDI preview routine.
         mucPrintPreview = 1
         Me.Cursor = Cursors.WaitCursor
-        ParentForm.menuFPrintPreview_frmMDI()
+        ActiveBlocksForm.menuFPrintPreview_frmMDI()
     End Sub
 
     Private Sub OnSecondaryIdle(sender As Object, e As EventArgs)

@@ -12,6 +12,7 @@ Partial Friend Class BlockEditorForm
 	Private _zoomFactor As Short
 	
 	Const NormalViewMode As Integer = &H200
+	Const PageViewMode As Integer = &H100
 
 	Private Sub LayoutViewport()
 		
@@ -62,7 +63,7 @@ Partial Friend Class BlockEditorForm
 		End If
 		
 		
-		If PageStepOffset > 0 Then
+		If ZoomMode > 0 Then
 			
 			
 			lnMax = Compatibility.VB6.PixelsToTwipsY(picPage1.Height) + 200 - Compatibility.VB6.PixelsToTwipsY(PicMain.Height)
@@ -192,9 +193,9 @@ Partial Friend Class BlockEditorForm
 		
 		
 		' 0 fits the page to the panel, 1 shows it at 75% of its page size, and 2 at full size.
-		PageStepOffset = nPageMode
+		ZoomMode = nPageMode
 		
-		If PageStepOffset = 0 Then 
+		If ZoomMode = 0 Then 
 			
 			scrollH.Visible = False
 			scrollV.Visible = False
@@ -205,7 +206,7 @@ Partial Friend Class BlockEditorForm
 			scrollV.Visible = True
 			picPage2.Visible = False
 			
-			If PageStepOffset = 1 Then 
+			If ZoomMode = 1 Then 
 				picPage1.Width = Compatibility.VB6.TwipsToPixelsX(_pageWidth * 0.75)
 				picPage1.Height = Compatibility.VB6.TwipsToPixelsY(_pageHeight * 0.75)
 			Else
@@ -247,7 +248,7 @@ Partial Friend Class BlockEditorForm
 		_pageHeight = _textControl.PageSize.Height
 		_clickedPageNumber = 1
 		_zoomFactor = _textControl.ZoomFactor
-		PageStepOffset = 0
+		ZoomMode = 0
 		TwoPageView = False
 		
 		picPage2.Visible = False
@@ -258,7 +259,7 @@ Partial Friend Class BlockEditorForm
 		
 	End Sub
 	
-	Private Sub OnPageViewMouseUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles picPage1.MouseUp
+	Private Sub OnPage1MouseUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles picPage1.MouseUp
         ' Dividing by the MouseButtons flag value turns a left click into 1 and a right click into
         ' 2, so only the left button steps the zoom.
         Dim nButtons As Short = eventArgs.Button \ &H100000
@@ -276,16 +277,16 @@ Partial Friend Class BlockEditorForm
 
             If nShift = 0 Then
                 ' Mode 2 is the largest zoom, so a further plain click is ignored.
-                If PageStepOffset = 2 Then Exit Sub
-                ApplyViewMode((PageStepOffset + 1))
+                If ZoomMode = 2 Then Exit Sub
+                ApplyViewMode((ZoomMode + 1))
             Else
-                ApplyViewMode((PageStepOffset - 1))
+                ApplyViewMode((ZoomMode - 1))
             End If
 
             ' The picture size was read before the zoom changed, so X / lnPage1PgWidth is the
             ' click's share of the old page. A click at 1000 of 4000 twips scrolls to 25% of the
             ' new Maximum.
-            If PageStepOffset > 0 Then
+            If ZoomMode > 0 Then
                 scrollH.Value = scrollH.Maximum * (X / lnPage1PgWidth)
                 scrollV.Value = scrollV.Maximum * (Y / lnPage1PgHeight)
             End If
@@ -293,7 +294,7 @@ Partial Friend Class BlockEditorForm
 
     End Sub
 
-	Private Sub OnCanvasPaint(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles picPage1.Paint
+	Private Sub OnPage1Paint(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles picPage1.Paint
 
     End Sub
 	
@@ -312,10 +313,10 @@ Partial Friend Class BlockEditorForm
             lnPage1PgHeight = Compatibility.VB6.PixelsToTwipsY(picPage1.Height)
             If nShift = 0 Then
                 _clickedPageNumber = _clickedPageNumber + 1
-                ApplyViewMode((PageStepOffset + 1))
+                ApplyViewMode((ZoomMode + 1))
             End If
 
-            If PageStepOffset > 0 Then
+            If ZoomMode > 0 Then
                 scrollH.Value = scrollH.Maximum * (X / lnPage1PgWidth)
                 scrollV.Value = scrollV.Maximum * (Y / lnPage1PgHeight)
             End If
@@ -324,7 +325,7 @@ Partial Friend Class BlockEditorForm
     End Sub
 
 	
-	Private Sub OnPageOverlayPaint(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles picPage2.Paint
+	Private Sub OnPage2Paint(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles picPage2.Paint
 
     End Sub
 	
@@ -365,40 +366,40 @@ Partial Friend Class BlockEditorForm
 		
 	End Sub
 	
-	Function ComputeColumnX(ByVal nOriginalPageWidth As Integer, ByVal nPicWidth As Integer, ByVal nMargin As Double) As Double
+	Function ComputeColumnX(ByVal nOriginalPageWidth As Integer, ByVal nColumnCount As Integer, ByVal nColumn As Double) As Double
 		
 		
 		Dim dblResult As Double
 		
 		' Columns are an equal share of the width per level, offset by 2.5. With a width of 100, 5
 		' columns and level 2, this gives 20 * 2 + 2.5 = 42.5.
-		dblResult = ((nOriginalPageWidth) / nPicWidth) * nMargin + 2.5
+		dblResult = ((nOriginalPageWidth) / nColumnCount) * nColumn + 2.5
 		
 		ComputeColumnX = dblResult
 		
 		
 	End Function
 	
-	Function ComputeRowY(ByVal nOriginalPageHeight As Integer, ByVal nPicHeight As Integer, ByVal nMargin As Double) As Double
+	Function ComputeRowY(ByVal nOriginalPageHeight As Integer, ByVal nLevel As Integer, ByVal nIndex As Double) As Double
 		
 		Dim dblResult As Double
 		
 		' Each level splits the height into 2 ^ level bands, and an item sits mid-band plus 2.
 		' With a height of 60, level 2 and index 1, the band is 15, giving 15 + 7.5 + 2 = 24.5.
-		dblResult = ((nOriginalPageHeight / (2 ^ (nPicHeight))) * nMargin) + ((nOriginalPageHeight / (2 ^ (nPicHeight))) / 2) + 2
+		dblResult = ((nOriginalPageHeight / (2 ^ (nLevel))) * nIndex) + ((nOriginalPageHeight / (2 ^ (nLevel))) / 2) + 2
 		
 		ComputeRowY = dblResult
 		
 	End Function
 	
 	Private Sub PrintLandscapeDiagram()
-		Dim nOne As Integer
-		Dim nBoxSize As Double
+		Dim nItemNumber As Integer
+		Dim nConnectorLength As Double
 		Dim nMaxLevel As Integer
 		
 		
-		nOne = 1
-		nBoxSize = 1
+		nItemNumber = 1
+		nConnectorLength = 1
 		nMaxLevel = 5
 		
 		With VpePrinter
@@ -440,23 +441,23 @@ Partial Friend Class BlockEditorForm
 					Dim nX As Double = ComputeColumnX(nBasePageWidth, nMaxLevel, nLevel)
 					Dim nYPos As Double = ComputeRowY(nBasePageHeight, nLevel, ny)
 					
-					Dim nPieceWidth, nPieceHeight, nExtraWidth As Double
+					Dim nPieceWidth, nPieceHeight, nYOffset As Double
 					
 					' Levels 0 to 3 get tall boxes with connectors to the next column. Level 4 is
 					' the last column and gets wide, short boxes lowered by 0.375.
 					If nLevel < (nMaxLevel - 1) Then
 						nPieceWidth = 3
 						nPieceHeight = 1.5
-						nExtraWidth = 0
+						nYOffset = 0
 					Else
 						nPieceWidth = 4
 						nPieceHeight = 0.75
-						nExtraWidth = 0.375F
+						nYOffset = 0.375F
 					End If
 					
 					If nLevel < (nMaxLevel - 1) Then
 						.PenSize = 0.05
-						.Line(nX + nPieceWidth, nYPos + (nPieceHeight / 2), nX + nPieceWidth + nBoxSize, nYPos + (nPieceHeight / 2))
+						.Line(nX + nPieceWidth, nYPos + (nPieceHeight / 2), nX + nPieceWidth + nConnectorLength, nYPos + (nPieceHeight / 2))
 						' The connector is chained from the coordinates VPE keeps of the line just
 						' drawn. The even child sits above the parent's centre and the odd child
 						' below it. With a band of 15 and ny = 0, the parent is at 9.5 and the
@@ -465,8 +466,8 @@ Partial Friend Class BlockEditorForm
 							nLevel + 1, (ny * 2)) + (nPieceHeight / 2))
 						.Line(.nRight, .nTop, ComputeColumnX(nBasePageWidth, nMaxLevel, 
 							nLevel + 1), .nTop)
-						.Line(nX + nPieceWidth + nBoxSize, nYPos + (nPieceHeight / 2), nX + nPieceWidth + 
-							nBoxSize, ComputeRowY(nBasePageHeight, nLevel + 1, (ny * 2) + 
+						.Line(nX + nPieceWidth + nConnectorLength, nYPos + (nPieceHeight / 2), nX + nPieceWidth + 
+							nConnectorLength, ComputeRowY(nBasePageHeight, nLevel + 1, (ny * 2) + 
 							1) + (nPieceHeight / 2))
 						.Line(.nRight, .nBottom, ComputeColumnX(nBasePageWidth, nMaxLevel, 
 							nLevel + 1), .nBottom)
@@ -475,8 +476,8 @@ Partial Friend Class BlockEditorForm
 					End If
 					
 					' Negative sizes make the box width and height relative to nX and nYPos.
-					.WriteBox(nX, nYPos + nExtraWidth, -nPieceWidth, -nPieceHeight, "Diagram Item #" & Str(nOne))
-					nOne = nOne + 1
+					.WriteBox(nX, nYPos + nYOffset, -nPieceWidth, -nPieceHeight, "Diagram Item #" & Str(nItemNumber))
+					nItemNumber = nItemNumber + 1
 				Next 
 			Next 
 			
@@ -491,10 +492,10 @@ Partial Friend Class BlockEditorForm
 		
 		' Fixed-length strings pad or cut values to their length, so each value is trimmed before
 		' writing. The two-character ones keep only their first two characters.
-		Dim tmpData As New Compatibility.VB6.FixedLengthString(50)
+		Dim sAlwaysOpenLast As New Compatibility.VB6.FixedLengthString(50)
 		Dim sFileName As New Compatibility.VB6.FixedLengthString(255)
-		Dim nRecentFileCount As New Compatibility.VB6.FixedLengthString(2)
-		Dim sWndMax As New Compatibility.VB6.FixedLengthString(2)
+		Dim sOffice2007Style As New Compatibility.VB6.FixedLengthString(2)
+		Dim sLoadTutorial As New Compatibility.VB6.FixedLengthString(2)
 		Dim sThemeDefault As New Compatibility.VB6.FixedLengthString(255)
 		
 		
@@ -516,8 +517,8 @@ Partial Friend Class BlockEditorForm
 		
 		sSection = "Options"
 		sKey = "AlwaysOpenLastAccessedDocument"
-		tmpData.Value = CStr(AppContext.MainFormAccessor.MainForm().get_IsFormattingEnabled())
-		sValue = VB.Trim(tmpData.Value)
+		sAlwaysOpenLast.Value = CStr(AppContext.MainFormAccessor.MainForm().get_IsFormattingEnabled())
+		sValue = VB.Trim(sAlwaysOpenLast.Value)
 		nReturnCode = ApiState.ConfigState.WritePrivateProfileString(sSection, sKey, sValue, sINIFile)
 		
 		sKey = "LastAccessedDocumentName"
@@ -526,13 +527,13 @@ Partial Friend Class BlockEditorForm
 		nReturnCode = ApiState.ConfigState.WritePrivateProfileString(sSection, sKey, sValue, sINIFile)
 		
 		sKey = "Office2007Style"
-		nRecentFileCount.Value = get_DocumentPath()
-		sValue = VB.Trim(nRecentFileCount.Value)
+		sOffice2007Style.Value = get_DocumentPath()
+		sValue = VB.Trim(sOffice2007Style.Value)
 		nReturnCode = ApiState.ConfigState.WritePrivateProfileString(sSection, sKey, sValue, sINIFile)
 		
 		sKey = "LoadTutorial"
-		sWndMax.Value = CStr(0)
-		sValue = VB.Trim(sWndMax.Value)
+		sLoadTutorial.Value = CStr(0)
+		sValue = VB.Trim(sLoadTutorial.Value)
 		nReturnCode = ApiState.ConfigState.WritePrivateProfileString(sSection, sKey, sValue, sINIFile)
 		
 		sTemplateFolder = System.Environment.GetFolderPath(System.Environment.SpecialFolder.CommonDocuments) & "\Writer's Blocks\Templates\"
@@ -551,7 +552,7 @@ Partial Friend Class BlockEditorForm
 				' button's state is left as it is.
 				CType(SSActiveToolBars1New.Tools("id_DisplayLayoutPage"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
 				CType(SSActiveToolBars1New.Tools("id_DisplayLayoutPrint"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
-			Case ByteValueRange
+			Case PageViewMode
 				CType(SSActiveToolBars1New.Tools("id_DisplayLayoutNormal"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
 				CType(SSActiveToolBars1New.Tools("id_DisplayLayoutPrint"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
 			Case Else

@@ -50,16 +50,16 @@ Partial Friend Class BlockEditorForm
     End Property
 
     ''' <summary>
-    ''' The active control of the active blocks window (ParentForm), or this window's own when no
+    ''' The active control of the active blocks window (ActiveBlocksForm), or this window's own when no
     ''' blocks window is open.
     ''' </summary>
     Public Overrides Property MyActiveControl() As Control
         Get
-            If ParentForm Is Nothing Then Return MyBase.MyActiveControl
-            Return ParentForm.MyActiveControl
+            If ActiveBlocksForm Is Nothing Then Return MyBase.MyActiveControl
+            Return ActiveBlocksForm.MyActiveControl
         End Get
         Set(ByVal value As Control)
-            If ParentForm Is Nothing Then MyBase.MyActiveControl = value Else ParentForm.MyActiveControl = value
+            If ActiveBlocksForm Is Nothing Then MyBase.MyActiveControl = value Else ActiveBlocksForm.MyActiveControl = value
         End Set
     End Property
 
@@ -102,10 +102,10 @@ Partial Friend Class BlockEditorForm
     End Function
 
     ''' <summary>
-    ''' Keeps ParentForm on the active blocks window before a command reads its fonts and controls.
+    ''' Keeps ActiveBlocksForm on the active blocks window before a command reads its fonts and controls.
     ''' </summary>
-    Private Sub fontMonitoring()
-        If TypeOf ActiveMdiChild Is WB_4014D.frmBlocksNew Then ParentForm = ActiveMdiChild
+    Private Sub TrackActiveBlocksForm()
+        If TypeOf ActiveMdiChild Is WB_4014D.frmBlocksNew Then ActiveBlocksForm = ActiveMdiChild
     End Sub
 
     ''' <summary>
@@ -135,7 +135,7 @@ Partial Friend Class BlockEditorForm
     ''' row 6) and marks the document modified.
     ''' </summary>
     Private Sub SetPageHeaderText(ByVal text As String)
-        ConfigState.BlockMetadata(6, AppSettings.FontSizeIndex) = text
+        ConfigState.BlockMetadata(6, AppSettings.BlockWindowIndex) = text
         IsModified = True
     End Sub
 
@@ -157,17 +157,17 @@ Partial Friend Class BlockEditorForm
         AddStyleItems()
         SetPopupColor(SSActiveToolBars1New.Tools("ID_ColorText"), 0)
         OpenNewChildWindow()
-        ParentForm = AppSettings.mdiChildBlocks(AppSettings.FontSizeIndex)
+        ActiveBlocksForm = AppSettings.mdiChildBlocks(AppSettings.BlockWindowIndex)
         RestoreToolbarLayout()
     End Sub
 
     ''' <summary>
-    ''' The blocks window just activated becomes ParentForm, the window the commands act on; the
+    ''' The blocks window just activated becomes ActiveBlocksForm, the window the commands act on; the
     ''' tools follow its view.
     ''' </summary>
     Private Sub BlockEditorForm_MdiChildActivate(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.MdiChildActivate
-        fontMonitoring()
-        If ParentForm IsNot Nothing Then ParentForm.MenuVisibility()
+        TrackActiveBlocksForm()
+        If ActiveBlocksForm IsNot Nothing Then ActiveBlocksForm.MenuVisibility()
     End Sub
 
     ''' <summary>
@@ -204,7 +204,7 @@ Partial Friend Class BlockEditorForm
     Private Function SendEditMessage(ByVal message As Integer) As Boolean
         If PanelHasFocus() Then
             AppContext.MainFormAccessor.PowerPanelForm().SendMessageToActiveControl(message)
-        ElseIf ParentForm.ModeBOS = 1 Then
+        ElseIf ActiveBlocksForm.ModeBOS = 1 Then
             Win32.NativeMethods.SendMessageLong(MyActiveControl.Handle.ToInt32(), message, 0, 0)
         Else
             Return False
@@ -223,7 +223,7 @@ Partial Friend Class BlockEditorForm
     ''' only the tools that need none run.
     ''' </summary>
     Private Sub OnToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs) Handles SSActiveToolBars1New.ToolClick
-        fontMonitoring()
+        TrackActiveBlocksForm()
         ShowBackstagePage(Nothing)
         If AppContext.MainFormAccessor.GetBlocksForm() Is Nothing AndAlso Array.IndexOf(WindowFreeTools, Convert.ToString(e.Tool.Key).ToUpper()) < 0 Then Exit Sub
         Select Case Convert.ToString(e.Tool.Key).ToUpper()
@@ -302,7 +302,7 @@ Partial Friend Class BlockEditorForm
             Case "ID_DISPLAYLAYOUTNORMAL"
                 UpdateViewModeButtons(NormalViewMode)
             Case "ID_DISPLAYLAYOUTPAGE"
-                UpdateViewModeButtons(ByteValueRange)
+                UpdateViewModeButtons(PageViewMode)
             Case "ID_DISPLAYLAYOUTPRINT"
                 UpdateViewModeButtons(0)
             Case "ID_DISPLAYOUTLINEMODE"

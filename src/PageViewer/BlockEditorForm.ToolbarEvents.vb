@@ -17,7 +17,7 @@ Friend Partial Class BlockEditorForm
     Public IsUpdatingText As Boolean
     Dim CurrentPage As Integer
     Dim TwoPageView As Boolean
-    Dim PageStepOffset As Short
+    Dim ZoomMode As Short
     Private Const BaseColorChannel As Integer = 88
 
 
@@ -28,25 +28,25 @@ Friend Partial Class BlockEditorForm
 
         ' A value of 2 swaps the sizes, giving a landscape page. 12240 x 15840 twips is 8.5 x 11
         ' inches at 1440 twips per inch.
-        If ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex) = 2 Then
+        If ConfigState.BlockMetadata(12, AppSettings.BlockWindowIndex) = 2 Then
             ' 12 twips per pixel is 120 DPI; other DPIs take the smaller scale. Example: 12240 *
             ' 0.45 = 5508 twips of page width in portrait.
             If TwipsPerPixelY() = 12 Then
-                ConfigState.BottomPadding = 0.6
+                ConfigState.PreviewPageScale = 0.6
             Else
-                ConfigState.BottomPadding = 0.45
+                ConfigState.PreviewPageScale = 0.45
             End If
-            PrevPage(0).Height = TwipsToPixelsY(12240 * ConfigState.BottomPadding)
-            PrevPage(0).Width = TwipsToPixelsX(15840 * ConfigState.BottomPadding)
+            PrevPage(0).Height = TwipsToPixelsY(12240 * ConfigState.PreviewPageScale)
+            PrevPage(0).Width = TwipsToPixelsX(15840 * ConfigState.PreviewPageScale)
 
         Else
             If TwipsPerPixelY() = 12 Then
-                ConfigState.BottomPadding = 0.45
+                ConfigState.PreviewPageScale = 0.45
             Else
-                ConfigState.BottomPadding = 0.35
+                ConfigState.PreviewPageScale = 0.35
             End If
-            PrevPage(0).Width = TwipsToPixelsX(12240 * ConfigState.BottomPadding)
-            PrevPage(0).Height = TwipsToPixelsY(15840 * ConfigState.BottomPadding)
+            PrevPage(0).Width = TwipsToPixelsX(12240 * ConfigState.PreviewPageScale)
+            PrevPage(0).Height = TwipsToPixelsY(15840 * ConfigState.PreviewPageScale)
         End If
 
         ' The VPE control spans the full screen width and the screen height less 1000 twips.
@@ -132,7 +132,7 @@ Friend Partial Class BlockEditorForm
     End Sub
 
 
-    Private Sub HandleNoOpEvent(ByVal sender As Object, ByVal e As EventArgs) Handles PrevBox.Click
+    Private Sub OnPrevBoxClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrevBox.Click
 
     End Sub
 
@@ -142,12 +142,12 @@ Friend Partial Class BlockEditorForm
     ''' Runs after a toolbar dropdown closes. For the zoom tools, ZoomDropdownSuppressed turns off
     ''' the text restore; other tools go to the Select Case.
     ''' </summary>
-    Private Sub OnZoomToolDropdown(ByVal sender As Object, ByVal e As ToolDropdownEventArgs) Handles SSActiveToolBars1New.AfterToolCloseup
+    Private Sub OnAfterToolCloseup(ByVal sender As Object, ByVal e As ToolDropdownEventArgs) Handles SSActiveToolBars1New.AfterToolCloseup
 
         ReloadPageSize()
 
         Dim TBKEY As String
-        Dim FirstEntry As Integer
+        Dim restoreSavedText As Integer
 
         TBKEY = Convert.ToString(e.Tool.Key).ToUpper()
 
@@ -155,16 +155,16 @@ Friend Partial Class BlockEditorForm
 
         If TBKEY = "ID_ZOOM" OrElse TBKEY = "ID_DISPLAYZOOM" Then
             If ZoomDropdownSuppressed = True Then
-                FirstEntry = 0
+                restoreSavedText = 0
             Else
-                FirstEntry = 1
+                restoreSavedText = 1
             End If
         Else
-            FirstEntry = 0
+            restoreSavedText = 0
         End If
 
-        ' Any non-zero FirstEntry counts as True here.
-        If FirstEntry Then
+        ' Any non-zero restoreSavedText counts as True here.
+        If restoreSavedText Then
             ' An empty combo after closeup gets back the text saved before it opened.
             ' SavedEditText is then cleared, so it is used only once.
             If CType(SSActiveToolBars1New.Tools(e.Tool.Key), ComboBoxTool).Text = "" Then
@@ -399,32 +399,32 @@ Friend Partial Class BlockEditorForm
     ''' </summary>
     Private Sub OnZoomToolKeyDown(ByVal sender As Object, ByVal e As ToolKeyEventArgs) Handles SSActiveToolBars1New.ToolKeyDown
         Dim TBKEY As String
-        Dim FirstEntry As Integer
+        Dim isZoomTool As Integer
 
         TBKEY = Convert.ToString(e.Tool.Key).ToUpper()
 
         If TBKEY = "ID_ZOOM" OrElse TBKEY = "ID_DISPLAYZOOM" Then
-            FirstEntry = 1
+            isZoomTool = 1
         Else
-            FirstEntry = 0
+            isZoomTool = 0
         End If
 
-        If FirstEntry Then ZoomKeyPressed = True
+        If isZoomTool Then ZoomKeyPressed = True
 
     End Sub
     Private Sub OnZoomToolKeyPress(ByVal sender As Object, ByVal e As ToolKeyPressEventArgs) Handles SSActiveToolBars1New.ToolKeyPress
         Dim TBKEY As String
-        Dim FirstEntry As Integer
+        Dim isZoomTool As Integer
 
         TBKEY = Convert.ToString(e.Tool.Key).ToUpper()
 
         If TBKEY = "ID_ZOOM" OrElse TBKEY = "ID_DISPLAYZOOM" Then
-            FirstEntry = 1
+            isZoomTool = 1
         Else
-            FirstEntry = 0
+            isZoomTool = 0
         End If
 
-        If FirstEntry Then ZoomKeyPressed = True
+        If isZoomTool Then ZoomKeyPressed = True
     End Sub
 
 
@@ -451,9 +451,9 @@ Friend Partial Class BlockEditorForm
 
 
         ' These calls are late-bound through CObj, so a missing member fails only at run time.
-        CObj(ParentForm).MenuVisibility()
+        CObj(ActiveBlocksForm).MenuVisibility()
 
-        CObj(ParentForm).Timer4.Start()
+        CObj(ActiveBlocksForm).Timer4.Start()
 
 
         ' The main form's preview box and the VPE control are hidden together when the menus are
@@ -479,7 +479,7 @@ Friend Partial Class BlockEditorForm
 
     Private Sub OnTogglePageView(ByVal sender As Object, ByVal e As EventArgs) Handles btnPages.Click
         ' The page step offset goes back to 0 on every switch between one and two pages.
-        PageStepOffset = 0
+        ZoomMode = 0
 
         TwoPageView = Not TwoPageView
         If TwoPageView Then
@@ -515,13 +515,13 @@ Friend Partial Class BlockEditorForm
 
     End Sub
 
-    Private Sub OnNextPageStep(ByVal sender As Object, ByVal e As EventArgs) Handles btnZoomIn.Click
-        ' Only the adjusted value is passed on. PageStepOffset itself is not assigned in this
+    Private Sub OnZoomInClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnZoomIn.Click
+        ' Only the adjusted value is passed on. ZoomMode itself is not assigned in this
         ' handler.
-        ApplyViewMode(PageStepOffset + 1)
+        ApplyViewMode(ZoomMode + 1)
     End Sub
-    Private Sub OnPreviousPageStep(ByVal sender As Object, ByVal e As EventArgs) Handles btnZoomOut.Click
-        ApplyViewMode(PageStepOffset - 1)
+    Private Sub OnZoomOutClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnZoomOut.Click
+        ApplyViewMode(ZoomMode - 1)
     End Sub
 
 #End Region

@@ -25,10 +25,9 @@ Partial Class BlockEditorForm
     Private IsFormattingEnabled As Boolean
     Private IsToolbarLocked As Boolean
     ''' <summary>
-    ''' Shadows Form.ParentForm, so inside this class ParentForm means this field, not the
-    ''' containing form.
+    ''' The active blocks window, the one the main window's commands act on.
     ''' </summary>
-    Private Shadows ParentForm As WB_4014D.frmBase
+    Private ActiveBlocksForm As WB_4014D.frmBase
     Private ZoomKeyPressed As Boolean
     Public _pageNumber As Short
     Public _printState As Short
@@ -172,7 +171,7 @@ Partial Class BlockEditorForm
 
     Public Sub ConfigurePrinter()
 
-        fontMonitoring()
+        TrackActiveBlocksForm()
 
         ' The document must be open before SetupPrinter and the DevPhys page sizes are read.
         ' CloseDoc below closes it whether or not it was opened here.
@@ -184,13 +183,13 @@ Partial Class BlockEditorForm
         Me.VpePrinter.PrintOptions = CType(16, PrintOptions)
 
         Dim Cancel As Short
-        Cancel = Me.VpePrinter.SetupPrinter(ConfigState.DefaultLanguage, 0)
+        Cancel = Me.VpePrinter.SetupPrinter(ConfigState.PrinterSetupFileName, 0)
         ' A cancelled printer dialog keeps the page sizes as they were and opens no preview.
         If Cancel <> 0 Then
             Me.VpePrinter.CloseDoc()
             Exit Sub
         End If
-        Me.VpePrinter.PageOrientation = CType(ConfigState.BlockMetadata(12, AppSettings.FontSizeIndex), PageOrientation)
+        Me.VpePrinter.PageOrientation = CType(ConfigState.BlockMetadata(12, AppSettings.BlockWindowIndex), PageOrientation)
         Me.VpePrinter.PageWidth = Me.VpePrinter.DevPhysPageWidth
         Me.VpePrinter.PageHeight = Me.VpePrinter.DevPhysPageHeight
         ' For orientation value 1 the page is kept taller than wide; for any other value it is
@@ -209,13 +208,13 @@ Partial Class BlockEditorForm
         End If
         ' Printable height is the page height minus BlockMetadata rows 0 and 1, each given in
         ' inches and turned into millimetres. For example, 297 - 1 * 25.4 - 1 * 25.4 = 246.2.
-        ConfigState.cdlgHeight = Me.VpePrinter.PageHeight - (ConfigState.BlockMetadata(0, AppSettings.FontSizeIndex) * 25.4) - (ConfigState.BlockMetadata(1, AppSettings.FontSizeIndex) * 25.4)
-        ConfigState.ExportDpi = Me.VpePrinter.PageWidth - (ConfigState.BlockMetadata(2, AppSettings.FontSizeIndex) * 25.4) - (ConfigState.BlockMetadata(3, AppSettings.FontSizeIndex) * 25.4)
+        ConfigState.cdlgHeight = Me.VpePrinter.PageHeight - (ConfigState.BlockMetadata(0, AppSettings.BlockWindowIndex) * 25.4) - (ConfigState.BlockMetadata(1, AppSettings.BlockWindowIndex) * 25.4)
+        ConfigState.ExportDpi = Me.VpePrinter.PageWidth - (ConfigState.BlockMetadata(2, AppSettings.BlockWindowIndex) * 25.4) - (ConfigState.BlockMetadata(3, AppSettings.BlockWindowIndex) * 25.4)
         Me.VpePrinter.CloseDoc()
         ' When _printState is 1, the preview opens only after the page size and margins above are
         ' stored.
         If _printState = 1 Then
-            ParentForm.menuFPrintPreview_()
+            ActiveBlocksForm.menuFPrintPreview_()
         End If
     End Sub
 
@@ -223,14 +222,14 @@ Partial Class BlockEditorForm
 
     Public Sub ApplyBlockFormatting()
 
-        fontMonitoring()
+        TrackActiveBlocksForm()
 
         ' Setting_Block_Font stays 1 for the whole run and is set back to 0 only at the end.
-        ParentForm.Setting_Block_Font = 1
+        ActiveBlocksForm.Setting_Block_Font = 1
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         ' Set block display font options for the current block/header section
-        If ParentForm.T = 0 Or ParentForm.ModeBOS <> 1 Then
-            If TypeOf ParentForm.MyActiveControl Is System.Windows.Forms.RichTextBox Then
+        If ActiveBlocksForm.T = 0 Or ActiveBlocksForm.ModeBOS <> 1 Then
+            If TypeOf ActiveBlocksForm.MyActiveControl Is System.Windows.Forms.RichTextBox Then
 
                 ' A BlockStyleIndex of 3 or more targets the blocks form's control. Below 3, the
                 ' active MDI child must be a frmBlocksNew, or the cast fails.
@@ -241,26 +240,26 @@ Partial Class BlockEditorForm
                 Else
                     CType(CType(ActiveMdiChild, WB_4014D.frmBlocksNew).MyActiveControl, RichTextBox).SelectionAlignment = CurrentAlignment
                 End If
-                ParentForm.SyncPanelWithBlockContents_Forotherforms()
+                ActiveBlocksForm.SyncPanelWithBlockContents_Forotherforms()
             End If
         Else
             Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
-            ParentForm.CopySelectDat()
+            ActiveBlocksForm.CopySelectDat()
             ' The loop covers 1 to T. Option Compare Text makes the "on" test ignore case.
-            For n As Integer = 1 To ParentForm.T
+            For n As Integer = 1 To ActiveBlocksForm.T
                 If ConfigState.CellValues(2, n) = "on" Then
-                    If TypeOf ParentForm.MyActiveControl Is TextBox Or TypeOf ParentForm.MyActiveControl Is RichTextBox Then
+                    If TypeOf ActiveBlocksForm.MyActiveControl Is TextBox Or TypeOf ActiveBlocksForm.MyActiveControl Is RichTextBox Then
                         ' Option Compare Text makes this name match ignore case too.
-                        Select Case ParentForm.MyActiveControl.Name
+                        Select Case ActiveBlocksForm.MyActiveControl.Name
                             Case "Text3", "UserLabel"
                                 ' This selects all the text, sets the chosen alignment, then
                                 ' collapses the selection, so the caret ends at the start with
                                 ' nothing selected.
-                                ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionStart = 0
-                                ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionLength = (Len(ParentForm.Text3(ConfigState.CellValues(1, n)).Text))
-                                ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionAlignment = CurrentAlignment
-                                ParentForm.Text3(ConfigState.CellValues(1, n)).SelectionLength = 0
+                                ActiveBlocksForm.Text3(ConfigState.CellValues(1, n)).SelectionStart = 0
+                                ActiveBlocksForm.Text3(ConfigState.CellValues(1, n)).SelectionLength = (Len(ActiveBlocksForm.Text3(ConfigState.CellValues(1, n)).Text))
+                                ActiveBlocksForm.Text3(ConfigState.CellValues(1, n)).SelectionAlignment = CurrentAlignment
+                                ActiveBlocksForm.Text3(ConfigState.CellValues(1, n)).SelectionLength = 0
                         End Select
                     End If
                 End If
@@ -269,11 +268,11 @@ Partial Class BlockEditorForm
 
         End If
         ' Tag must hold a number usable as an index into ToggleStateList, or CInt fails.
-        AppSettings.ToggleStateList(CInt(ParentForm.Tag)).IsFontSet = True
-        AppSettings.ToggleStateList(CInt(ParentForm.Tag)).IsChanged = True
-        ParentForm.MyActiveControl.Focus()
+        AppSettings.ToggleStateList(CInt(ActiveBlocksForm.Tag)).IsFontSet = True
+        AppSettings.ToggleStateList(CInt(ActiveBlocksForm.Tag)).IsChanged = True
+        ActiveBlocksForm.MyActiveControl.Focus()
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        ParentForm.Setting_Block_Font = 0
+        ActiveBlocksForm.Setting_Block_Font = 0
     End Sub
 
     Public Sub InitializeDefaults()
@@ -292,7 +291,7 @@ Partial Class BlockEditorForm
 
     End Sub
     Public Sub ResetPageNumber()
-        fontMonitoring()
+        TrackActiveBlocksForm()
         _pageNumber = 0
     End Sub
     Private Sub OnBlocksSaved()
@@ -302,28 +301,27 @@ Partial Class BlockEditorForm
 
     End Sub
     ''' <summary>
-    ''' Despite the name, the value goes straight to Enabled: True enables every listed tool and
-    ''' False disables them.
+    ''' True enables every listed tool and False disables them.
     ''' </summary>
-    Public Sub SetEditCommandsEnabled(ByRef disable As Boolean)
+    Public Sub SetEditCommandsEnabled(ByRef enable As Boolean)
 
-        Me.SSActiveToolBars1New.Tools("ID_Close").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Print").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Save").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Undo").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Cut").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Copy").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Paste").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Find").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Font").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Size").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Bold").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Italic").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Underline").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Color").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Left").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Right").SharedProps.Enabled = disable
-        Me.SSActiveToolBars1New.Tools("ID_Center").SharedProps.Enabled = disable
+        Me.SSActiveToolBars1New.Tools("ID_Close").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Print").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Save").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Undo").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Cut").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Copy").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Paste").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Find").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Font").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Size").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Bold").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Italic").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Underline").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Color").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Left").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Right").SharedProps.Enabled = enable
+        Me.SSActiveToolBars1New.Tools("ID_Center").SharedProps.Enabled = enable
 
     End Sub
     Private Function GetRedComponent(ByRef intColor As Integer) As Integer
@@ -340,10 +338,10 @@ Partial Class BlockEditorForm
     End Function
     Private Sub LoadSelectionColor()
 
-        fontMonitoring()
+        TrackActiveBlocksForm()
 
         Dim C As Integer
-        C = ColorTranslator.ToOle(ParentForm.Text3(0).SelectionColor)
+        C = ColorTranslator.ToOle(ActiveBlocksForm.Text3(0).SelectionColor)
         GetRedComponent(C)
         GetGreenComponent(C)
         GetBlueComponent(C)

@@ -10,7 +10,7 @@ Module DirectoryPaths
     Public Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Integer) As Integer
     ''' <summary>
     ''' The buffer length and nSize are both 145 and must agree. The returned length, kept in
-    ''' ApiState.ConfigState.ScreenDpi, trims off the unused padding. A failed call returns 0, which
+    ''' ApiState.ConfigState.DirectoryPathLength, trims off the unused padding. A failed call returns 0, which
     ''' leaves just "\". A path longer than the buffer returns a size over 145, and Left then keeps
     ''' all 145 characters.
     ''' </summary>
@@ -21,10 +21,10 @@ Module DirectoryPaths
         buffer = New String(Chr(0), 145)
 
         'Get Windows directory name.
-        ApiState.ConfigState.ScreenDpi = GetWindowsDirectory(buffer, 145)
+        ApiState.ConfigState.DirectoryPathLength = GetWindowsDirectory(buffer, 145)
 
         'Trim to the returned length.
-        buffer = Left(buffer, ApiState.ConfigState.ScreenDpi)
+        buffer = Left(buffer, ApiState.ConfigState.DirectoryPathLength)
 
         'Add \ if needed.
         If Right(buffer, 1) <> "\" Then
@@ -44,10 +44,10 @@ Module DirectoryPaths
         buffer = New String(Chr(0), 145)
 
         'Get system directory name.
-        ApiState.ConfigState.ScreenDpi = GetSystemDirectory(buffer, 145)
+        ApiState.ConfigState.DirectoryPathLength = GetSystemDirectory(buffer, 145)
 
         'Trim to the returned length.
-        buffer = Left(buffer, ApiState.ConfigState.ScreenDpi)
+        buffer = Left(buffer, ApiState.ConfigState.DirectoryPathLength)
 
         'Add \ if needed.
         If Right(buffer, 1) <> "\" Then

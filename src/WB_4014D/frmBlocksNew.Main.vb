@@ -51,7 +51,7 @@ Partial Public Class frmBlocksNew
     Private Sub ShowBlocksPreview(ByVal main As PageViewer.BlockEditorForm, ByVal host As Control)
         If main._printState <> 1 Then main.ConfigurePrinter()
         Dim setup(,) As Object = ConfigState.BlockMetadata
-        Dim column As Integer = AppSettings.FontSizeIndex
+        Dim column As Integer = AppSettings.BlockWindowIndex
         Dim leftMargin As Double = setup(2, column) * 25.4
         Dim topMargin As Double = setup(0, column) * 25.4
         Dim y As Double = topMargin

@@ -4,12 +4,12 @@ Namespace WB_4014D
 Partial Public Class frmBlocksNew
 
     ''' <summary>
-    ''' Keeps the colour dialog's custom colours (ConfigState.RecentDocumentPositions) for the next
+    ''' Keeps the colour dialog's custom colours (ConfigState.CustomColors) for the next
     ''' run: they are written, comma-separated, to the program's saved settings, where the Options
     ''' dialog reads them back when it first opens.
     ''' </summary>
     Public Sub CustomColorWrite()
-        SaveSetting(WritersBlocks.State.AppSettings.RegistrySectionName, "Options", "CustomColors", String.Join(",", Array.ConvertAll(ApiState.ConfigState.RecentDocumentPositions, Function(c As Integer) CStr(c))))
+        SaveSetting(WritersBlocks.State.AppSettings.RegistrySectionName, "Options", "CustomColors", String.Join(",", Array.ConvertAll(ApiState.ConfigState.CustomColors, Function(c As Integer) CStr(c))))
     End Sub
 
     ''' <summary>
@@ -18,7 +18,7 @@ Partial Public Class frmBlocksNew
     Public ShadowColor As Color
 
     ''' <summary>
-    ''' Shows the window's column (FontSizeIndex) of the settings the Options dialog keeps: the
+    ''' Shows the window's column (BlockWindowIndex) of the settings the Options dialog keeps: the
     ''' background (BlockTitles row 25), shadow (22), block (PageNotes 21) and column (22) colours;
     ''' the title, text, footnote and column fonts with their colours (PageNotes 0, 7, 23 and 14
     ''' onward); the blocks per column (BlockTitles 6), and the column titles from the column title
@@ -26,7 +26,7 @@ Partial Public Class frmBlocksNew
     ''' </summary>
     Public Sub ApplyOptions()
         Dim i, n As Integer
-        Dim idx As Short = WritersBlocks.State.AppSettings.FontSizeIndex
+        Dim idx As Short = WritersBlocks.State.AppSettings.BlockWindowIndex
         Dim perColumn As Integer = Math.Max(CInt(Val(ApiState.ConfigState.BlockTitles(6, idx))), 1)
         Dim origin As Point = Splitter.Panel1.AutoScrollPosition
         Splitter.Panel1.BackColor = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(25, idx))))

@@ -133,11 +133,11 @@ Partial Public Class frmPrefsNew
         ' the custom colours are not written back.
         On Error GoTo cmdBackgroundColorError
         AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.RecentDocumentPositions
+        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.CustomColors
         ' The colour is kept as a string holding an OLE value packed as 0x00BBGGRR, so 255 opens
         ' the picker on pure red and 16711680 on pure blue. Val turns unreadable text into 0,
         ' which opens the picker on black instead of raising an error.
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(25, WritersBlocks.State.AppSettings.FontSizeIndex))))
+        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(25, WritersBlocks.State.AppSettings.BlockWindowIndex))))
         If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ' The integer OLE value is stored as a string, for example "255".
             _backColorValue = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
@@ -146,7 +146,7 @@ Partial Public Class frmPrefsNew
         End If
         ' This runs whether the user pressed OK or Cancel, so edits to the custom colour slots are
         ' kept even when the chosen colour is not.
-        ApiState.ConfigState.RecentDocumentPositions = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
+        ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
         ' CustomColorWrite is looked up at run time through CObj. If the member cannot be found,
         ' the error jumps to the label below and only the caption is restored.
         CObj(_customColorHost).CustomColorWrite()
@@ -175,10 +175,10 @@ cmdBackgroundColorError:
 
         ' Set initial RGB values
         AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.RecentDocumentPositions
+        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.CustomColors
         ' The column colour is read from PageNotes row 22. The shadow colour is read from
         ' BlockTitles row 22 and the background from BlockTitles row 25.
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(22, WritersBlocks.State.AppSettings.FontSizeIndex))))
+        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(22, WritersBlocks.State.AppSettings.BlockWindowIndex))))
 
         ' Show color common dialog
         If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
@@ -188,7 +188,7 @@ cmdBackgroundColorError:
             Me.shpColorColumn.BackColor = AppContext.MainFormAccessor.DialogHost().ColorPicker.Color
             _preferenceState = 1
         End If
-        ApiState.ConfigState.RecentDocumentPositions = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
+        ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
         CObj(_customColorHost).CustomColorWrite()
         Me.Text = "Options"
         Exit Sub
@@ -201,15 +201,15 @@ cmdColorGuidesError:
         Me.Text = "Options: Shadow Color"
         On Error GoTo cmdColorShadowError
         AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.RecentDocumentPositions
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(22, WritersBlocks.State.AppSettings.FontSizeIndex))))
+        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.CustomColors
+        AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(22, WritersBlocks.State.AppSettings.BlockWindowIndex))))
         If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ' The shadow colour is staged in its own field, not in _fontSettings.
             _savedStringA = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
             shpColorShadow.BackColor = AppContext.MainFormAccessor.DialogHost().ColorPicker.Color
             _preferenceState = 1
         End If
-        ApiState.ConfigState.RecentDocumentPositions = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
+        ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
         CObj(_customColorHost).CustomColorWrite()
         Me.Text = "Options"
         Exit Sub
@@ -228,10 +228,10 @@ cmdColorShadowError:
         AppContext.MainFormAccessor.DialogHost().FontPicker.MaxSize = 48
 
         ' Initialize font dialog to current footnote font
-        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(23, WritersBlocks.State.AppSettings.FontSizeIndex), CInt(ApiState.ConfigState.PageNotes(24, WritersBlocks.State.AppSettings.FontSizeIndex)), ApiState.ConfigState.PageNotes(25, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(26, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(27, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(28, WritersBlocks.State.AppSettings.FontSizeIndex))
+        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(23, WritersBlocks.State.AppSettings.BlockWindowIndex), CInt(ApiState.ConfigState.PageNotes(24, WritersBlocks.State.AppSettings.BlockWindowIndex)), ApiState.ConfigState.PageNotes(25, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(26, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(27, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(28, WritersBlocks.State.AppSettings.BlockWindowIndex))
         ' If BuildFont returns Nothing, the picker keeps whatever font it last held.
         If Font_Renamed IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = Font_Renamed
-        AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(29, WritersBlocks.State.AppSettings.FontSizeIndex))))
+        AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(29, WritersBlocks.State.AppSettings.BlockWindowIndex))))
         AppContext.MainFormAccessor.DialogHost().FontPicker.ShowColor = True
 
         ' Show font common dialog
@@ -273,13 +273,13 @@ cmdFontFootnoteError:
         ' Initialize font dialog to current title font
 
 
-        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(0, WritersBlocks.State.AppSettings.FontSizeIndex), CInt(ApiState.ConfigState.PageNotes(1, WritersBlocks.State.AppSettings.FontSizeIndex)), ApiState.ConfigState.PageNotes(2, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(3, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(4, WritersBlocks.State.AppSettings.FontSizeIndex), ApiState.ConfigState.PageNotes(5, WritersBlocks.State.AppSettings.FontSizeIndex))
+        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(0, WritersBlocks.State.AppSettings.BlockWindowIndex), CInt(ApiState.ConfigState.PageNotes(1, WritersBlocks.State.AppSettings.BlockWindowIndex)), ApiState.ConfigState.PageNotes(2, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(3, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(4, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(5, WritersBlocks.State.AppSettings.BlockWindowIndex))
         If Font_Renamed IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = Font_Renamed
 
         AppContext.MainFormAccessor.DialogHost().FontPicker.MinSize = 4
         ' Title fonts are limited to 4 to 12 pt, while footnote fonts allow 4 to 48 pt.
         AppContext.MainFormAccessor.DialogHost().FontPicker.MaxSize = 12
-        AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(6, WritersBlocks.State.AppSettings.FontSizeIndex))))
+        AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(6, WritersBlocks.State.AppSettings.BlockWindowIndex))))
         AppContext.MainFormAccessor.DialogHost().FontPicker.ShowColor = True
 
         ' Show font common dialog
@@ -311,7 +311,7 @@ cmdFontTitlesError:
     ''' <summary>
     ''' Each option is first reset to "0" and then set to "1" when its box is not Unchecked, so an
     ''' Indeterminate box counts as on. Unlike the pickers, this writes straight into ConfigState
-    ''' for the current FontSizeIndex column.
+    ''' for the current BlockWindowIndex column.
     ''' </summary>
     Private Sub SaveCheckboxStates()
 
@@ -319,18 +319,18 @@ cmdFontTitlesError:
         'This function should be written to read the control checkbuttons
         'into the variables.
         '
-        ApiState.ConfigState.BlockTitles(1, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoCen.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(1, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(4, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoArrange.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(4, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(5, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoScroll.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(5, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(16, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If ChkAutoNumber.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(16, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(17, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If chkAutoSize.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(17, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
-        ApiState.ConfigState.BlockTitles(26, WritersBlocks.State.AppSettings.FontSizeIndex) = "0"
-        If chkAutoType.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(26, WritersBlocks.State.AppSettings.FontSizeIndex) = "1"
+        ApiState.ConfigState.BlockTitles(1, WritersBlocks.State.AppSettings.BlockWindowIndex) = "0"
+        If ChkAutoCen.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(1, WritersBlocks.State.AppSettings.BlockWindowIndex) = "1"
+        ApiState.ConfigState.BlockTitles(4, WritersBlocks.State.AppSettings.BlockWindowIndex) = "0"
+        If ChkAutoArrange.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(4, WritersBlocks.State.AppSettings.BlockWindowIndex) = "1"
+        ApiState.ConfigState.BlockTitles(5, WritersBlocks.State.AppSettings.BlockWindowIndex) = "0"
+        If ChkAutoScroll.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(5, WritersBlocks.State.AppSettings.BlockWindowIndex) = "1"
+        ApiState.ConfigState.BlockTitles(16, WritersBlocks.State.AppSettings.BlockWindowIndex) = "0"
+        If ChkAutoNumber.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(16, WritersBlocks.State.AppSettings.BlockWindowIndex) = "1"
+        ApiState.ConfigState.BlockTitles(17, WritersBlocks.State.AppSettings.BlockWindowIndex) = "0"
+        If chkAutoSize.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(17, WritersBlocks.State.AppSettings.BlockWindowIndex) = "1"
+        ApiState.ConfigState.BlockTitles(26, WritersBlocks.State.AppSettings.BlockWindowIndex) = "0"
+        If chkAutoType.CheckState <> System.Windows.Forms.CheckState.Unchecked Then ApiState.ConfigState.BlockTitles(26, WritersBlocks.State.AppSettings.BlockWindowIndex) = "1"
     End Sub
 End Class
 End Namespace

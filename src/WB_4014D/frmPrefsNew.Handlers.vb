@@ -16,13 +16,13 @@ Partial Public Class frmPrefsNew
     End Function
 
     ''' <summary>
-    ''' Shows the stored settings of the current window (column FontSizeIndex): the checkboxes
+    ''' Shows the stored settings of the current window (column BlockWindowIndex): the checkboxes
     ''' SaveCheckboxStates writes, the entry fields, the colour swatches and the font labels. The
     ''' colours and fonts are staged again from the tables, and the dialog counts as unchanged.
     ''' </summary>
     Friend Sub LoadOptions()
         Dim i As Integer
-        Dim idx As Short = WritersBlocks.State.AppSettings.FontSizeIndex
+        Dim idx As Short = WritersBlocks.State.AppSettings.BlockWindowIndex
         _isInitialized = False
         ReDim _fontSettings(VB.UBound(ApiState.ConfigState.PageNotes, 1))
         For i = 0 To VB.UBound(_fontSettings)
@@ -85,7 +85,7 @@ Partial Public Class frmPrefsNew
         _customColorHost = AppContext.MainFormAccessor.GetBlocksForm()
         If Not _customColorsRead Then
             Dim saved As String = GetSetting(WritersBlocks.State.AppSettings.RegistrySectionName, "Options", "CustomColors", "")
-            If saved <> "" Then ApiState.ConfigState.RecentDocumentPositions = Array.ConvertAll(saved.Split(","c), Function(s As String) CInt(s))
+            If saved <> "" Then ApiState.ConfigState.CustomColors = Array.ConvertAll(saved.Split(","c), Function(s As String) CInt(s))
             _customColorsRead = True
         End If
         LoadOptions()
@@ -100,7 +100,7 @@ Partial Public Class frmPrefsNew
         'shows; then the dialog closes.
         '
         Dim i As Integer
-        Dim idx As Short = WritersBlocks.State.AppSettings.FontSizeIndex
+        Dim idx As Short = WritersBlocks.State.AppSettings.BlockWindowIndex
         For i = 0 To VB.UBound(_fontSettings)
             ApiState.ConfigState.PageNotes(i, idx) = _fontSettings(i)
         Next
@@ -248,14 +248,14 @@ Partial Public Class frmPrefsNew
         Me.Text = "Options: " & title
         On Error GoTo PickColorError
         AppContext.MainFormAccessor.DialogHost().ColorPicker.AllowFullOpen = True
-        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.RecentDocumentPositions
+        AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors = ApiState.ConfigState.CustomColors
         AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(_fontSettings(row))))
         If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             _fontSettings(row) = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
             colorSwatch.BackColor = AppContext.MainFormAccessor.DialogHost().ColorPicker.Color
             _preferenceState = 1
         End If
-        ApiState.ConfigState.RecentDocumentPositions = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
+        ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
         CObj(_customColorHost).CustomColorWrite()
         Me.Text = "Options"
         AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)

@@ -28,9 +28,9 @@ Partial Friend Class CardSettingsForm
             ' choose the margin-box shape, and by ArrangePreview to turn the page panel. Both must
             ' run after this assignment. The value follows _modeRadios(0), not the layout radio
             ' that is checked.
-            ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 2
+            ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.BlockWindowIndex) = 2
         Else
-            ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 1
+            ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.BlockWindowIndex) = 1
         End If
 
         ' Show a thumbnail of the selected page format option
@@ -153,7 +153,7 @@ Partial Friend Class CardSettingsForm
         Else
             ' if not an Address Label page then activate Orientation TAB
             SSTab1.TabPages(1).Enabled = True
-            If (ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 2) Then
+            If (ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.BlockWindowIndex) = 2) Then
                 ' 4 up case
                 Call picMargins.SetBounds(TwipsToPixelsX((140 * Val(_marginBoxes(2).Text)) + 10), TwipsToPixelsY(140 * Val(_marginBoxes(0).Text)), TwipsToPixelsX(1890 - (140 * Val(_marginBoxes(3).Text)) - ((140 * Val(_marginBoxes(2).Text)) + 10)), TwipsToPixelsY(1410 - (140 * Val(_marginBoxes(1).Text)) - (140 * Val(_marginBoxes(0).Text))))
             Else
@@ -535,7 +535,7 @@ Partial Friend Class CardSettingsForm
         '   loaded into
         ' If the page format line is portrait then turn The padge on its side to fit the screen properly
 
-        If (ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.FontSizeIndex) = 2) Then
+        If (ApiState.ConfigState.BlockMetadata(12, WritersBlocks.State.AppSettings.BlockWindowIndex) = 2) Then
             ' portrait page format
             '   erase previous Panel connections (if any)
             '
@@ -608,7 +608,7 @@ Partial Friend Class CardSettingsForm
 
     ''' <summary>
     ''' Keeps the form's values in ConfigState.BlockMetadata, in the column of the active blocks
-    ''' window (FontSizeIndex): rows 0-3 the top, bottom, left and right margins and rows 4 and 5
+    ''' window (BlockWindowIndex): rows 0-3 the top, bottom, left and right margins and rows 4 and 5
     ''' the header and footer distances from the edge (inches, read through Val), 6 and 7 the
     ''' header and footer texts, 8 and 9 their justification (0 left, 1 centre, 2 right), 10 and
     ''' 11 the title and link column widths (inches), 12 the orientation flag (2 landscape, 1
@@ -616,7 +616,7 @@ Partial Friend Class CardSettingsForm
     ''' </summary>
     Private Sub StoreFormValues()
         Dim k As Integer
-        Dim column As Integer = WritersBlocks.State.AppSettings.FontSizeIndex
+        Dim column As Integer = WritersBlocks.State.AppSettings.BlockWindowIndex
         For k = 0 To 5
             ApiState.ConfigState.BlockMetadata(k, column) = Val(_textBoxSet(k).Text)
         Next
@@ -637,7 +637,7 @@ Partial Friend Class CardSettingsForm
     ''' </summary>
     Private Sub LoadFormValues()
         Dim k As Integer
-        Dim column As Integer = WritersBlocks.State.AppSettings.FontSizeIndex
+        Dim column As Integer = WritersBlocks.State.AppSettings.BlockWindowIndex
         For k = 0 To 5
             _textBoxSet(k).Text = Format(ApiState.ConfigState.BlockMetadata(k, column), "0.0#") & """"
         Next

@@ -28,7 +28,7 @@ Module AppSettings
 	
 	
 	
-	Public FontSizeIndex As Short
+	Public BlockWindowIndex As Short
 	
 	Public LineSpacingIndex As Short
 	Public ParagraphIndent As Short
@@ -189,7 +189,7 @@ Module AppSettings
 	' ---- The program's windows and the values its forms share ----
 	
 	''' <summary>
-	''' The blocks windows the main window opens, indexed by AppSettings.FontSizeIndex (their Tag).
+	''' The blocks windows the main window opens, indexed by AppSettings.BlockWindowIndex (their Tag).
 	''' </summary>
 	Public mdiChildBlocks() As WB_4014D.frmBlocksNew
 	''' <summary>
