@@ -178,10 +178,10 @@ Public Class PowerPanelTests
 
     <Fact>
     Public Sub P5_Zoom_StepsOf20()
-        Dim start As Integer = panel._zoomStep
+        Dim start As Integer = panel.PanelZoomPercent
         panel.mnuZoomIn.PerformClick()
         panel.mnuZoomIn.PerformClick()
-        Assert.Equal(start + 40, CInt(panel._zoomStep))
+        Assert.Equal(start + 40, CInt(panel.PanelZoomPercent))
         Assert.Equal((start + 40) / 100.0F, panel.Text1.ZoomFactor, 2)
         Assert.Equal((start + 40) & "%", panel.Label5.Text)
         panel.mnuZoomOut.PerformClick()
@@ -265,15 +265,15 @@ Public Class PowerPanelTests
         Assert.True(Tool("id_DisplayQuickView").SharedProps.Enabled)
 
         PanelField(panel.Text1, "find the word")
-        AppSettings.BlockSpacing = 1 : AppSettings.BlockStyleIndex = 3
-        AppSettings.BlockBorderWidth = 5 : AppSettings.BlockIconIndex = 3
+        AppSettings.SearchSelectionPending = 1 : AppSettings.BlockStyleIndex = 3
+        AppSettings.SavedSelectionStart = 5 : AppSettings.SavedSelectionLength = 3
         panel.Timer5.Enabled = True
         Dim until As Date = Now.AddSeconds(2)
         While panel.Timer5.Enabled AndAlso Now < until
             Application.DoEvents()
         End While
         Assert.Equal("the", panel.Text1.SelectedText)
-        Assert.Equal(0, CInt(AppSettings.BlockSpacing))
+        Assert.Equal(0, CInt(AppSettings.SearchSelectionPending))
 
         panel.Text2.ForeColor = Color.Red
         Raise(panel.Text2, "OnLostFocus", EventArgs.Empty)

@@ -14,7 +14,7 @@ Partial Public Module MainFormAccessor
     ''' The power panel, the one that edits the selected block's title, text and footnote; made on
     ''' first use and again after it was closed.
     ''' </summary>
-    Friend Function CurrentBlockForm() As FontFormatting.BoldToggleForm
+    Friend Function CurrentPowerPanel() As FontFormatting.BoldToggleForm
         If _powerPanel Is Nothing OrElse _powerPanel.IsDisposed Then _powerPanel = New FontFormatting.BoldToggleForm
         Return _powerPanel
     End Function
@@ -23,14 +23,14 @@ Partial Public Module MainFormAccessor
     ''' The power panel (the main window's display tool shows it).
     ''' </summary>
     Friend Function PowerPanelForm() As FontFormatting.BoldToggleForm
-        Return CurrentBlockForm()
+        Return CurrentPowerPanel()
     End Function
 
     ''' <summary>
     ''' Makes the given panel the current one; Nothing lets the closing panel go, so the next call
     ''' makes a new one.
     ''' </summary>
-    Friend Sub SetActiveBlockForm(ByVal panel As FontFormatting.BoldToggleForm)
+    Friend Sub SetCurrentPowerPanel(ByVal panel As FontFormatting.BoldToggleForm)
         _powerPanel = panel
     End Sub
 

@@ -15,8 +15,8 @@ Partial Friend Class BoldToggleForm
 
         SyncBoldTargetWindow()
 
-        Dim lngTemp As Object
-        Dim strActiveControl As Object
+        Dim newBold As Object
+        Dim activeName As Object
         Dim i As Integer
         Dim selStart As Integer
         Dim selLen As Integer
@@ -26,7 +26,7 @@ Partial Friend Class BoldToggleForm
         ' This cast throws if the active form does not inherit frmBase.
         oCtl = CType(ActiveForm, WB_4014D.frmBase).MyActiveControl
         ' -1 (True) sets bold, anything else clears it: the opposite of the focused field's font.
-        lngTemp = CInt(Not _boldTargetWindow.MyActiveControl.Font.Bold)
+        newBold = CInt(Not _boldTargetWindow.MyActiveControl.Font.Bold)
 
         _boldTargetWindow.Setting_Block_Font = 1
         _boldTargetWindow.Setting_Footnote_Font = 1
@@ -61,17 +61,17 @@ Partial Friend Class BoldToggleForm
                             _boldTargetWindow.UndoRedo = 0
                             _boldTargetWindow.Undo_ColumnFont()
 
-                            Select Case lngTemp
+                            Select Case newBold
 
                                 Case -1
 
                                     CType(_boldTargetWindow.MyActiveControl, RichTextBox).Font = VB6.FontChangeBold(CType(_boldTargetWindow.MyActiveControl, RichTextBox).Font, True)
 
-                                    _boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font = VB6.FontChangeBold(_boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font, True)
+                                    _boldTargetWindow.UserLabel(_boldTargetWindow.ClickedColumn).Font = VB6.FontChangeBold(_boldTargetWindow.UserLabel(_boldTargetWindow.ClickedColumn).Font, True)
 
                                 Case Else
                                     _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, False)
-                                    _boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font = VB6.FontChangeBold(_boldTargetWindow.UserLabel(_boldTargetWindow.UClicked).Font, False)
+                                    _boldTargetWindow.UserLabel(_boldTargetWindow.ClickedColumn).Font = VB6.FontChangeBold(_boldTargetWindow.UserLabel(_boldTargetWindow.ClickedColumn).Font, False)
 
                             End Select
 
@@ -80,16 +80,16 @@ Partial Friend Class BoldToggleForm
                             _boldTargetWindow.UndoRedo = 0
                             _boldTargetWindow.Undo_BlockTitleFont()
 
-                            Select Case lngTemp
+                            Select Case newBold
 
                                 Case -1
 
                                     _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, True)
-                                    _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, True)
+                                    _boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font, True)
 
                                 Case Else
                                     _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, False)
-                                    _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, False)
+                                    _boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font, False)
 
                             End Select
 
@@ -161,7 +161,7 @@ Partial Friend Class BoldToggleForm
 
                             _boldTargetWindow.UndoRedo = 0
 
-                            Select Case lngTemp
+                            Select Case newBold
 
                                 Case -1
 
@@ -190,17 +190,17 @@ Partial Friend Class BoldToggleForm
                         _boldTargetWindow.Undo_BlockTitleFont()
 
 
-                        Select Case lngTemp
+                        Select Case newBold
 
                             Case -1
 
-                                _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, True)
+                                _boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font, True)
 
                                 _boldTargetWindow.Text5.Font = VB6.FontChangeBold(_boldTargetWindow.Text5.Font, True)
 
                             Case Else
 
-                                _boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ZClicked).Font, False)
+                                _boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font = VB6.FontChangeBold(_boldTargetWindow.Task(_boldTargetWindow.ClickedBlock).Font, False)
                                 _boldTargetWindow.Text5.Font = VB6.FontChangeBold(_boldTargetWindow.Text5.Font, False)
 
                         End Select
@@ -222,9 +222,9 @@ Partial Friend Class BoldToggleForm
             AppContext.MainFormAccessor.ExecuteRecord_SelectBlock().iFirstRecord = 1
 
             ' With TitlesOnly 1, only the title undo is recorded, and inside the loop each
-            ' selected block goes to skip5 and changes its Task only.
+            ' selected block goes to BoldTitleOnly and changes its Task only.
             If ApiState.ConfigState.TitlesOnly = 1 Then
-                GoTo skip1
+                GoTo RecordTitleUndo
             End If
 
             ' When the focused control is neither a TextBox nor a RichTextBox, no undo is
@@ -233,8 +233,8 @@ Partial Friend Class BoldToggleForm
             TypeOf _boldTargetWindow.MyActiveControl Is RichTextBox
 
                 Case True
-                    strActiveControl = _boldTargetWindow.MyActiveControl.Name
-                    Select Case strActiveControl
+                    activeName = _boldTargetWindow.MyActiveControl.Name
+                    Select Case activeName
 
                         Case "Text5"
                             _boldTargetWindow.UndoRedo = 0
@@ -254,14 +254,14 @@ Partial Friend Class BoldToggleForm
             End Select
 
 
-            GoTo skip2
-skip1:
+            GoTo BoldSelectedBlocks
+RecordTitleUndo:
 
 
             _boldTargetWindow.UndoRedo = 0
             _boldTargetWindow.Undo_BlockTitleFont()
 
-skip2:
+BoldSelectedBlocks:
 
             ' Column 2 of CellValues marks a selected row with "on". Column 1 holds the index into
             ' the Task, Text3 and Text3f arrays.
@@ -271,20 +271,20 @@ skip2:
 
 
                     If ApiState.ConfigState.TitlesOnly = 1 Then
-                        GoTo skip5
+                        GoTo BoldTitleOnly
                     End If
 
                     Select Case TypeOf _boldTargetWindow.MyActiveControl Is TextBox Or _
                     TypeOf _boldTargetWindow.MyActiveControl Is RichTextBox
 
                         Case True
-                            strActiveControl = _boldTargetWindow.MyActiveControl.Name
+                            activeName = _boldTargetWindow.MyActiveControl.Name
 
-                            Select Case strActiveControl
+                            Select Case activeName
 
                                 Case "Text5"
 
-                                    Select Case lngTemp
+                                    Select Case newBold
 
                                         Case -1
 
@@ -307,7 +307,7 @@ skip2:
                                     _boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionStart = 0
                                     _boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).SelectionLength = Len(_boldTargetWindow.Text3(ApiState.ConfigState.CellValues(1, i)).Text)
 
-                                    Select Case lngTemp
+                                    Select Case newBold
 
                                         Case -1
 
@@ -325,7 +325,7 @@ skip2:
                                     _boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionStart = 0
                                     _boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).SelectionLength = Len(_boldTargetWindow.Text3f(ApiState.ConfigState.CellValues(1, i)).Text)
 
-                                    Select Case lngTemp
+                                    Select Case newBold
 
                                         Case -1
 
@@ -342,12 +342,12 @@ skip2:
                             End Select
 
                     End Select
-                    ' This jumps past skip5, so the title-only change runs only when TitlesOnly
+                    ' This jumps past BoldTitleOnly, so the title-only change runs only when TitlesOnly
                     ' is 1.
-                    GoTo skip3
+                    GoTo NextSelectedBlock
 
-skip5:
-                    Select Case lngTemp
+BoldTitleOnly:
+                    Select Case newBold
 
                         Case -1
 
@@ -359,12 +359,12 @@ skip5:
 
                     End Select
 
-skip3:
+NextSelectedBlock:
                 End If
 
             Next
 
-            _boldTargetWindow.edTitle()
+            _boldTargetWindow.SyncTitleBoxFont()
 
 
             Me.Cursor = Cursors.Default

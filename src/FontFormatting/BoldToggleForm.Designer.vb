@@ -450,7 +450,7 @@ Partial Friend Class BoldToggleForm
         Me.Location = New System.Drawing.Point(4, 4)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.MinimumSize = New System.Drawing.Size(MinPanelWidth, 16)
+        Me.MinimumSize = New System.Drawing.Size(MinimumFormWidth, 16)
         Me.Name = "frmPanel"
         Me.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.ShowIcon = False

@@ -25,12 +25,12 @@ Partial Friend Class BoldToggleForm
 
     Public WithEvents Timer5 As System.Windows.Forms.Timer
 
-Public Sub HandleToolClick(ByVal e As Object, ByVal k As Infragistics.Win.UltraWinToolbars.ToolEventArgs)
+Public Sub HandleToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolEventArgs)
 	Dim toolKey As String
     Dim activeName As String = ""
     ' Keys are upper-cased, so tool keys match the cases below regardless of case, e.g. "ID_Font"
     ' matches "ID_FONT".
-    toolKey = System.Convert.ToString(k.Tool.Key).ToUpper
+    toolKey = System.Convert.ToString(e.Tool.Key).ToUpper
 	
 	'get active control name
 	
@@ -45,7 +45,7 @@ Public Sub HandleToolClick(ByVal e As Object, ByVal k As Infragistics.Win.UltraW
             Dim foreColor As Integer
 
             '-- set foreground color
-            foreColor = System.Drawing.ColorTranslator.ToOle(CType(k.Tool, Infragistics.Win.UltraWinToolbars.PopupColorPickerTool).SelectedColor)
+            foreColor = System.Drawing.ColorTranslator.ToOle(CType(e.Tool, Infragistics.Win.UltraWinToolbars.PopupColorPickerTool).SelectedColor)
             ' ToOle returns an OLE colour in 0x00BBGGRR order, so pure red becomes 255 and pure
             ' blue becomes &HFF0000.
             SetSelectionColor(foreColor)
@@ -270,33 +270,32 @@ Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventAr
 
     'added 3.30.2003, this will select the search word if they drag it off
     If MyActiveControl Is Text1 Then
-        ' The selection is restored only while BlockSpacing is 1. Resetting it to 0 and stopping
+        ' The selection is restored only while SearchSelectionPending is 1. Resetting it to 0 and stopping
         ' the timer makes the restore run once.
-        If Not WritersBlocks.State.AppSettings.BlockSpacing = 1 Then
+        If Not WritersBlocks.State.AppSettings.SearchSelectionPending = 1 Then
             Exit Sub
         End If
 
         ' Only style indexes 3 and 4 act. Any other index leaves the timer running and
-        ' BlockSpacing at 1.
+        ' SearchSelectionPending at 1.
         Select Case WritersBlocks.State.AppSettings.BlockStyleIndex
 
             Case 3
 
 
-                ' CInt uses banker's rounding, so a stored 2.5 becomes 2 and 3.5 becomes 4.
-                Text1.SelectionStart = CInt(WritersBlocks.State.AppSettings.BlockBorderWidth)
-                Text1.SelectionLength = CInt(WritersBlocks.State.AppSettings.BlockIconIndex)
+                Text1.SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                Text1.SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
-                WritersBlocks.State.AppSettings.BlockSpacing = 0
+                WritersBlocks.State.AppSettings.SearchSelectionPending = 0
 
                 Timer5.Enabled = False
 
             Case 4
 
-                Text1.SelectionStart = CInt(WritersBlocks.State.AppSettings.BlockBorderWidth)
-                Text1.SelectionLength = CInt(WritersBlocks.State.AppSettings.BlockIconIndex)
+                Text1.SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                Text1.SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
-                WritersBlocks.State.AppSettings.BlockSpacing = 0
+                WritersBlocks.State.AppSettings.SearchSelectionPending = 0
 
                 Timer5.Enabled = False
 

@@ -20,10 +20,6 @@ Partial Friend Class BoldToggleForm
     Public WithEvents Label5 As System.Windows.Forms.Label
     Public WithEvents Label6 As System.Windows.Forms.Label
     ''' <summary>
-    ''' The narrowest the panel can be made with the grips.
-    ''' </summary>
-    Private Const MinPanelWidth As Integer = MinimumFormWidth
-    ''' <summary>
     ''' The active blocks window that ToggleBoldFont works on (set by SyncBoldTargetWindow).
     ''' </summary>
     Private _boldTargetWindow As Object
@@ -46,19 +42,19 @@ Partial Friend Class BoldToggleForm
         Text1.Dock = DockStyle.Fill
         Text1f.Dock = DockStyle.Fill
         ResizeRedraw = True
-        mnuPopupFirst = MenuItem("mnuPopupFirst", "Show &First", AddressOf mnuPopupFirst_Click)
-        mnuQuickLast = MenuItem("mnuQuickLast", "Show &Last", AddressOf mnuQuickLast_Click)
-        mnuQuickIfError = MenuItem("mnuQuickIfError", "Show If &Error", AddressOf mnuQuickIfError_Click)
-        mnuSplitter = MenuItem("mnuSplitter", "Hide &Footnote", AddressOf mnuSplitter_Click)
+        mnuPopupFirst = AddMenuItem("mnuPopupFirst", "Show &First", AddressOf mnuPopupFirst_Click)
+        mnuQuickLast = AddMenuItem("mnuQuickLast", "Show &Last", AddressOf mnuQuickLast_Click)
+        mnuQuickIfError = AddMenuItem("mnuQuickIfError", "Show If &Error", AddressOf mnuQuickIfError_Click)
+        mnuSplitter = AddMenuItem("mnuSplitter", "Hide &Footnote", AddressOf mnuSplitter_Click)
         ContextMenu.Items.Add(New ToolStripSeparator)
-        mnuCopyTo = MenuItem("mnuCopyTo", "&Copy Block Text", AddressOf mnuCopyTo_Click)
-        mnuCut = MenuItem("mnuCut", "Cu&t", AddressOf mnuCut_Click)
-        mnuPasteReplace = MenuItem("mnuPasteReplace", "Paste &Replace", AddressOf mnuPasteReplace_Click)
-        mnuPasteAfter = MenuItem("mnuPasteAfter", "Paste &After", AddressOf mnuPasteAfter_Click)
+        mnuCopyTo = AddMenuItem("mnuCopyTo", "&Copy Block Text", AddressOf mnuCopyTo_Click)
+        mnuCut = AddMenuItem("mnuCut", "Cu&t", AddressOf mnuCut_Click)
+        mnuPasteReplace = AddMenuItem("mnuPasteReplace", "Paste &Replace", AddressOf mnuPasteReplace_Click)
+        mnuPasteAfter = AddMenuItem("mnuPasteAfter", "Paste &After", AddressOf mnuPasteAfter_Click)
         ContextMenu.Items.Add(New ToolStripSeparator)
-        mnuZoomIn = MenuItem("mnuZoomIn", "Zoom &In", AddressOf mnuZoomIn_Click)
-        mnuZoomOut = MenuItem("mnuZoomOut", "Zoom &Out", AddressOf mnuZoomOut_Click)
-        mnuCancel = MenuItem("mnuCancel", "&Close Panel", AddressOf mnuCancel_Click)
+        mnuZoomIn = AddMenuItem("mnuZoomIn", "Zoom &In", AddressOf mnuZoomIn_Click)
+        mnuZoomOut = AddMenuItem("mnuZoomOut", "Zoom &Out", AddressOf mnuZoomOut_Click)
+        mnuCancel = AddMenuItem("mnuCancel", "&Close Panel", AddressOf mnuCancel_Click)
         AddHandler Text1.MouseDown, AddressOf Text1_MouseDown
         AddHandler Text1.DragDrop, AddressOf Text1_DragDrop
         AddHandler Text1.MouseWheel, AddressOf StoreZoomFactor
@@ -78,7 +74,7 @@ Partial Friend Class BoldToggleForm
         AddHandler Me.FormClosing, AddressOf ConfirmClose
         AddHandler Me.Paint, AddressOf PaintPage
         AddHandler Me.Activated, AddressOf RefreshToolbarState
-        _zoomStep = WritersBlocks.State.AppSettings.ZoomLevel * 100
+        PanelZoomPercent = WritersBlocks.State.AppSettings.ZoomLevel * 100
     End Sub
 
     ''' <summary>
@@ -94,9 +90,9 @@ Partial Friend Class BoldToggleForm
     ''' <summary>
     ''' Makes a panel menu item with its name, caption and click handler, at the end of the menu.
     ''' </summary>
-    Private Function MenuItem(ByVal name As String, ByVal caption As String, ByVal onClick As EventHandler) As ToolStripMenuItem
-        MenuItem = New ToolStripMenuItem(caption, Nothing, onClick, name)
-        ContextMenu.Items.Add(MenuItem)
+    Private Function AddMenuItem(ByVal name As String, ByVal caption As String, ByVal onClick As EventHandler) As ToolStripMenuItem
+        AddMenuItem = New ToolStripMenuItem(caption, Nothing, onClick, name)
+        ContextMenu.Items.Add(AddMenuItem)
     End Function
 
     ''' <summary>
@@ -138,8 +134,8 @@ Partial Friend Class BoldToggleForm
     ''' </summary>
     Private Sub PrepareFontChange()
         If TypeOf MyActiveControl Is RichTextBox Then
-            WritersBlocks.State.AppSettings.BlockBorderWidth = CType(MyActiveControl, RichTextBox).SelectionStart
-            WritersBlocks.State.AppSettings.BlockIconIndex = CType(MyActiveControl, RichTextBox).SelectionLength
+            WritersBlocks.State.AppSettings.SavedSelectionStart = CType(MyActiveControl, RichTextBox).SelectionStart
+            WritersBlocks.State.AppSettings.SavedSelectionLength = CType(MyActiveControl, RichTextBox).SelectionLength
         End If
     End Sub
 
@@ -154,7 +150,7 @@ Partial Friend Class BoldToggleForm
     ''' When the panel is activated: takes the active blocks window and shows its active field's
     ''' font in the toolbar.
     ''' </summary>
-    Private Sub InitializeBlock()
+    Private Sub UpdateToolbarFont()
         SyncActiveForm()
         If Not _owningForm Is Nothing Then CObj(_owningForm).UpdateToolbar()
     End Sub
@@ -163,7 +159,7 @@ Partial Friend Class BoldToggleForm
     ''' Shows the zoom in percent.
     ''' </summary>
     Private Sub UpdateZoomLabel()
-        Label5.Text = _zoomStep & "%"
+        Label5.Text = PanelZoomPercent & "%"
     End Sub
 
     ''' <summary>
@@ -190,7 +186,7 @@ Partial Friend Class BoldToggleForm
     ''' right, the block buttons in a strip at the right, the splitter with the text and footnote
     ''' filling the rest, the grips on the edges.
     ''' </summary>
-    Private Sub PreparePage()
+    Private Sub LayoutPanel()
         Dim w As Integer = ClientSize.Width, h As Integer = ClientSize.Height
         cmdClose.Location = New System.Drawing.Point(w - cmdClose.Width - 4, 2)
         Panel1.SetBounds(cmdMenu.Width + 4, 2, Math.Max(0, w - cmdMenu.Width - cmdClose.Width - 12), 16)
@@ -210,7 +206,7 @@ Partial Friend Class BoldToggleForm
     ''' <summary>
     ''' Draws the panel's frame (it has no window border).
     ''' </summary>
-    Private Sub DrawPage(ByVal g As System.Drawing.Graphics)
+    Private Sub DrawFrame(ByVal g As System.Drawing.Graphics)
         g.DrawRectangle(System.Drawing.Pens.DimGray, 0, 0, ClientSize.Width - 1, ClientSize.Height - 1)
     End Sub
 

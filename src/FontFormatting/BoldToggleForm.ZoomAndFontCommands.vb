@@ -9,24 +9,24 @@ Partial Friend Class BoldToggleForm
 	Inherits WB_4014D.frmBase
 	
 	''' <summary>
-	''' Late-bound, so HideCntrl is resolved at run time. When it is set, HideOrClose hides the host
+	''' Late-bound, so HidePowerPanel is resolved at run time. When it is set, HideOrClose hides the host
 	''' instead of closing this form.
 	''' </summary>
 	Private _hostPanel As Object
-    Public _zoomStep As Short
+    Public PanelZoomPercent As Short
     Public WithEvents Command3D2 As System.Windows.Forms.PictureBox
 
 
     Public Sub ApplyZoom()
 
         ' Resetting to 1 first makes the next assignment take effect even when ZoomFactor already
-        ' equals ZoomLevel. This zooms the current block form's boxes, not necessarily this
+        ' equals ZoomLevel. This zooms the current power panel's boxes, not necessarily this
         ' instance's.
-        AppContext.MainFormAccessor.CurrentBlockForm().Text1.ZoomFactor = 1
-        AppContext.MainFormAccessor.CurrentBlockForm().Text1.ZoomFactor = WritersBlocks.State.AppSettings.ZoomLevel
+        AppContext.MainFormAccessor.CurrentPowerPanel().Text1.ZoomFactor = 1
+        AppContext.MainFormAccessor.CurrentPowerPanel().Text1.ZoomFactor = WritersBlocks.State.AppSettings.ZoomLevel
 
-        AppContext.MainFormAccessor.CurrentBlockForm().Text1f.ZoomFactor = 1
-        AppContext.MainFormAccessor.CurrentBlockForm().Text1f.ZoomFactor = WritersBlocks.State.AppSettings.ZoomLevel
+        AppContext.MainFormAccessor.CurrentPowerPanel().Text1f.ZoomFactor = 1
+        AppContext.MainFormAccessor.CurrentPowerPanel().Text1f.ZoomFactor = WritersBlocks.State.AppSettings.ZoomLevel
 
     End Sub
 
@@ -46,7 +46,7 @@ Partial Friend Class BoldToggleForm
 
     Private Sub RefreshToolbarState(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
-        InitializeBlock()
+        UpdateToolbarFont()
 
     End Sub
 
@@ -54,8 +54,8 @@ Partial Friend Class BoldToggleForm
 
 
         ' Each step is 20, so three ZoomIn calls take 100 to 160.
-        _zoomStep = _zoomStep + 20
-        WritersBlocks.State.AppSettings.ZoomLevel = _zoomStep / 100
+        PanelZoomPercent = PanelZoomPercent + 20
+        WritersBlocks.State.AppSettings.ZoomLevel = PanelZoomPercent / 100
         ApplyZoom()
         UpdateZoomLabel()
 
@@ -64,18 +64,18 @@ Partial Friend Class BoldToggleForm
 
 
     Private Sub ZoomOut()
-        _zoomStep = _zoomStep - 20
-        WritersBlocks.State.AppSettings.ZoomLevel = _zoomStep / 100
+        PanelZoomPercent = PanelZoomPercent - 20
+        WritersBlocks.State.AppSettings.ZoomLevel = PanelZoomPercent / 100
         ApplyZoom()
     End Sub
 
     Private Sub HideOrClose()
 
         If Not _hostPanel Is Nothing Then
-            _hostPanel.HideCntrl()
+            _hostPanel.HidePowerPanel()
         Else
-            ' The main form's active block form is cleared before Close runs.
-            AppContext.MainFormAccessor.SetActiveBlockForm(Nothing)
+            ' The current power panel is cleared before Close runs.
+            AppContext.MainFormAccessor.SetCurrentPowerPanel(Nothing)
             Me.Close()
         End If
     End Sub
@@ -83,16 +83,16 @@ Partial Friend Class BoldToggleForm
     Private Sub PaintPage(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs)
         Dim MyGraph As System.Drawing.Graphics = eventArgs.Graphics
 
-        PreparePage()
+        LayoutPanel()
 
-        DrawPage(MyGraph)
+        DrawFrame(MyGraph)
 
     End Sub
 
     ''' <summary>
     ''' Empty: moving over the top grip does not resize.
     ''' </summary>
-    Private Sub OnSizeGripMouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles UpR.MouseMove
+    Private Sub UpR_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles UpR.MouseMove
 
     End Sub
     Private Sub ResizeFromBottom(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles DownR.MouseMove
@@ -105,7 +105,7 @@ Partial Friend Class BoldToggleForm
     ''' <summary>
     ''' Empty: moving over the left grip does not resize.
     ''' </summary>
-    Private Sub OnSizeGripMouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles LeftR.MouseMove
+    Private Sub LeftR_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles LeftR.MouseMove
     End Sub
     Private Sub ResizeFromRight(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles RightR.MouseMove
         If eventArgs.Button = MouseButtons.Left Then
@@ -122,28 +122,28 @@ Partial Friend Class BoldToggleForm
         End If
     End Sub
 
-    Public Sub SendMessageToActiveControl(ByVal MSGTOIG As Integer)
+    Public Sub SendMessageToActiveControl(ByVal message As Integer)
 
 
-        ' The handle is read from the current block form's active control, not from this form.
-        Dim TBPARENTa As IntPtr = AppContext.MainFormAccessor.CurrentBlockForm().MyActiveControl.Handle
-        Dim Res1 As Object = Win32.NativeMethods.SendMessageLong(TBPARENTa.ToInt32(), MSGTOIG, 0, 0)
+        ' The handle is read from the current power panel's active control, not from this form.
+        Dim activeControlHandle As IntPtr = AppContext.MainFormAccessor.CurrentPowerPanel().MyActiveControl.Handle
+        Dim result As Object = Win32.NativeMethods.SendMessageLong(activeControlHandle.ToInt32(), message, 0, 0)
         ' A zero result triggers one more send after re-reading the handle. The second result is
         ' not checked.
-        If Res1 = 0 Then
-            TBPARENTa = AppContext.MainFormAccessor.CurrentBlockForm().MyActiveControl.Handle
-            Res1 = Win32.NativeMethods.SendMessageLong(TBPARENTa.ToInt32(), MSGTOIG, 0, 0)
+        If result = 0 Then
+            activeControlHandle = AppContext.MainFormAccessor.CurrentPowerPanel().MyActiveControl.Handle
+            result = Win32.NativeMethods.SendMessageLong(activeControlHandle.ToInt32(), message, 0, 0)
 
         End If
     End Sub
 
-    Private Sub ApplyFontNameCommand(ByVal TextName As String)
+    Private Sub ApplyFontNameCommand(ByVal controlName As String)
 
         ' Any error in this method shows its description in a message box instead of reaching the
         ' caller.
         On Error GoTo FontNameError
 
-        Select Case TextName.ToUpper
+        Select Case controlName.ToUpper
             Case "TEXT2"
 
                 ' UndoRedo is reset and the undo call made before the font changes, so the
@@ -152,16 +152,16 @@ Partial Friend Class BoldToggleForm
                 CObj(_owningForm).Undo_BlockTitleFont()
                 MyActiveControl.Font = VB6.FontChangeName(MyActiveControl.Font, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), ComboBoxTool).Text)
 
-                ' The title font is mirrored onto Task(ZClicked) so both show the same name.
-                CObj(_owningForm).Task(CObj(_owningForm).ZClicked).Font = VB6.FontChangeName(CObj(_owningForm).Task(CObj(_owningForm).ZClicked).Font, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), ComboBoxTool).Text)
+                ' The title font is mirrored onto Task(ClickedBlock) so both show the same name.
+                CObj(_owningForm).Task(CObj(_owningForm).ClickedBlock).Font = VB6.FontChangeName(CObj(_owningForm).Task(CObj(_owningForm).ClickedBlock).Font, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), ComboBoxTool).Text)
             Case "TEXT1"
 
                 CObj(_owningForm).UndoRedo = 0
                 CObj(_owningForm).Undo_BlockTextFont()
-                ' The selection is taken from AppSettings.BlockBorderWidth and BlockIconIndex, and
+                ' The selection is taken from AppSettings.SavedSelectionStart and SavedSelectionLength, and
                 ' the same values are reapplied after the change.
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
                 ' With no selection, the whole box's font changes, based on the font at the caret.
                 If CType(MyActiveControl, RichTextBox).SelectionLength = 0 Then
@@ -181,16 +181,16 @@ Partial Friend Class BoldToggleForm
 
                 End If
 
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
 
             Case "TEXT1F"
                 CObj(_owningForm).UndoRedo = 0
                 CObj(_owningForm).Undo_BlockFootNoteFont()
 
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
                 If CType(MyActiveControl, RichTextBox).SelectionLength = 0 Then
                     SaveSelection()
 
@@ -204,8 +204,8 @@ Partial Friend Class BoldToggleForm
                     End If
                 End If
 
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
             ' Any other box gets the new font without an undo call.
             Case Else
@@ -221,22 +221,22 @@ FontNameError:
     ''' The size combo's text is converted to a number under Option Strict Off. Non-numeric text
     ''' raises an error, and this method has no handler, so it reaches the caller.
     ''' </summary>
-    Private Sub ApplyFontSizeCommand(ByVal TextName As String)
+    Private Sub ApplyFontSizeCommand(ByVal controlName As String)
 
-        Select Case TextName.ToUpper
+        Select Case controlName.ToUpper
             Case "TEXT2"
 
                 CObj(_owningForm).UndoRedo = 0
                 CObj(_owningForm).Undo_BlockTitleFont()
                 MyActiveControl.Font = VB6.FontChangeSize(MyActiveControl.Font, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
-                ' The title size is mirrored onto Task(ZClicked), as in the font-name command.
-                CObj(_owningForm).Task(CObj(_owningForm).ZClicked).Font = VB6.FontChangeSize(CObj(_owningForm).Task(CObj(_owningForm).ZClicked).Font, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
+                ' The title size is mirrored onto Task(ClickedBlock), as in the font-name command.
+                CObj(_owningForm).Task(CObj(_owningForm).ClickedBlock).Font = VB6.FontChangeSize(CObj(_owningForm).Task(CObj(_owningForm).ClickedBlock).Font, CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
             Case "TEXT1"
 
                 CObj(_owningForm).UndoRedo = 0
                 CObj(_owningForm).Undo_BlockTextFont()
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
                 ' An empty selection changes the size for the whole box, with the selection saved
                 ' and restored around it.
@@ -251,14 +251,14 @@ FontNameError:
 
 
                 End If
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
             Case "TEXT1F"
 
                 CObj(_owningForm).UndoRedo = 0
                 CObj(_owningForm).Undo_BlockFootNoteFont()
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
                 If CType(MyActiveControl, RichTextBox).SelectionLength = 0 Then
 
@@ -270,8 +270,8 @@ FontNameError:
                     CType(MyActiveControl, RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, RichTextBox).SelectionFont, MyActiveControl.Font), CType(AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools.Item("ID_FontSize"), ComboBoxTool).Text)
 
                 End If
-                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+                CType(MyActiveControl, RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+                CType(MyActiveControl, RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
             Case Else
 
                 CObj(_owningForm).UndoRedo = 0

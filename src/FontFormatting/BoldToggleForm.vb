@@ -89,8 +89,8 @@ Partial Friend Class BoldToggleForm
 						End If
 						' The selection is reset from the shared AppSettings values, not from the
 						' selection the user had before.
-						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
 						' With the toolbar's auto-size option checked, the owning form resizes the
 						' rich text after the font change.
@@ -109,8 +109,8 @@ Partial Friend Class BoldToggleForm
                         Else
                             CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont = VB6.FontChangeSize(If(CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionFont, MyActiveControl.Font), AppContext.MainFormAccessor.MainEditor().FontSize)
                         End If
-						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.BlockBorderWidth
-						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.BlockIconIndex
+						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionStart = WritersBlocks.State.AppSettings.SavedSelectionStart
+						CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = WritersBlocks.State.AppSettings.SavedSelectionLength
 
                         If CType(AppContext.MainFormAccessor.MainEditor().SSActiveToolBars1New.Tools("id_OptionsAutoSize"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
                             CObj(_owningForm).SizeText3RTF()

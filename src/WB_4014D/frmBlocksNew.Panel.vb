@@ -20,7 +20,7 @@ Partial Public Class frmBlocksNew
     ''' <summary>
     ''' Index of the column label being edited (UserLabel).
     ''' </summary>
-    Public UClicked As Short
+    Public ClickedColumn As Short
     ''' <summary>
     ''' Font records taken before a change: the control, its font and, for rich text, its RTF.
     ''' </summary>
@@ -36,11 +36,11 @@ Partial Public Class frmBlocksNew
     ''' <summary>
     ''' Index of the block last clicked: the block whose title, text or footnote last had the focus.
     ''' </summary>
-    Public ZClicked As Short
+    Public ClickedBlock As Short
 
     ''' <summary>
     ''' The window's focused field; a block's title, text or footnote also makes that block the
-    ''' clicked one (ZClicked).
+    ''' clicked one (ClickedBlock).
     ''' </summary>
     Public Overrides Property MyActiveControl() As Control
         Get
@@ -49,7 +49,7 @@ Partial Public Class frmBlocksNew
         Set(ByVal value As Control)
             MyBase.MyActiveControl = value
             For n As Integer = 1 To T
-                If value Is Task(n) OrElse value Is Text3(n) OrElse value Is Text3f(n) Then ZClicked = n
+                If value Is Task(n) OrElse value Is Text3(n) OrElse value Is Text3f(n) Then ClickedBlock = n
             Next
         End Set
     End Property
@@ -76,28 +76,28 @@ Partial Public Class frmBlocksNew
     ''' Records the font of the column label being edited.
     ''' </summary>
     Public Sub Undo_ColumnFont()
-        RecordFont(UserLabel(UClicked))
+        RecordFont(UserLabel(ClickedColumn))
     End Sub
 
     ''' <summary>
     ''' Records the font of the clicked block's title.
     ''' </summary>
     Public Sub Undo_BlockTitleFont()
-        RecordFont(Task(ZClicked))
+        RecordFont(Task(ClickedBlock))
     End Sub
 
     ''' <summary>
     ''' Records the font and text of the clicked block's text.
     ''' </summary>
     Public Sub Undo_BlockTextFont()
-        RecordFont(Text3(ZClicked))
+        RecordFont(Text3(ClickedBlock))
     End Sub
 
     ''' <summary>
     ''' Records the font and text of the clicked block's footnote.
     ''' </summary>
     Public Sub Undo_BlockFootNoteFont()
-        RecordFont(Text3f(ZClicked))
+        RecordFont(Text3f(ClickedBlock))
     End Sub
 
     ''' <summary>
@@ -115,15 +115,15 @@ Partial Public Class frmBlocksNew
         If UBound(ApiState.ConfigState.CellValues, 2) < T Then ReDim Preserve ApiState.ConfigState.CellValues(2, T)
         For n As Integer = 1 To T
             ApiState.ConfigState.CellValues(1, n) = n
-            ApiState.ConfigState.CellValues(2, n) = If(n = ZClicked, "on", "off")
+            ApiState.ConfigState.CellValues(2, n) = If(n = ClickedBlock, "on", "off")
         Next
     End Sub
 
     ''' <summary>
     ''' Brings the title box's font in step with the clicked block's title; its text stays as typed.
     ''' </summary>
-    Public Sub edTitle()
-        Text5.Font = Task(ZClicked).Font
+    Public Sub SyncTitleBoxFont()
+        Text5.Font = Task(ClickedBlock).Font
     End Sub
 
     ''' <summary>
@@ -141,7 +141,7 @@ Partial Public Class frmBlocksNew
     ''' Fits the clicked block's text box to the height of its text.
     ''' </summary>
     Public Sub SizeText3RTF()
-        Dim box As RichTextBox = Text3(ZClicked)
+        Dim box As RichTextBox = Text3(ClickedBlock)
         box.Height = box.GetPositionFromCharIndex(box.TextLength).Y + box.Font.Height + 8
     End Sub
 
@@ -153,7 +153,7 @@ Partial Public Class frmBlocksNew
     ''' selected, does nothing.
     ''' </summary>
     Public Sub mPopUpClick(ByVal Index As Short)
-        Dim box As RichTextBox = Text3(ZClicked)
+        Dim box As RichTextBox = Text3(ClickedBlock)
         Select Case Index
             Case 0, 1, 2, 4
                 mPopup.Item(Index).Checked = Not mPopup.Item(Index).Checked
@@ -174,7 +174,7 @@ Partial Public Class frmBlocksNew
     ''' A click in the Quick View ends the pending search selection, so it is not restored.
     ''' </summary>
     Public Sub ResetQuickView()
-        WritersBlocks.State.AppSettings.BlockSpacing = 0
+        WritersBlocks.State.AppSettings.SearchSelectionPending = 0
     End Sub
 
     ''' <summary>
@@ -194,7 +194,7 @@ Partial Public Class frmBlocksNew
     ''' the toolbar's ID_Font and ID_FontSize lists.
     ''' </summary>
     Public Sub UpdateToolbar()
-        Dim c As Control = AppContext.MainFormAccessor.CurrentBlockForm().MyActiveControl
+        Dim c As Control = AppContext.MainFormAccessor.CurrentPowerPanel().MyActiveControl
         If c Is Nothing Then c = MyActiveControl
         If c Is Nothing Then Exit Sub
         Dim f As Font = If(TypeOf c Is RichTextBox, CType(c, RichTextBox).SelectionFont, c.Font)
@@ -206,8 +206,8 @@ Partial Public Class frmBlocksNew
     ''' <summary>
     ''' Hides the power panel (its close button while this window hosts it).
     ''' </summary>
-    Public Sub HideCntrl()
-        AppContext.MainFormAccessor.CurrentBlockForm().Hide()
+    Public Sub HidePowerPanel()
+        AppContext.MainFormAccessor.CurrentPowerPanel().Hide()
     End Sub
 
 End Class

@@ -186,7 +186,7 @@ Partial Public Class frmBlocksNew
     ''' Clicking a column label makes it the active control and its column the clicked one.
     ''' </summary>
     Private Sub UserLabel_Click(sender As Object, e As EventArgs)
-        UClicked = CInt(CType(sender, Control).Tag)
+        ClickedColumn = CInt(CType(sender, Control).Tag)
         MyActiveControl = CType(sender, Control)
     End Sub
 

@@ -109,9 +109,9 @@ Module AppSettings
 	Public LastSaveTicks As Long
 	Public BlockStyleIndex As Short
 	Public BlockColorIndex As Short
-	Public BlockSpacing As Short
-	Public BlockBorderWidth As Short
-	Public BlockIconIndex As Short
+	Public SearchSelectionPending As Short
+	Public SavedSelectionStart As Short
+	Public SavedSelectionLength As Short
 	
 	''' <summary>
 	''' A bound of 400 gives 401 entries, indices 0 to 400. BlockGrid is 401 by 126.
