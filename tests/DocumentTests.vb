@@ -122,7 +122,7 @@ Public Class DocumentTests
         Assert.Same(AppContext.MainFormAccessor.MainForm(), w.MdiParent)
         w.Text5.Text = "closed document"
         w.Close()
-        Assert.True(AppSettings.ToggleStateList(slot).IsBold)
+        Assert.True(AppSettings.ToggleStateList(slot).IsFreeSlot)
         DocumentCommands.OpenNewDocumentWindow()
         Dim reopened = AppSettings.UntitledWindows(slot)
         Assert.NotSame(w, reopened)
@@ -137,10 +137,10 @@ Public Class DocumentTests
         Dim slot As Short = DocumentCommands.FindFreeWindowSlot()
         Assert.Equal(CInt(slot), UBound(AppSettings.UntitledWindows))
         Assert.Equal(CInt(slot), UBound(AppSettings.ToggleStateList))
-        AppSettings.ToggleStateList(slot).IsBold = True
-        AppSettings.ToggleStateList(slot).IsUnderline = True
+        AppSettings.ToggleStateList(slot).IsFreeSlot = True
+        AppSettings.ToggleStateList(slot).NeedsClosing = True
         Assert.Equal(slot, DocumentCommands.FindFreeWindowSlot())
-        Assert.False(AppSettings.ToggleStateList(slot).IsBold Or AppSettings.ToggleStateList(slot).IsUnderline)
+        Assert.False(AppSettings.ToggleStateList(slot).IsFreeSlot Or AppSettings.ToggleStateList(slot).NeedsClosing)
         Assert.Equal(slot + 1, DocumentCommands.FindFreeWindowSlot())
     End Sub
 

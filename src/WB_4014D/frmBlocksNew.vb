@@ -191,7 +191,7 @@ Partial Public Class frmBlocksNew
     End Sub
 
     ''' <summary>
-    ''' Closing an untitled window frees its slot (IsBold): the window closes, and a new empty one
+    ''' Closing an untitled window frees its slot (IsFreeSlot): the window closes, and a new empty one
     ''' waits in the slot until FindFreeWindowSlot hands the slot out again.
     ''' </summary>
     Private Sub frmBlocksNew_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -199,7 +199,7 @@ Partial Public Class frmBlocksNew
         If e.CloseReason = CloseReason.UserClosing AndAlso slot > 0 AndAlso slot <= UBound(WritersBlocks.State.AppSettings.UntitledWindows) AndAlso WritersBlocks.State.AppSettings.UntitledWindows(slot) Is Me Then
             WritersBlocks.State.AppSettings.UntitledWindows(slot) = New WB_4014D.frmBlocksNew
             WritersBlocks.State.AppSettings.UntitledWindows(slot).MdiParent = Me.MdiParent
-            WritersBlocks.State.AppSettings.ToggleStateList(slot).IsBold = True
+            WritersBlocks.State.AppSettings.ToggleStateList(slot).IsFreeSlot = True
         End If
     End Sub
 

@@ -14,7 +14,7 @@ Partial Public Class frmPrefsNew
         If AppContext.MainFormAccessor.PowerPanelForm().Visible = False Then
             ' Index 0 is never visited. The caption is only written when at least one entry is
             ' disabled, so if none are, it keeps its current text.
-            For i = 1 To VB.UBound(WritersBlocks.State.AppSettings.ToolbarItems)
+            For i = 1 To VB.UBound(WritersBlocks.State.AppSettings.UntitledWindows)
                 If WritersBlocks.State.AppSettings.ToggleStateList(i).IsEnabled = False Then
                     AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools("id_DisplayHidePowerPanel").SharedProps.Caption = "Show Power Panel"
                     ' Row 2 of the config table stores "0" for a hidden panel and "1" for a shown
@@ -23,7 +23,7 @@ Partial Public Class frmPrefsNew
                 End If
             Next
         Else
-            For i = 1 To VB.UBound(WritersBlocks.State.AppSettings.ToolbarItems)
+            For i = 1 To VB.UBound(WritersBlocks.State.AppSettings.UntitledWindows)
                 If WritersBlocks.State.AppSettings.ToggleStateList(i).IsEnabled = False Then
                     AppContext.MainFormAccessor.MainForm().SSActiveToolBars1New.Tools("id_DisplayHidePowerPanel").SharedProps.Caption = "Hide Power Panel"
                     ApiState.ConfigState.BlockTitles(2, i) = "1"
@@ -32,70 +32,70 @@ Partial Public Class frmPrefsNew
         End If
     End Sub
 
-    Private Sub MarkSettingsChanged01(sender As Object, e As EventArgs) Handles AutoSaveText.TextChanged
+    Private Sub MarkAutoSaveMinutesChanged(sender As Object, e As EventArgs) Handles AutoSaveText.TextChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged02(sender As Object, e As EventArgs) Handles ChkAutoArrange.CheckStateChanged
+    Private Sub MarkAutoArrangeChanged(sender As Object, e As EventArgs) Handles ChkAutoArrange.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged03(sender As Object, e As EventArgs) Handles ChkAutoCen.CheckStateChanged
+    Private Sub MarkAutoCentreChanged(sender As Object, e As EventArgs) Handles ChkAutoCen.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged04(sender As Object, e As EventArgs) Handles ChkAutoNumber.CheckStateChanged
+    Private Sub MarkAutoNumberChanged(sender As Object, e As EventArgs) Handles ChkAutoNumber.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged05(sender As Object, e As EventArgs) Handles ChkAutoSave.CheckStateChanged
+    Private Sub MarkAutoSaveChanged(sender As Object, e As EventArgs) Handles ChkAutoSave.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged06(sender As Object, e As EventArgs) Handles ChkAutoScroll.CheckStateChanged
+    Private Sub MarkAutoScrollChanged(sender As Object, e As EventArgs) Handles ChkAutoScroll.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged07(sender As Object, e As EventArgs) Handles chkAutoType.CheckStateChanged
+    Private Sub MarkAutoTypeChanged(sender As Object, e As EventArgs) Handles chkAutoType.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged08(sender As Object, e As EventArgs) Handles chkColumnBreak.CheckStateChanged
+    Private Sub MarkColumnBreakChanged(sender As Object, e As EventArgs) Handles chkColumnBreak.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged09(sender As Object, e As EventArgs) Handles ChkFormatTool.CheckStateChanged
+    Private Sub MarkFormatToolbarChanged(sender As Object, e As EventArgs) Handles ChkFormatTool.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged10(sender As Object, e As EventArgs) Handles ChkGuides.CheckStateChanged
+    Private Sub MarkGuidesChanged(sender As Object, e As EventArgs) Handles ChkGuides.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged11(sender As Object, e As EventArgs) Handles chkLeveling.CheckStateChanged
+    Private Sub MarkLevelingChanged(sender As Object, e As EventArgs) Handles chkLeveling.CheckStateChanged
         _preferenceState = 1
     End Sub
 
     ''' <summary>
     ''' This single handler covers two controls.
     ''' </summary>
-    Private Sub MarkSettingsChanged12(sender As Object, e As EventArgs) Handles ChkStandardTool.CheckStateChanged, chkEnableTouch.CheckStateChanged
+    Private Sub MarkStandardToolbarOrTouchChanged(sender As Object, e As EventArgs) Handles ChkStandardTool.CheckStateChanged, chkEnableTouch.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged13(sender As Object, e As EventArgs) Handles ChkToolbox.CheckStateChanged
+    Private Sub MarkToolboxChanged(sender As Object, e As EventArgs) Handles ChkToolbox.CheckStateChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged14(sender As Object, e As EventArgs) Handles cmbBlockWeight.SelectedIndexChanged
+    Private Sub MarkBlockBorderChanged(sender As Object, e As EventArgs) Handles cmbBlockWeight.SelectedIndexChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged15(sender As Object, e As EventArgs) Handles cmbColWeight.SelectedIndexChanged
+    Private Sub MarkColumnLineChanged(sender As Object, e As EventArgs) Handles cmbColWeight.SelectedIndexChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged16(sender As Object, e As EventArgs) Handles cmbScrollSpeed.SelectedIndexChanged
+    Private Sub MarkScrollSpeedChanged(sender As Object, e As EventArgs) Handles cmbScrollSpeed.SelectedIndexChanged
         _preferenceState = 1
     End Sub
 
@@ -103,16 +103,16 @@ Partial Public Class frmPrefsNew
     ''' Picking from the list can fire both TextChanged and SelectedIndexChanged. Both handlers set
     ''' the same value, so running twice does no harm.
     ''' </summary>
-    Private Sub MarkSettingsChanged17(sender As Object, e As EventArgs) Handles cmbZoomPref.TextChanged
+    Private Sub MarkZoomTextChanged(sender As Object, e As EventArgs) Handles cmbZoomPref.TextChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged18(sender As Object, e As EventArgs) Handles cmbZoomPref.SelectedIndexChanged
+    Private Sub MarkZoomChoiceChanged(sender As Object, e As EventArgs) Handles cmbZoomPref.SelectedIndexChanged
         _preferenceState = 1
     End Sub
 
     'Autotype setting
-    Private Sub ShowPowerPanelOptions(sender As Object, e As EventArgs) Handles cmdAutoTypeSettings.Click
+    Private Sub ShowAutoTypeList(sender As Object, e As EventArgs) Handles cmdAutoTypeSettings.Click
         '
         'This button event should shpw the autotype list in the form of a treeview.
         'The user can choose to not correct certain entities if he/she wants to.
@@ -149,7 +149,7 @@ Partial Public Class frmPrefsNew
         ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
         ' CustomColorWrite is looked up at run time through CObj. If the member cannot be found,
         ' the error jumps to the label below and only the caption is restored.
-        CObj(_customColorHost).CustomColorWrite()
+        CObj(_blocksWindow).CustomColorWrite()
         Me.Text = "Options"
         AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)
         Exit Sub
@@ -189,7 +189,7 @@ cmdBackgroundColorError:
             _preferenceState = 1
         End If
         ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
-        CObj(_customColorHost).CustomColorWrite()
+        CObj(_blocksWindow).CustomColorWrite()
         Me.Text = "Options"
         Exit Sub
 cmdColorGuidesError:
@@ -205,19 +205,19 @@ cmdColorGuidesError:
         AppContext.MainFormAccessor.DialogHost().ColorPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.BlockTitles(22, WritersBlocks.State.AppSettings.BlockWindowIndex))))
         If AppContext.MainFormAccessor.DialogHost().ColorPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             ' The shadow colour is staged in its own field, not in _fontSettings.
-            _savedStringA = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
+            _shadowColorValue = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().ColorPicker.Color)
             shpColorShadow.BackColor = AppContext.MainFormAccessor.DialogHost().ColorPicker.Color
             _preferenceState = 1
         End If
         ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
-        CObj(_customColorHost).CustomColorWrite()
+        CObj(_blocksWindow).CustomColorWrite()
         Me.Text = "Options"
         Exit Sub
 cmdColorShadowError:
         Me.Text = "Options"
     End Sub
 
-    Private Sub HandleNoOpClick(sender As Object, e As EventArgs) Handles CmdFontEditor.Click
+    Private Sub CmdFontEditor_Click(sender As Object, e As EventArgs) Handles CmdFontEditor.Click
     End Sub
 
     'Footnote font command button
@@ -228,9 +228,9 @@ cmdColorShadowError:
         AppContext.MainFormAccessor.DialogHost().FontPicker.MaxSize = 48
 
         ' Initialize font dialog to current footnote font
-        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(23, WritersBlocks.State.AppSettings.BlockWindowIndex), CInt(ApiState.ConfigState.PageNotes(24, WritersBlocks.State.AppSettings.BlockWindowIndex)), ApiState.ConfigState.PageNotes(25, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(26, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(27, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(28, WritersBlocks.State.AppSettings.BlockWindowIndex))
+        Dim startFont As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(23, WritersBlocks.State.AppSettings.BlockWindowIndex), CInt(ApiState.ConfigState.PageNotes(24, WritersBlocks.State.AppSettings.BlockWindowIndex)), ApiState.ConfigState.PageNotes(25, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(26, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(27, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(28, WritersBlocks.State.AppSettings.BlockWindowIndex))
         ' If BuildFont returns Nothing, the picker keeps whatever font it last held.
-        If Font_Renamed IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = Font_Renamed
+        If startFont IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = startFont
         AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(ApiState.ConfigState.PageNotes(29, WritersBlocks.State.AppSettings.BlockWindowIndex))))
         AppContext.MainFormAccessor.DialogHost().FontPicker.ShowColor = True
 
@@ -273,8 +273,8 @@ cmdFontFootnoteError:
         ' Initialize font dialog to current title font
 
 
-        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(0, WritersBlocks.State.AppSettings.BlockWindowIndex), CInt(ApiState.ConfigState.PageNotes(1, WritersBlocks.State.AppSettings.BlockWindowIndex)), ApiState.ConfigState.PageNotes(2, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(3, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(4, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(5, WritersBlocks.State.AppSettings.BlockWindowIndex))
-        If Font_Renamed IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = Font_Renamed
+        Dim startFont As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(ApiState.ConfigState.PageNotes(0, WritersBlocks.State.AppSettings.BlockWindowIndex), CInt(ApiState.ConfigState.PageNotes(1, WritersBlocks.State.AppSettings.BlockWindowIndex)), ApiState.ConfigState.PageNotes(2, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(3, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(4, WritersBlocks.State.AppSettings.BlockWindowIndex), ApiState.ConfigState.PageNotes(5, WritersBlocks.State.AppSettings.BlockWindowIndex))
+        If startFont IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = startFont
 
         AppContext.MainFormAccessor.DialogHost().FontPicker.MinSize = 4
         ' Title fonts are limited to 4 to 12 pt, while footnote fonts allow 4 to 48 pt.

@@ -34,9 +34,9 @@ Partial Public Class frmPrefsNew
     ''' These arrays hold 5, 3 and 3 elements, filled in the constructor by the matching _0 to _n
     ''' controls.
     ''' </summary>
-    Public ImgArrow(4) As System.Windows.Forms.PictureBox
-    Public lineLinkStyle(2) As System.Windows.Forms.Label
-    Public lineLinkWeight(2) As System.Windows.Forms.Label
+    Public ImgArrow(LastArrowImage) As System.Windows.Forms.PictureBox
+    Public lineLinkStyle(LastLinkStyle) As System.Windows.Forms.Label
+    Public lineLinkWeight(LastLinkWeight) As System.Windows.Forms.Label
 
     Public Sub New()
 
@@ -58,12 +58,12 @@ Partial Public Class frmPrefsNew
         lineLinkWeight(1) = _lineLinkWeight_1
         lineLinkWeight(2) = _lineLinkWeight_2
 
-        _preferencesTable = New DataTable("MaximumBlockSize")
-        _preferencesTable.Columns.Add("Key", Type.GetType("System.Single"))
-        _preferencesTable.Columns.Add("Value", Type.GetType("System.String"))
+        _maxBlockSizeTable = New DataTable("MaximumBlockSize")
+        _maxBlockSizeTable.Columns.Add("Key", Type.GetType("System.Single"))
+        _maxBlockSizeTable.Columns.Add("Value", Type.GetType("System.String"))
         ' Key is the primary key, so a size that appears twice in the choices, or equals the
         ' no-limit key, makes Rows.Add throw a ConstraintException.
-        _preferencesTable.PrimaryKey = {_preferencesTable.Columns(0)}
+        _maxBlockSizeTable.PrimaryKey = {_maxBlockSizeTable.Columns(0)}
 
         Dim aryMaxBlockSize As Object() = WritersBlocks.State.AppSettings.MaxBlockSizeChoices
         ' Items.Clear is only allowed while no DataSource is bound, so it has to run before the
@@ -74,52 +74,52 @@ Partial Public Class frmPrefsNew
             ' entry last. A bound ComboBox also can't be sorted.
             .Sorted = False
         End With
-        _preferencesTable.Rows.Clear()
+        _maxBlockSizeTable.Rows.Clear()
         ' Each element of the Object array is converted to Single here, so a non-numeric choice
         ' throws an InvalidCastException.
-        For Each Size As Single In aryMaxBlockSize
-            Dim row As DataRow = _preferencesTable.NewRow()
-            row.Item("Key") = Size
+        For Each choice As Single In aryMaxBlockSize
+            Dim row As DataRow = _maxBlockSizeTable.NewRow()
+            row.Item("Key") = choice
             ' The "p" format multiplies by 100 and shows two decimals, so 0.25 becomes "25.00 %"
             ' and the Replace leaves "25 %". Only a period followed by "00" is removed.
-            row.Item("Value") = Replace(String.Format("{0:p}", Size), ".00", "")
-            _preferencesTable.Rows.Add(row)
+            row.Item("Value") = Replace(String.Format("{0:p}", choice), ".00", "")
+            _maxBlockSizeTable.Rows.Add(row)
         Next
-        Dim noLimitRow As DataRow = _preferencesTable.NewRow()
+        Dim noLimitRow As DataRow = _maxBlockSizeTable.NewRow()
         ' 99.99 is the key of the no-limit entry. It shows as "9,999 %" and must differ from every
         ' real choice.
         noLimitRow.Item("Key") = 99.99
         noLimitRow.Item("Value") = Replace(String.Format("{0:p}", 99.99), ".00", "")
-        _preferencesTable.Rows.Add(noLimitRow)
+        _maxBlockSizeTable.Rows.Add(noLimitRow)
 
         ' Clearing DataSource first drops any earlier binding before the table is attached.
         cboMaxBlockSize.DataSource = Nothing
-        cboMaxBlockSize.DataSource = _preferencesTable
+        cboMaxBlockSize.DataSource = _maxBlockSizeTable
         cboMaxBlockSize.ValueMember = "Key"
         cboMaxBlockSize.DisplayMember = "Value"
 
-        _layoutTable = New DataTable("AutoMaxBlockSize")
-        _layoutTable.Columns.Add("Key", Type.GetType("System.Single"))
-        _layoutTable.Columns.Add("Value", Type.GetType("System.String"))
-        _layoutTable.PrimaryKey = {_layoutTable.Columns(0)}
+        _autoMaxSizeTable = New DataTable("AutoMaxBlockSize")
+        _autoMaxSizeTable.Columns.Add("Key", Type.GetType("System.Single"))
+        _autoMaxSizeTable.Columns.Add("Value", Type.GetType("System.String"))
+        _autoMaxSizeTable.PrimaryKey = {_autoMaxSizeTable.Columns(0)}
 
         With cboAutoMaxSize
             .Items.Clear()
             .Sorted = False
         End With
-        _layoutTable.Rows.Clear()
+        _autoMaxSizeTable.Rows.Clear()
 
-        noLimitRow = _layoutTable.NewRow()
+        noLimitRow = _autoMaxSizeTable.NewRow()
         ' This list gets only the choices from settings, with no no-limit entry.
-        For Each Size As Single In aryMaxBlockSize
-            Dim row As DataRow = _layoutTable.NewRow()
-            row.Item("Key") = Size
-            row.Item("Value") = Replace(String.Format("{0:p}", Size), ".00", "")
-            _layoutTable.Rows.Add(row)
+        For Each choice As Single In aryMaxBlockSize
+            Dim row As DataRow = _autoMaxSizeTable.NewRow()
+            row.Item("Key") = choice
+            row.Item("Value") = Replace(String.Format("{0:p}", choice), ".00", "")
+            _autoMaxSizeTable.Rows.Add(row)
         Next
 
         cboAutoMaxSize.DataSource = Nothing
-        cboAutoMaxSize.DataSource = _layoutTable
+        cboAutoMaxSize.DataSource = _autoMaxSizeTable
         cboAutoMaxSize.ValueMember = "Key"
         cboAutoMaxSize.DisplayMember = "Value"
     End Sub

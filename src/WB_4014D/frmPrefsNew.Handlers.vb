@@ -28,7 +28,7 @@ Partial Public Class frmPrefsNew
         For i = 0 To VB.UBound(_fontSettings)
             _fontSettings(i) = ApiState.ConfigState.PageNotes(i, idx)
         Next
-        _savedStringA = ApiState.ConfigState.BlockTitles(22, idx)
+        _shadowColorValue = ApiState.ConfigState.BlockTitles(22, idx)
         _backColorValue = ApiState.ConfigState.BlockTitles(25, idx)
         Dim boxes() As CheckBox = {ChkAutoCen, ChkAutoArrange, ChkAutoScroll, ChkAutoNumber, chkAutoSize, chkAutoType}
         Dim boxRows() As Integer = {1, 4, 5, 16, 17, 26}
@@ -45,7 +45,7 @@ Partial Public Class frmPrefsNew
             End If
         Next
         shpBackgroundColor.BackColor = ColorTranslator.FromOle(CInt(Val(_backColorValue)))
-        shpColorShadow.BackColor = ColorTranslator.FromOle(CInt(Val(_savedStringA)))
+        shpColorShadow.BackColor = ColorTranslator.FromOle(CInt(Val(_shadowColorValue)))
         Dim swatches() As PictureBox = {shpColorBlock, shpColorColumn, shpColorFootnote, shpColorLink}
         Dim swatchRows() As Integer = {21, 22, 29, 37}
         For i = 0 To VB.UBound(swatches)
@@ -82,7 +82,7 @@ Partial Public Class frmPrefsNew
     Private Sub ShowOptions(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The active blocks window keeps the custom colours (CustomColorWrite); those written by an
         ' earlier run are read back the first time the dialog opens.
-        _customColorHost = AppContext.MainFormAccessor.GetBlocksForm()
+        _blocksWindow = AppContext.MainFormAccessor.GetBlocksForm()
         If Not _customColorsRead Then
             Dim saved As String = GetSetting(WritersBlocks.State.AppSettings.RegistrySectionName, "Options", "CustomColors", "")
             If saved <> "" Then ApiState.ConfigState.CustomColors = Array.ConvertAll(saved.Split(","c), Function(s As String) CInt(s))
@@ -104,7 +104,7 @@ Partial Public Class frmPrefsNew
         For i = 0 To VB.UBound(_fontSettings)
             ApiState.ConfigState.PageNotes(i, idx) = _fontSettings(i)
         Next
-        ApiState.ConfigState.BlockTitles(22, idx) = _savedStringA
+        ApiState.ConfigState.BlockTitles(22, idx) = _shadowColorValue
         ApiState.ConfigState.BlockTitles(25, idx) = _backColorValue
         Dim entries As Object(,) = StoredEntries()
         For i = 0 To entries.GetUpperBound(0)
@@ -161,11 +161,11 @@ Partial Public Class frmPrefsNew
         CType(sender, Control).Parent.SelectNextControl(CType(sender, Control), True, True, False, False)
     End Sub
 
-    Private Sub MarkSettingsChanged19(sender As Object, e As EventArgs) Handles TextBlocksPerColumn.TextChanged, TextColumn.TextChanged, TextFirstBlock.TextChanged, TextFirstColumn.TextChanged, TextIncrement.TextChanged, TextLastColumn.TextChanged, TextPrefix.TextChanged, TextSuffix.TextChanged
+    Private Sub MarkNumberingFieldChanged(sender As Object, e As EventArgs) Handles TextBlocksPerColumn.TextChanged, TextColumn.TextChanged, TextFirstBlock.TextChanged, TextFirstColumn.TextChanged, TextIncrement.TextChanged, TextLastColumn.TextChanged, TextPrefix.TextChanged, TextSuffix.TextChanged
         _preferenceState = 1
     End Sub
 
-    Private Sub MarkSettingsChanged20(sender As Object, e As EventArgs) Handles cboMaxBlockSize.SelectedIndexChanged, chkAutoSize.CheckStateChanged, chkEnlargeOnly.CheckStateChanged, chkEnlargeOnly.CheckedChanged, cmbAspectRatio.SelectedIndexChanged, cmbBlockSizeMaximum.SelectedIndexChanged
+    Private Sub MarkBlockSizeOptionChanged(sender As Object, e As EventArgs) Handles cboMaxBlockSize.SelectedIndexChanged, chkAutoSize.CheckStateChanged, chkEnlargeOnly.CheckStateChanged, chkEnlargeOnly.CheckedChanged, cmbAspectRatio.SelectedIndexChanged, cmbBlockSizeMaximum.SelectedIndexChanged
         _preferenceState = 1
     End Sub
 
@@ -190,13 +190,13 @@ Partial Public Class frmPrefsNew
     'Link lists: the preview shows the chosen style, weight and arrow.
     Private Sub ShowLinkPreview(sender As Object, e As EventArgs) Handles cmbLinkStyle.SelectedIndexChanged, cmbLinkWeight.SelectedIndexChanged, cmbLinkWeight.TextChanged, cmbLinkArrow.SelectedIndexChanged
         Dim i As Integer
-        For i = 0 To LinkStyleCount
+        For i = 0 To LastLinkStyle
             lineLinkStyle(i).Visible = (i = cmbLinkStyle.SelectedIndex)
         Next
-        For i = 0 To LinkWeightCount
+        For i = 0 To LastLinkWeight
             lineLinkWeight(i).Visible = (i = cmbLinkWeight.SelectedIndex)
         Next
-        For i = 0 To ArrowImageCount
+        For i = 0 To LastArrowImage
             ImgArrow(i).Visible = (i = cmbLinkArrow.SelectedIndex)
         Next
         _preferenceState = 1
@@ -205,7 +205,7 @@ Partial Public Class frmPrefsNew
     'Entry fields: entering one selects its text and remembers it, so that Leave can put it back.
     Private Sub SelectEntryText(sender As Object, e As EventArgs) Handles AutoSaveText.Enter, TextBlocksPerColumn.Enter, TextColumn.Enter, TextFirstBlock.Enter, TextFirstColumn.Enter, TextIncrement.Enter, TextLastColumn.Enter, TextPrefix.Enter, TextSuffix.Enter, cmbZoomPref.Enter
         _activeControl = sender
-        _tagValue = sender.Text
+        _textOnEnter = sender.Text
         sender.SelectAll()
     End Sub
 
@@ -237,7 +237,7 @@ Partial Public Class frmPrefsNew
     ''' </summary>
     Private Sub CheckEntryText(sender As Object, e As EventArgs) Handles AutoSaveText.Leave, TextBlocksPerColumn.Leave, TextFirstBlock.Leave, TextFirstColumn.Leave, TextIncrement.Leave, TextLastColumn.Leave, TextSuffix.Leave, cmbZoomPref.Leave
         _lastControl = Nothing
-        If sender IsNot TextSuffix AndAlso Not IsNumeric(sender.Text) Then sender.Text = _tagValue
+        If sender IsNot TextSuffix AndAlso Not IsNumeric(sender.Text) Then sender.Text = _textOnEnter
     End Sub
 
     ''' <summary>
@@ -256,7 +256,7 @@ Partial Public Class frmPrefsNew
             _preferenceState = 1
         End If
         ApiState.ConfigState.CustomColors = AppContext.MainFormAccessor.DialogHost().ColorPicker.CustomColors
-        CObj(_customColorHost).CustomColorWrite()
+        CObj(_blocksWindow).CustomColorWrite()
         Me.Text = "Options"
         AppContext.MainFormAccessor.ReleaseDialogHost(Nothing)
         Exit Sub
@@ -287,8 +287,8 @@ PickColorError:
         Me.Text = "Options: " & title
         AppContext.MainFormAccessor.DialogHost().FontPicker.MinSize = 4
         AppContext.MainFormAccessor.DialogHost().FontPicker.MaxSize = 48
-        Dim Font_Renamed As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(_fontSettings(firstRow), CInt(_fontSettings(firstRow + 1)), _fontSettings(firstRow + 2), _fontSettings(firstRow + 3), _fontSettings(firstRow + 4), _fontSettings(firstRow + 5))
-        If Font_Renamed IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = Font_Renamed
+        Dim startFont As System.Drawing.Font = WritersBlocks.State.AppSettings.BuildFont(_fontSettings(firstRow), CInt(_fontSettings(firstRow + 1)), _fontSettings(firstRow + 2), _fontSettings(firstRow + 3), _fontSettings(firstRow + 4), _fontSettings(firstRow + 5))
+        If startFont IsNot Nothing Then AppContext.MainFormAccessor.DialogHost().FontPicker.Font = startFont
         AppContext.MainFormAccessor.DialogHost().FontPicker.Color = ColorTranslator.FromOle(CInt(Val(_fontSettings(firstRow + 6))))
         AppContext.MainFormAccessor.DialogHost().FontPicker.ShowColor = True
         If AppContext.MainFormAccessor.DialogHost().FontPicker.ShowDialog = System.Windows.Forms.DialogResult.OK Then

@@ -207,8 +207,8 @@ Partial Public Class frmPrefsNew
         picArrowBox.BackColor = Color.White
         Dim dashes() As Drawing2D.DashStyle = {Drawing2D.DashStyle.Solid, Drawing2D.DashStyle.Dash, Drawing2D.DashStyle.Dot}
         Dim caps() As Drawing2D.LineCap = {Drawing2D.LineCap.Flat, Drawing2D.LineCap.ArrowAnchor, Drawing2D.LineCap.RoundAnchor, Drawing2D.LineCap.DiamondAnchor, Drawing2D.LineCap.SquareAnchor}
-        Dim styles(2) As Label, weights(2) As Label, arrows(4) As PictureBox
-        For i As Integer = 0 To 4
+        Dim styles(LastLinkStyle) As Label, weights(LastLinkWeight) As Label, arrows(LastArrowImage) As PictureBox
+        For i As Integer = 0 To LastArrowImage
             If i <= 2 Then
                 styles(i) = Place(Of Label)(picArrowBox, 5, 2, 135, , 20)
                 styles(i).Image = LinkLine(dashes(i), 1, Drawing2D.LineCap.Flat)

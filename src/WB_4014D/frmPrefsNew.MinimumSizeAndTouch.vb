@@ -10,14 +10,14 @@ Namespace WB_4014D
 Partial Public Class frmPrefsNew
 	Inherits frmBase
 
-	Private Sub OnPreferenceChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbBlockSizeMinimum.SelectedIndexChanged
+	Private Sub MarkBlockSizeMinimumChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbBlockSizeMinimum.SelectedIndexChanged
 		_preferenceState = 1
 	End Sub
 
 	''' <summary>
 	''' Toggling the touch checkbox needs no action here.
 	''' </summary>
-	Private Sub OnCancelClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkEnableTouch.CheckedChanged
+	Private Sub chkEnableTouch_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkEnableTouch.CheckedChanged
 
 	End Sub
 End Class

@@ -115,14 +115,14 @@ Partial Public Class frmPrefsNew
     ''' The DataTables stay Nothing until assigned, so code that runs before loading must not touch
     ''' their Rows.
     ''' </summary>
-    Dim _preferencesTable As DataTable
-    Dim _layoutTable As DataTable
-    Dim _tagValue As Object
+    Dim _maxBlockSizeTable As DataTable
+    Dim _autoMaxSizeTable As DataTable
+    Dim _textOnEnter As Object
     ''' <summary>
     ''' Calls on this field are made late-bound through CObj, so its members are resolved at run
     ''' time.
     ''' </summary>
-    Dim _customColorHost As frmBase
+    Dim _blocksWindow As frmBase
     Dim _activeControl As Control
     ''' <summary>
     ''' This array is declared without bounds, so it is Nothing rather than empty until assigned.
@@ -135,22 +135,18 @@ Partial Public Class frmPrefsNew
     ''' </summary>
     Dim _preferenceState As Short
     ''' <summary>
-    ''' The value 4 is the highest suffix of _imgArrow_0 to _imgArrow_4, not the number of images.
-    ''' Used as a Visual Basic upper bound (ReDim ImgArrow(4)), it gives five slots, indices 0 to 4,
-    ''' one per arrow control. Treating it as a count drops _imgArrow_4.
+    ''' The last index of the link arrow images, _imgArrow_0 to _imgArrow_4.
     ''' </summary>
-    Const ArrowImageCount As Integer = 4
+    Const LastArrowImage As Integer = 4
     ''' <summary>
-    ''' As with the arrow bound, 2 is the top index of _lineLinkStyle_0 to _lineLinkStyle_2. That
-    ''' gives three slots, 0 to 2.
+    ''' The last index of the link style lines, _lineLinkStyle_0 to _lineLinkStyle_2.
     ''' </summary>
-    Const LinkStyleCount As Integer = 2
+    Const LastLinkStyle As Integer = 2
     ''' <summary>
-    ''' The value 2 is the top index of _lineLinkWeight_0 to _lineLinkWeight_2, giving three slots.
-    ''' Adding a fourth weight label means raising this bound too.
+    ''' The last index of the link weight lines, _lineLinkWeight_0 to _lineLinkWeight_2.
     ''' </summary>
-    Const LinkWeightCount As Integer = 2
-    Dim _savedStringA As String
+    Const LastLinkWeight As Integer = 2
+    Dim _shadowColorValue As String
     Dim _backColorValue As String
     ''' <summary>
     ''' This flag is False until set. Change handlers that fire while controls are being filled can

@@ -198,8 +198,8 @@ Partial Module DocumentCommands
     End Sub
 
     ''' <summary>
-    ''' Reuses the first slot from 1 upward whose IsBold flag marks it free, clearing IsBold and
-    ''' IsUnderline. If none is free, both arrays grow by one and the new last index is returned.
+    ''' Reuses the first slot from 1 upward whose IsFreeSlot flag marks it free, clearing IsFreeSlot
+    ''' and NeedsClosing. If none is free, both arrays grow by one and the new last index is returned.
     ''' The result is never 0, so slot 0 is never handed out.
     ''' </summary>
     Public Function FindFreeWindowSlot() As Short
@@ -207,10 +207,10 @@ Partial Module DocumentCommands
         FreeWinID = UBound(AppSettings.UntitledWindows)
 
         For a = 1 To FreeWinID
-            If AppSettings.ToggleStateList(a).IsBold Then
+            If AppSettings.ToggleStateList(a).IsFreeSlot Then
                 FindFreeWindowSlot = a
-                AppSettings.ToggleStateList(a).IsBold = False
-                AppSettings.ToggleStateList(a).IsUnderline = False 'No longer needed to be closed
+                AppSettings.ToggleStateList(a).IsFreeSlot = False
+                AppSettings.ToggleStateList(a).NeedsClosing = False 'No longer needed to be closed
                 Exit Function
             End If
         Next a

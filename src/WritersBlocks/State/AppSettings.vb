@@ -142,9 +142,9 @@ Module AppSettings
 	Private activeControl As System.Windows.Forms.Control
 	Public Const MaxRecentFiles As Integer = 20
 	Public Structure ToggleStates
-		Dim IsBold As Boolean
+		Dim IsFreeSlot As Boolean
 		Dim IsItalic As Boolean
-		Dim IsUnderline As Boolean
+		Dim NeedsClosing As Boolean
 		Dim IsStrikethrough As Boolean
 		Dim IsHighlighted As Boolean
 		' The flags the forms mark on a window's entry.
@@ -212,15 +212,6 @@ Module AppSettings
 	''' The maximum block sizes offered in the options (fractions shown as percentages).
 	''' </summary>
 	Public MaxBlockSizeChoices() As Object = New Object() {0.5, 0.75, 1, 1.5, 2, 3}
-	
-	''' <summary>
-	''' One entry per window slot, the same range as UntitledWindows and ToggleStateList.
-	''' </summary>
-	Public ReadOnly Property ToolbarItems() As WB_4014D.frmBlocksNew()
-		Get
-			Return UntitledWindows
-		End Get
-	End Property
 	
 	''' <summary>
 	''' Makes a font from the settings strings (style flags "True"/"1" are on); Nothing when no
