@@ -36,36 +36,36 @@ Partial Friend Class CardSettingsForm
 
     Private _stateValues(28) As Object
     Private _savedStates(13) As Object
-    Private _checkBoxSet(2) As CheckBox
+    Private _layoutOptionChecks(2) As CheckBox
     Private _groupBoxSet(0) As GroupBox
     Private _scrollBarSet(5) As ScrollBar
-    Private _radioButtonSet1(2) As RadioButton
-    Private _radioButtonSet2(2) As RadioButton
+    Private _footerJustifyRadios(2) As RadioButton
+    Private _headerJustifyRadios(2) As RadioButton
     Private _pagePanels(0) As Panel
-    Private _captionLabels(1) As Label
+    Private _shapeLabels(1) As Label
     Private _textBoxSet(21) As TextBox
-    Private _markerImages(3) As PictureBox
-    Private _checkBoxSet2(2) As CheckBox
+    Private _thumbnailImages(3) As PictureBox
+    Private _colorOptionChecks(2) As CheckBox
     Private _indexCardCheckBoxSet(7) As CheckBox
     Private _groupBoxSet2(15) As GroupBox
-    Private _scrollBarSet2(1) As ScrollBar
-    Private _pictureBoxSet2(3) As PictureBox
+    Private _colWidthBars(1) As ScrollBar
+    Private _colWidthImages(3) As PictureBox
     Private _pictureBoxSet3(1) As PictureBox
-    Private _labelSet2(5) As Label
-    Private _radioButtonSet3(2) As RadioButton
+    Private _indexCardLabels(5) As Label
+    Private _densityRadios(2) As RadioButton
     Private _modeRadios(4) As RadioButton
-    Private _scrollBarSet3(3) As ScrollBar
-    Private _spacingBoxes(1) As TextBox
-    Private _textBoxSet3(3) As TextBox
+    Private _indexMarginBars(3) As ScrollBar
+    Private _colWidthBoxes(1) As TextBox
+    Private _indexMarginBoxes(3) As TextBox
 
     Public Sub New()
         InitializeComponent()
-        _checkBoxSet(0) = _Check1_0
-        _checkBoxSet(1) = _Check1_1
-        _checkBoxSet(2) = _Check1_2
+        _layoutOptionChecks(0) = _Check1_0
+        _layoutOptionChecks(1) = _Check1_1
+        _layoutOptionChecks(2) = _Check1_2
         Dim k As Integer
-        For k = 0 To _checkBoxSet.GetLength(0) - 1
-            AddHandler _checkBoxSet(k).CheckStateChanged, AddressOf Check1_CheckStateChanged
+        For k = 0 To _layoutOptionChecks.GetLength(0) - 1
+            AddHandler _layoutOptionChecks(k).CheckStateChanged, AddressOf Check1_CheckStateChanged
         Next
         _groupBoxSet(0) = _Frame1_0
         _scrollBarSet(0) = _HScroll1_0
@@ -78,21 +78,21 @@ Partial Friend Class CardSettingsForm
             AddHandler _scrollBarSet(k).Enter, AddressOf HScroll1_Enter
             AddHandler _scrollBarSet(k).Scroll, AddressOf HScroll1_Scroll
         Next
-        _radioButtonSet1(0) = _JustFooter_0
-        _radioButtonSet1(1) = _JustFooter_1
-        _radioButtonSet1(2) = _JustFooter_2
-        For k = 0 To _radioButtonSet1.GetLength(0) - 1
-            AddHandler _radioButtonSet1(k).Enter, AddressOf JustFooter_Enter
+        _footerJustifyRadios(0) = _JustFooter_0
+        _footerJustifyRadios(1) = _JustFooter_1
+        _footerJustifyRadios(2) = _JustFooter_2
+        For k = 0 To _footerJustifyRadios.GetLength(0) - 1
+            AddHandler _footerJustifyRadios(k).Enter, AddressOf JustFooter_Enter
         Next
-        _radioButtonSet2(0) = _JustHeader_0
-        _radioButtonSet2(1) = _JustHeader_1
-        _radioButtonSet2(2) = _JustHeader_2
-        For k = 0 To _radioButtonSet2.GetLength(0) - 1
-            AddHandler _radioButtonSet2(k).Enter, AddressOf JustHeader_Enter
+        _headerJustifyRadios(0) = _JustHeader_0
+        _headerJustifyRadios(1) = _JustHeader_1
+        _headerJustifyRadios(2) = _JustHeader_2
+        For k = 0 To _headerJustifyRadios.GetLength(0) - 1
+            AddHandler _headerJustifyRadios(k).Enter, AddressOf JustHeader_Enter
         Next
         _pagePanels(0) = _Picture2_0
-        _captionLabels(0) = _Shape1_0
-        _captionLabels(1) = _Shape1_2
+        _shapeLabels(0) = _Shape1_0
+        _shapeLabels(1) = _Shape1_2
         _textBoxSet(0) = _Text1_0
         _textBoxSet(1) = _Text1_1
         _textBoxSet(2) = _Text1_2
@@ -121,15 +121,15 @@ Partial Friend Class CardSettingsForm
             AddHandler _textBoxSet(k).Leave, AddressOf Text1_Leave
             AddHandler _textBoxSet(k).TextChanged, AddressOf Text1_TextChanged
         Next
-        _markerImages(0) = _Thumbnail_0
-        _markerImages(1) = _Thumbnail_1
-        _markerImages(2) = _Thumbnail_2
-        _markerImages(3) = _Thumbnail_3
-        _checkBoxSet2(0) = _chkColor_0
-        _checkBoxSet2(1) = _chkColor_1
-        _checkBoxSet2(2) = _chkColor_2
-        For k = 0 To _checkBoxSet2.GetLength(0) - 1
-            AddHandler _checkBoxSet2(k).CheckStateChanged, AddressOf chkOption_CheckStateChanged
+        _thumbnailImages(0) = _Thumbnail_0
+        _thumbnailImages(1) = _Thumbnail_1
+        _thumbnailImages(2) = _Thumbnail_2
+        _thumbnailImages(3) = _Thumbnail_3
+        _colorOptionChecks(0) = _chkColor_0
+        _colorOptionChecks(1) = _chkColor_1
+        _colorOptionChecks(2) = _chkColor_2
+        For k = 0 To _colorOptionChecks.GetLength(0) - 1
+            AddHandler _colorOptionChecks(k).CheckStateChanged, AddressOf chkOption_CheckStateChanged
         Next
         _indexCardCheckBoxSet(0) = _chkIndexCard_0
         _indexCardCheckBoxSet(1) = _chkIndexCard_1
@@ -158,28 +158,28 @@ Partial Friend Class CardSettingsForm
         _groupBoxSet2(13) = TitleGroup
         _groupBoxSet2(14) = Frame3D14
         _groupBoxSet2(15) = Frame3D15
-        _scrollBarSet2(0) = _hscColWidth_0
-        _scrollBarSet2(1) = _hscColWidth_1
-        For k = 0 To _scrollBarSet2.GetLength(0) - 1
-            AddHandler _scrollBarSet2(k).Scroll, AddressOf hscColWidth_Scroll
+        _colWidthBars(0) = _hscColWidth_0
+        _colWidthBars(1) = _hscColWidth_1
+        For k = 0 To _colWidthBars.GetLength(0) - 1
+            AddHandler _colWidthBars(k).Scroll, AddressOf hscColWidth_Scroll
         Next
-        _pictureBoxSet2(0) = _imgColWidth_0
-        _pictureBoxSet2(1) = _imgColWidth_1
-        _pictureBoxSet2(2) = _imgColWidth_2
-        _pictureBoxSet2(3) = _imgColWidth_3
+        _colWidthImages(0) = _imgColWidth_0
+        _colWidthImages(1) = _imgColWidth_1
+        _colWidthImages(2) = _imgColWidth_2
+        _colWidthImages(3) = _imgColWidth_3
         _pictureBoxSet3(0) = _imgToolbarDisabled_0
         _pictureBoxSet3(1) = _imgToolbarDisabled_1
-        _labelSet2(0) = _lblIndexCard_0
-        _labelSet2(1) = _lblIndexCard_1
-        _labelSet2(2) = _lblIndexCard_2
-        _labelSet2(3) = _lblIndexCard_3
-        _labelSet2(4) = _lblIndexCard_4
-        _labelSet2(5) = _lblIndexCard_5
-        _radioButtonSet3(0) = _optDensity_0
-        _radioButtonSet3(1) = _optDensity_1
-        _radioButtonSet3(2) = _optDensity_2
-        For k = 0 To _radioButtonSet3.GetLength(0) - 1
-            AddHandler _radioButtonSet3(k).CheckedChanged, AddressOf optDensity_CheckedChanged
+        _indexCardLabels(0) = _lblIndexCard_0
+        _indexCardLabels(1) = _lblIndexCard_1
+        _indexCardLabels(2) = _lblIndexCard_2
+        _indexCardLabels(3) = _lblIndexCard_3
+        _indexCardLabels(4) = _lblIndexCard_4
+        _indexCardLabels(5) = _lblIndexCard_5
+        _densityRadios(0) = _optDensity_0
+        _densityRadios(1) = _optDensity_1
+        _densityRadios(2) = _optDensity_2
+        For k = 0 To _densityRadios.GetLength(0) - 1
+            AddHandler _densityRadios(k).CheckedChanged, AddressOf optDensity_CheckedChanged
         Next
         _modeRadios(0) = _optOrient_0
         _modeRadios(1) = _optOrient_1
@@ -189,32 +189,32 @@ Partial Friend Class CardSettingsForm
         For k = 0 To _modeRadios.GetLength(0) - 1
             AddHandler _modeRadios(k).CheckedChanged, AddressOf optOrient_CheckedChanged
         Next
-        _scrollBarSet3(0) = _scrIndexMargin_0
-        _scrollBarSet3(1) = _scrIndexMargin_1
-        _scrollBarSet3(2) = _scrIndexMargin_2
-        _scrollBarSet3(3) = _scrIndexMargin_3
-        For k = 0 To _scrollBarSet3.GetLength(0) - 1
-            AddHandler _scrollBarSet3(k).Scroll, AddressOf scrIndexMargin_Scroll
+        _indexMarginBars(0) = _scrIndexMargin_0
+        _indexMarginBars(1) = _scrIndexMargin_1
+        _indexMarginBars(2) = _scrIndexMargin_2
+        _indexMarginBars(3) = _scrIndexMargin_3
+        For k = 0 To _indexMarginBars.GetLength(0) - 1
+            AddHandler _indexMarginBars(k).Scroll, AddressOf scrIndexMargin_Scroll
         Next
-        _spacingBoxes(0) = _txtColWidth_0
-        _spacingBoxes(1) = _txtColWidth_1
-        For k = 0 To _spacingBoxes.GetLength(0) - 1
-            AddHandler _spacingBoxes(k).Enter, AddressOf txtColWidth_Enter
-            AddHandler _spacingBoxes(k).Leave, AddressOf txtColWidth_Leave
-            AddHandler _spacingBoxes(k).TextChanged, AddressOf txtColWidth_TextChanged
+        _colWidthBoxes(0) = _txtColWidth_0
+        _colWidthBoxes(1) = _txtColWidth_1
+        For k = 0 To _colWidthBoxes.GetLength(0) - 1
+            AddHandler _colWidthBoxes(k).Enter, AddressOf txtColWidth_Enter
+            AddHandler _colWidthBoxes(k).Leave, AddressOf txtColWidth_Leave
+            AddHandler _colWidthBoxes(k).TextChanged, AddressOf txtColWidth_TextChanged
         Next
-        _textBoxSet3(0) = _txtIndexMargin_0
-        _textBoxSet3(1) = _txtIndexMargin_1
-        _textBoxSet3(2) = _txtIndexMargin_2
-        _textBoxSet3(3) = _txtIndexMargin_3
-        For k = 0 To _textBoxSet3.GetLength(0) - 1
-            AddHandler _textBoxSet3(k).Enter, AddressOf txtIndexMargin_Enter
-            AddHandler _textBoxSet3(k).KeyPress, AddressOf txtIndexMargin_KeyPress
-            AddHandler _textBoxSet3(k).Leave, AddressOf txtIndexMargin_Leave
-            AddHandler _textBoxSet3(k).TextChanged, AddressOf txtIndexMargin_TextChanged
+        _indexMarginBoxes(0) = _txtIndexMargin_0
+        _indexMarginBoxes(1) = _txtIndexMargin_1
+        _indexMarginBoxes(2) = _txtIndexMargin_2
+        _indexMarginBoxes(3) = _txtIndexMargin_3
+        For k = 0 To _indexMarginBoxes.GetLength(0) - 1
+            AddHandler _indexMarginBoxes(k).Enter, AddressOf txtIndexMargin_Enter
+            AddHandler _indexMarginBoxes(k).KeyPress, AddressOf txtIndexMargin_KeyPress
+            AddHandler _indexMarginBoxes(k).Leave, AddressOf txtIndexMargin_Leave
+            AddHandler _indexMarginBoxes(k).TextChanged, AddressOf txtIndexMargin_TextChanged
         Next
         _marginBoxes = New TextBox() {_Text1_0, _Text1_1, _Text1_2, _Text1_3}
-        _linkedForm = AppContext.MainFormAccessor.GetBlocksForm()
+        _blocksForm = AppContext.MainFormAccessor.GetBlocksForm()
         Call LoadFormValues()
         ' Each margin and edge scroll bar starts at the value its box shows.
         For k = 0 To _scrollBarSetUpper

@@ -36,39 +36,39 @@ Partial Friend Class CardSettingsForm
         ' Show a thumbnail of the selected page format option
         If _modeRadios(2).Checked = True Then
             ' 1 up
-            _markerImages(1).Visible = True
-            _markerImages(0).Visible = False
-            _markerImages(2).Visible = False
-            _markerImages(3).Visible = False
+            _thumbnailImages(1).Visible = True
+            _thumbnailImages(0).Visible = False
+            _thumbnailImages(2).Visible = False
+            _thumbnailImages(3).Visible = False
             _Thumbnail_4x.Visible = False
             ' Setup printing 4 up option
-            _pictureBoxSet2(0).Visible = False
-            _pictureBoxSet2(1).Visible = False
-            _pictureBoxSet2(2).Visible = False
-            _pictureBoxSet2(3).Visible = False
+            _colWidthImages(0).Visible = False
+            _colWidthImages(1).Visible = False
+            _colWidthImages(2).Visible = False
+            _colWidthImages(3).Visible = False
             _modeRadios(0).Enabled = True
-            ' _checkBoxSet(0) is shown only for one per page. The four-up and label branches hide
+            ' _layoutOptionChecks(0) is shown only for one per page. The four-up and label branches hide
             ' it.
-            _checkBoxSet(0).Visible = True
+            _layoutOptionChecks(0).Visible = True
         End If
 
         If _modeRadios(3).Checked = True Then
             ' 4 up
-            _checkBoxSet(1).Enabled = True
-            _checkBoxSet(0).Visible = False
+            _layoutOptionChecks(1).Enabled = True
+            _layoutOptionChecks(0).Visible = False
 
             ' If changing orientation does give us portrait view
             '   then show portrait 2up
-            If _checkBoxSet(1).CheckState = System.Windows.Forms.CheckState.Checked Then
+            If _layoutOptionChecks(1).CheckState = System.Windows.Forms.CheckState.Checked Then
                 ' portrait view
-                _markerImages(0).Visible = True
-                _pictureBoxSet2(2).Visible = False
-                _pictureBoxSet2(3).Visible = False
+                _thumbnailImages(0).Visible = True
+                _colWidthImages(2).Visible = False
+                _colWidthImages(3).Visible = False
                 _Thumbnail_4x.Visible = False
 
-                ' With spacing "2" this is 130 * 2 - 100 = 160 twips. A blank box reads as 0
+                ' With a column width of "2" this is 130 * 2 - 100 = 160 twips. A blank box reads as 0
                 ' through Val and puts the element at -100 twips, left of its container's edge.
-                _pictureBoxSet2(0).Left = CInt(TwipsToPixelsX((130 * Val(_spacingBoxes(0).Text)) - 100))
+                _colWidthImages(0).Left = CInt(TwipsToPixelsX((130 * Val(_colWidthBoxes(0).Text)) - 100))
 
                 ' Do we want to print both the Main and Link page?
                 ' assume for now yes
@@ -78,78 +78,78 @@ Partial Friend Class CardSettingsForm
                     ' This is more complicated:  +1750 seems to work - don't know why
                     ' but there is room for both page elements so line up position 1 & 2
                     '
-                    _pictureBoxSet2(1).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1750))
+                    _colWidthImages(1).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_colWidthBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1750))
                 Else
                     ' NO
-                    _pictureBoxSet2(1).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1300))
+                    _colWidthImages(1).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_colWidthBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1300))
                 End If
 
-                _pictureBoxSet2(0).Visible = True
+                _colWidthImages(0).Visible = True
                 ' Enable "Print both top & bottom" option only if a
                 ' link page has been added to the page
-                If CObj(_linkedForm).LinkShw = "True" Then _pictureBoxSet2(1).Visible = True
+                If CObj(_blocksForm).LinkShw = "True" Then _colWidthImages(1).Visible = True
             Else
 
                 ' Landscape view
                 ' Do we want to print both the Main and Link page?
-                _markerImages(3).Visible = True
+                _thumbnailImages(3).Visible = True
                 _Thumbnail_4x.Visible = False
-                _pictureBoxSet2(0).Visible = False
-                _pictureBoxSet2(1).Visible = False
+                _colWidthImages(0).Visible = False
+                _colWidthImages(1).Visible = False
 
                 ' assume for now yes
                 '
-                _pictureBoxSet2(2).Left = CInt(TwipsToPixelsX((130 * Val(_spacingBoxes(0).Text)) - 100))
+                _colWidthImages(2).Left = CInt(TwipsToPixelsX((130 * Val(_colWidthBoxes(0).Text)) - 100))
                 If _modeRadios(0).Checked Then
                     ' YES
                     ' This is more complicated:  +1750 seems to work - don't know why
                     ' but there is room for both page elements so line up position 1 & 2
                     '
-                    _pictureBoxSet2(3).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1750))
+                    _colWidthImages(3).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_colWidthBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1750))
                 Else
                     ' NO
-                    _pictureBoxSet2(3).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_spacingBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1300))
+                    _colWidthImages(3).Left = CInt(TwipsToPixelsX((-1 * (130 * Val(_colWidthBoxes(1).Text))) - (140 * (Val(_marginBoxes(2).Text) + Val(_marginBoxes(3).Text))) + 1300))
                 End If
 
-                _pictureBoxSet2(2).Visible = True
+                _colWidthImages(2).Visible = True
                 ' Enable "Print both top & bottom" option only if a
                 ' link page has been added to the page
-                If CObj(_linkedForm).LinkShw = "True" Then _pictureBoxSet2(3).Visible = True
+                If CObj(_blocksForm).LinkShw = "True" Then _colWidthImages(3).Visible = True
             End If
 
-            _markerImages(1).Visible = False
-            _markerImages(2).Visible = False
+            _thumbnailImages(1).Visible = False
+            _thumbnailImages(2).Visible = False
             _modeRadios(0).Enabled = True
         End If
 
         If _modeRadios(4).Checked = True Then
             ' address labels
 
-            _markerImages(0).Visible = False
-            _markerImages(1).Visible = False
-            _markerImages(3).Visible = False
+            _thumbnailImages(0).Visible = False
+            _thumbnailImages(1).Visible = False
+            _thumbnailImages(3).Visible = False
             _Thumbnail_4x.Visible = False
 
             ' Setup printing 4 up option - for Address Labels this setting
             '   prints every address label on a separate page
-            _checkBoxSet(0).Visible = False
-            _checkBoxSet(1).Enabled = True
+            _layoutOptionChecks(0).Visible = False
+            _layoutOptionChecks(1).Enabled = True
             ' The orientation tab is off only while the labels radio is checked. The Else branch
             ' switches it back on for every other layout.
             SSTab1.TabPages(1).Enabled = False
             ' Position Address Label page thumbnail
             Call picMargins.SetBounds(0, 0, _pagePanels(0).Width, _pagePanels(0).Height)
-            ' This centres _markerImages(2) in picMargins. BoundsSpecified.Location makes
+            ' This centres _thumbnailImages(2) in picMargins. BoundsSpecified.Location makes
             ' SetBounds ignore the zero width and height passed. At 15 twips per pixel, a 129 px
             ' box and a 60 px image give (1935 - 900) / 2 = 517.5 twips, which is 34.5 px and
             ' rounds to even as 34.
-            Call _markerImages(2).SetBounds(CInt(TwipsToPixelsX((PixelsToTwipsX(picMargins.Width) - PixelsToTwipsX(_markerImages(2).Width)) / 2)), CInt(TwipsToPixelsY((PixelsToTwipsY(picMargins.Height) - PixelsToTwipsY(_markerImages(2).Height)) / 2)), 0, 0, System.Windows.Forms.BoundsSpecified.Location)
+            Call _thumbnailImages(2).SetBounds(CInt(TwipsToPixelsX((PixelsToTwipsX(picMargins.Width) - PixelsToTwipsX(_thumbnailImages(2).Width)) / 2)), CInt(TwipsToPixelsY((PixelsToTwipsY(picMargins.Height) - PixelsToTwipsY(_thumbnailImages(2).Height)) / 2)), 0, 0, System.Windows.Forms.BoundsSpecified.Location)
 
-            _pictureBoxSet2(0).Visible = False
-            _pictureBoxSet2(1).Visible = False
-            _pictureBoxSet2(2).Visible = False
-            _pictureBoxSet2(3).Visible = False
-            _markerImages(2).Visible = True
+            _colWidthImages(0).Visible = False
+            _colWidthImages(1).Visible = False
+            _colWidthImages(2).Visible = False
+            _colWidthImages(3).Visible = False
+            _thumbnailImages(2).Visible = True
         Else
             ' if not an Address Label page then activate Orientation TAB
             SSTab1.TabPages(1).Enabled = True
@@ -525,7 +525,7 @@ Partial Friend Class CardSettingsForm
 
     ''' <summary>
     ''' Sizes _pagePanels(0) to 1935 by 1455 twips when the metadata value is 2, otherwise 1455 by
-    ''' 1935. It then puts the panel and _captionLabels(0) into _groupBoxSet(0) and centres the
+    ''' 1935. It then puts the panel and _shapeLabels(0) into _groupBoxSet(0) and centres the
     ''' panel. The size is set before centring because the centring uses the panel's width and
     ''' height. At 15 twips per pixel, 1935 and 1455 twips are 129 and 97 px.
     ''' </summary>
@@ -549,7 +549,7 @@ Partial Friend Class CardSettingsForm
             ' Repeated calls do not produce a second copy.
             _groupBoxSet(0).Controls.Add(_pagePanels(0))
 
-            _groupBoxSet(0).Controls.Add(_captionLabels(0))
+            _groupBoxSet(0).Controls.Add(_shapeLabels(0))
 
             ' With Option Strict Off, "/" yields a Double, and assigning it to the Integer
             ' property rounds to even. A 300 px group box and a 129 px panel give 85.5, which
@@ -559,12 +559,12 @@ Partial Friend Class CardSettingsForm
 
             ' place the label in the middle of the panel
             '
-            Call _captionLabels(0).SetBounds(_pagePanels(0).Left + 5, _pagePanels(0).Top + 5, TwipsToPixelsX(1935), TwipsToPixelsY(1455))
+            Call _shapeLabels(0).SetBounds(_pagePanels(0).Left + 5, _pagePanels(0).Top + 5, TwipsToPixelsX(1935), TwipsToPixelsY(1455))
 
             ' The label is placed 5 px right of and below the panel, at the panel's size.
             ' SendToBack puts it behind the panel in the group box's z-order, so the panel draws
             ' over the overlap.
-            _captionLabels(0).SendToBack()
+            _shapeLabels(0).SendToBack()
         Else
 
             ' landscape
@@ -575,7 +575,7 @@ Partial Friend Class CardSettingsForm
 
             _groupBoxSet(0).Controls.Add(_pagePanels(0))
 
-            _groupBoxSet(0).Controls.Add(_captionLabels(0))
+            _groupBoxSet(0).Controls.Add(_shapeLabels(0))
 
             ' Same centring as the portrait branch, with width and height swapped.
             _pagePanels(0).Left = (_groupBoxSet(0).Width - _pagePanels(0).Width) / 2
@@ -583,9 +583,9 @@ Partial Friend Class CardSettingsForm
 
             ' place the label in the middle of the panel
             '
-            Call _captionLabels(0).SetBounds(_pagePanels(0).Left + 5, _pagePanels(0).Top + 5, TwipsToPixelsX(1455), TwipsToPixelsY(1935))
+            Call _shapeLabels(0).SetBounds(_pagePanels(0).Left + 5, _pagePanels(0).Top + 5, TwipsToPixelsX(1455), TwipsToPixelsY(1935))
 
-            _captionLabels(0).SendToBack()
+            _shapeLabels(0).SendToBack()
 
         End If
     End Sub
@@ -601,7 +601,7 @@ Partial Friend Class CardSettingsForm
         lblActiveTool.Visible = True
     End Sub
 
-    Public Sub OnFormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Public Sub CardSettingsForm_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
     End Sub
 
 #Region "--- Handlers the constructor joins, OK and Cancel -----------------------"
@@ -623,11 +623,11 @@ Partial Friend Class CardSettingsForm
         ApiState.ConfigState.BlockMetadata(6, column) = txtHeader.Text
         ApiState.ConfigState.BlockMetadata(7, column) = txtFooter.Text
         For k = 0 To 2
-            If _radioButtonSet2(k).Checked Then ApiState.ConfigState.BlockMetadata(8, column) = k
-            If _radioButtonSet1(k).Checked Then ApiState.ConfigState.BlockMetadata(9, column) = k
+            If _headerJustifyRadios(k).Checked Then ApiState.ConfigState.BlockMetadata(8, column) = k
+            If _footerJustifyRadios(k).Checked Then ApiState.ConfigState.BlockMetadata(9, column) = k
         Next
-        ApiState.ConfigState.BlockMetadata(10, column) = Val(_spacingBoxes(0).Text)
-        ApiState.ConfigState.BlockMetadata(11, column) = Val(_spacingBoxes(1).Text)
+        ApiState.ConfigState.BlockMetadata(10, column) = Val(_colWidthBoxes(0).Text)
+        ApiState.ConfigState.BlockMetadata(11, column) = Val(_colWidthBoxes(1).Text)
         ApiState.ConfigState.BlockMetadata(12, column) = IIf(_modeRadios(0).Checked, 2, 1)
     End Sub
 
@@ -643,12 +643,12 @@ Partial Friend Class CardSettingsForm
         Next
         txtHeader.Text = ApiState.ConfigState.BlockMetadata(6, column)
         txtFooter.Text = ApiState.ConfigState.BlockMetadata(7, column)
-        _radioButtonSet2(ApiState.ConfigState.BlockMetadata(8, column)).Checked = True
-        _radioButtonSet1(ApiState.ConfigState.BlockMetadata(9, column)).Checked = True
+        _headerJustifyRadios(ApiState.ConfigState.BlockMetadata(8, column)).Checked = True
+        _footerJustifyRadios(ApiState.ConfigState.BlockMetadata(9, column)).Checked = True
         txtHeader.TextAlign = _justification(ApiState.ConfigState.BlockMetadata(8, column))
         txtFooter.TextAlign = _justification(ApiState.ConfigState.BlockMetadata(9, column))
         For k = 0 To 1
-            _spacingBoxes(k).Text = Format(ApiState.ConfigState.BlockMetadata(10 + k, column), "0.0#") & """"
+            _colWidthBoxes(k).Text = Format(ApiState.ConfigState.BlockMetadata(10 + k, column), "0.0#") & """"
         Next
         _modeRadios(IIf(ApiState.ConfigState.BlockMetadata(12, column) = 2, 0, 1)).Checked = True
     End Sub
@@ -677,7 +677,7 @@ Partial Friend Class CardSettingsForm
     End Sub
 
     ''' <summary>
-    ''' The layout check boxes redraw the preview; ApplyModeSettings reads _checkBoxSet(1) for the
+    ''' The layout check boxes redraw the preview; ApplyModeSettings reads _layoutOptionChecks(1) for the
     ''' four-up page's turn.
     ''' </summary>
     Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -692,10 +692,10 @@ Partial Friend Class CardSettingsForm
     Private Sub chkOption_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim previewLine() As Integer = {2, 3, 0, 1, 4, -1, 5, -1}
         Dim Index As Integer = Array.IndexOf(_indexCardCheckBoxSet, eventSender)
-        If Index >= 0 AndAlso previewLine(Index) >= 0 Then _labelSet2(previewLine(Index)).Visible = eventSender.Checked
-        If eventSender Is _checkBoxSet2(2) Then
+        If Index >= 0 AndAlso previewLine(Index) >= 0 Then _indexCardLabels(previewLine(Index)).Visible = eventSender.Checked
+        If eventSender Is _colorOptionChecks(2) Then
             For Index = 0 To 2
-                _radioButtonSet3(Index).Enabled = eventSender.Checked
+                _densityRadios(Index).Enabled = eventSender.Checked
             Next
         End If
     End Sub
@@ -705,7 +705,7 @@ Partial Friend Class CardSettingsForm
     ''' </summary>
     Private Sub optDensity_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         If eventSender.Checked Then
-            Dim shade As Integer = 255 - CInt(64 * Choose(Array.IndexOf(_radioButtonSet3, eventSender) + 1, 1, 0.5, 0.1))
+            Dim shade As Integer = 255 - CInt(64 * Choose(Array.IndexOf(_densityRadios, eventSender) + 1, 1, 0.5, 0.1))
             lblBlockText.BackColor = Color.FromArgb(shade, shade, shade)
         End If
     End Sub
@@ -715,11 +715,11 @@ Partial Friend Class CardSettingsForm
     ''' text in their box: index 0 left, 1 centre, 2 right.
     ''' </summary>
     Private Sub JustHeader_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        txtHeader.TextAlign = _justification(Array.IndexOf(_radioButtonSet2, eventSender))
+        txtHeader.TextAlign = _justification(Array.IndexOf(_headerJustifyRadios, eventSender))
     End Sub
 
     Private Sub JustFooter_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        txtFooter.TextAlign = _justification(Array.IndexOf(_radioButtonSet1, eventSender))
+        txtFooter.TextAlign = _justification(Array.IndexOf(_footerJustifyRadios, eventSender))
     End Sub
 
     Private ReadOnly _justification() As HorizontalAlignment = {HorizontalAlignment.Left, HorizontalAlignment.Center, HorizontalAlignment.Right}
@@ -785,7 +785,7 @@ Partial Friend Class CardSettingsForm
     End Sub
 
     Private Sub hscColWidth_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As ScrollEventArgs)
-        Call ShowBarValue(_spacingBoxes(Array.IndexOf(_scrollBarSet2, eventSender)), eventArgs.NewValue)
+        Call ShowBarValue(_colWidthBoxes(Array.IndexOf(_colWidthBars, eventSender)), eventArgs.NewValue)
     End Sub
 
     Private Sub txtColWidth_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -793,17 +793,17 @@ Partial Friend Class CardSettingsForm
     End Sub
 
     Private Sub txtColWidth_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Dim Index As Integer = Array.IndexOf(_spacingBoxes, eventSender)
-        Call ShowBarValue(_spacingBoxes(Index), _scrollBarSet2(Index).Value)
+        Dim Index As Integer = Array.IndexOf(_colWidthBoxes, eventSender)
+        Call ShowBarValue(_colWidthBoxes(Index), _colWidthBars(Index).Value)
     End Sub
 
     Private Sub txtColWidth_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Dim Index As Integer = Array.IndexOf(_spacingBoxes, eventSender)
-        Call FollowBoxValue(_spacingBoxes(Index), _scrollBarSet2(Index))
+        Dim Index As Integer = Array.IndexOf(_colWidthBoxes, eventSender)
+        Call FollowBoxValue(_colWidthBoxes(Index), _colWidthBars(Index))
     End Sub
 
     Private Sub scrIndexMargin_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As ScrollEventArgs)
-        Call ShowBarValue(_textBoxSet3(Array.IndexOf(_scrollBarSet3, eventSender)), eventArgs.NewValue)
+        Call ShowBarValue(_indexMarginBoxes(Array.IndexOf(_indexMarginBars, eventSender)), eventArgs.NewValue)
     End Sub
 
     Private Sub txtIndexMargin_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -815,13 +815,13 @@ Partial Friend Class CardSettingsForm
     End Sub
 
     Private Sub txtIndexMargin_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Dim Index As Integer = Array.IndexOf(_textBoxSet3, eventSender)
-        Call ShowBarValue(_textBoxSet3(Index), _scrollBarSet3(Index).Value)
+        Dim Index As Integer = Array.IndexOf(_indexMarginBoxes, eventSender)
+        Call ShowBarValue(_indexMarginBoxes(Index), _indexMarginBars(Index).Value)
     End Sub
 
     Private Sub txtIndexMargin_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        Dim Index As Integer = Array.IndexOf(_textBoxSet3, eventSender)
-        Call FollowBoxValue(_textBoxSet3(Index), _scrollBarSet3(Index))
+        Dim Index As Integer = Array.IndexOf(_indexMarginBoxes, eventSender)
+        Call FollowBoxValue(_indexMarginBoxes(Index), _indexMarginBars(Index))
     End Sub
 
 #End Region

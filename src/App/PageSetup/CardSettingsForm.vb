@@ -93,7 +93,7 @@ Partial Friend Class CardSettingsForm
 	''' <summary>
 	''' Typed as frmBase, so any form derived from that base can be held here.
 	''' </summary>
-	Private _linkedForm As WB_4014D.frmBase
+	Private _blocksForm As WB_4014D.frmBase
 	Private _activeControl As System.Windows.Forms.Control
 	Private _currentIndex As Short
 	Private _lastColumnIndex As Short
