@@ -65,7 +65,7 @@ Partial Friend Class BoldToggleForm
 
                                 Case -1
 
-                                    CType(_boldTargetWindow.MyActiveControl, RichTextBox).Font = VB6.FontChangeBold(CType(_boldTargetWindow.MyActiveControl, RichTextBox).Font, True)
+                                    _boldTargetWindow.MyActiveControl.Font = VB6.FontChangeBold(_boldTargetWindow.MyActiveControl.Font, True)
 
                                     _boldTargetWindow.UserLabel(_boldTargetWindow.ClickedColumn).Font = VB6.FontChangeBold(_boldTargetWindow.UserLabel(_boldTargetWindow.ClickedColumn).Font, True)
 

@@ -30,7 +30,7 @@ Public Sub HandleToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.U
     Dim activeName As String = ""
     ' Keys are upper-cased, so tool keys match the cases below regardless of case, e.g. "ID_Font"
     ' matches "ID_FONT".
-    toolKey = System.Convert.ToString(e.Tool.Key).ToUpper
+    toolKey = e.Tool.Key.ToUpper
 	
 	'get active control name
 	
@@ -53,7 +53,7 @@ Public Sub HandleToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.U
         Case "ID_STYLE"
 
             '-- change style
-            CObj(_owningForm).Setting_Block_Font = 2
+            _owningForm.Setting_Block_Font = 2
             CObj(_owningForm).Setting_Footnote_Font = 2
 
             ' This is an exact, case-sensitive match on the displayed caption, including the "&"
@@ -69,22 +69,19 @@ Public Sub HandleToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.U
 
             ' The owning form's Tag must convert to an integer index into ToggleStateList. A
             ' non-numeric Tag makes CInt throw.
-            WritersBlocks.State.AppSettings.ToggleStateList(CInt(CObj(_owningForm).Tag)).StyleChanged = True
-            WritersBlocks.State.AppSettings.ToggleStateList(CInt(CObj(_owningForm).Tag)).IsDirty = True
+            WritersBlocks.State.AppSettings.ToggleStateList(CInt(_owningForm.Tag)).StyleChanged = True
+            WritersBlocks.State.AppSettings.ToggleStateList(CInt(_owningForm.Tag)).IsDirty = True
 
             MyActiveControl.Focus()
 
-            CObj(_owningForm).Setting_Block_Font = 0
+            _owningForm.Setting_Block_Font = 0
             CObj(_owningForm).Setting_Footnote_Font = 0
 
         Case "ID_FONT"
 
             '-- change blocks font
-            CObj(_owningForm).Setting_Block_Font = 1
+            _owningForm.Setting_Block_Font = 1
             CObj(_owningForm).Setting_Footnote_Font = 1
-
-            Dim sName As String
-            sName = CType(AppContext.MainFormAccessor.GetMainForm().SSActiveToolBars1New.Tools.Item("ID_Font"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Text
 
             'only set the font name if the object has the property
 
@@ -99,16 +96,16 @@ Public Sub HandleToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.U
 
             End If
 
-            WritersBlocks.State.AppSettings.ToggleStateList(CInt(CObj(_owningForm).Tag)).StyleChanged = True
-            WritersBlocks.State.AppSettings.ToggleStateList(CInt(CObj(_owningForm).Tag)).IsDirty = True
+            WritersBlocks.State.AppSettings.ToggleStateList(CInt(_owningForm.Tag)).StyleChanged = True
+            WritersBlocks.State.AppSettings.ToggleStateList(CInt(_owningForm.Tag)).IsDirty = True
 
-            CObj(_owningForm).Setting_Block_Font = 0
+            _owningForm.Setting_Block_Font = 0
             CObj(_owningForm).Setting_Footnote_Font = 0
 
         Case "ID_FONTSIZE"
 
             '-- change block font size
-            CObj(_owningForm).Setting_Block_Font = 1
+            _owningForm.Setting_Block_Font = 1
             CObj(_owningForm).Setting_Footnote_Font = 1
 
             Dim fontsize As Single
@@ -131,11 +128,11 @@ Public Sub HandleToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.U
 
             End If
 
-            WritersBlocks.State.AppSettings.ToggleStateList(CInt(CObj(_owningForm).Tag)).StyleChanged = True
-            WritersBlocks.State.AppSettings.ToggleStateList(CInt(CObj(_owningForm).Tag)).IsDirty = True
+            WritersBlocks.State.AppSettings.ToggleStateList(CInt(_owningForm.Tag)).StyleChanged = True
+            WritersBlocks.State.AppSettings.ToggleStateList(CInt(_owningForm.Tag)).IsDirty = True
 
             '-- reset
-            CObj(_owningForm).Setting_Block_Font = 0
+            _owningForm.Setting_Block_Font = 0
             CObj(_owningForm).Setting_Footnote_Font = 0
 
 
@@ -202,17 +199,9 @@ Private Sub Text1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs 
     ' MouseButtons.Left is &H100000 and Right is &H200000, so this integer division gives the old
     ' button codes: Left 1, Right 2, Middle 4. Left and Right held together give &H300000 \
     ' &H100000 = 3.
-    Dim Button As Short = eventArgs.Button \ &H100000
-    ' Modifier keys reduce the same way: Shift &H10000 gives 1, Control gives 2, Alt gives 4.
-    ' Shift+Control is &H30000, which gives 3.
-    Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-    Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
-    Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
-    Dim clickedButton As Short
+    Dim clickedButton As Short = eventArgs.Button \ &H100000
     Dim posY As Integer
 
-
-    clickedButton = Button
 
     ' The source is set before ResetQuickView so the reset runs with "T1" already current.
     QuickViewSource = "T1"
@@ -231,21 +220,21 @@ Private Sub Text1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs 
         ' form. For example, with the ribbon expanded, a width of 1000 and posX 700, 700 > 650, so
         ' posX becomes 490; at posX 600 it becomes 610.
         If AppContext.MainFormAccessor.GetMainForm().SSActiveToolBars1New.Ribbon.IsMinimized Then
-            If posX > CObj(_owningForm).Width - 220 Then
+            If posX > _owningForm.Width - 220 Then
                 posX = posX - 210
             End If
-            If posY > CObj(_owningForm).Height - 380 Then
+            If posY > _owningForm.Height - 380 Then
                 posY = posY - 380
             Else
                 posY = posY - 50
             End If
         Else
-            If posX > CObj(_owningForm).Width - 350 Then
+            If posX > _owningForm.Width - 350 Then
                 posX = posX - 210
             Else
                 posX = posX + 10
             End If
-            If posY > CObj(_owningForm).Height - 350 Then
+            If posY > _owningForm.Height - 350 Then
                 posY = posY - 400
             Else
                 posY = posY - 75
@@ -315,7 +304,7 @@ Private Sub mnuPopupFirst_Click(ByVal sender As System.Object, ByVal e As System
 
     ' A checked first item removes the width floor; unchecked, the form cannot shrink below 250
     ' pixels. A height of 0 never sets a height floor.
-    If CObj(_owningForm).mPopup.Item(CShort(0)).Checked = True Then
+    If CObj(_owningForm).mPopup.Item(0).Checked = True Then
         MinimumSize = New System.Drawing.Size(0, 0)
     Else
         MinimumSize = New System.Drawing.Size(MinimumFormWidth, 0)

@@ -81,11 +81,9 @@ Partial Friend Class BoldToggleForm
     End Sub
 
     Private Sub PaintPage(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs)
-        Dim MyGraph As System.Drawing.Graphics = eventArgs.Graphics
-
         LayoutPanel()
 
-        DrawFrame(MyGraph)
+        DrawFrame(eventArgs.Graphics)
 
     End Sub
 

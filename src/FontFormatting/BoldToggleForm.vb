@@ -60,14 +60,14 @@ Partial Friend Class BoldToggleForm
 
 		InitializeFormatting()
 
-		CObj(_owningForm).Setting_Block_Font = 1
+		_owningForm.Setting_Block_Font = 1
         CObj(_owningForm).Setting_Footnote_Font = 1
         Cursor = System.Windows.Forms.Cursors.WaitCursor
 		PrepareFontChange()
 
 		' Size changes only when T is 0 or ModeBOS is not 1. Otherwise only the toolbar refresh
 		' and state flags below run.
-		If (CObj(_owningForm).T = 0) Or CObj(_owningForm).ModeBOS <> 1 Then
+		If (_owningForm.T = 0) Or _owningForm.ModeBOS <> 1 Then
 			If TypeOf MyActiveControl Is System.Windows.Forms.TextBox Or TypeOf MyActiveControl Is System.Windows.Forms.RichTextBox Then
 				Select Case MyActiveControl.Name
 					Case "Text2"
@@ -100,7 +100,7 @@ Partial Friend Class BoldToggleForm
 
 					Case "Text1f"
 						CObj(_owningForm).UndoRedo = 0
-						Call CObj(_owningForm).Undo_BlockFootNoteFont()
+						CObj(_owningForm).Undo_BlockFootNoteFont()
 						' Same steps as Text1, but the undo snapshot is taken on the owning form.
 						If CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectionLength = 0 Then
                             CType(MyActiveControl, System.Windows.Forms.RichTextBox).SelectAll()
@@ -119,8 +119,8 @@ Partial Friend Class BoldToggleForm
 					Case Else
 						CObj(_owningForm).UndoRedo = 0
 						' Acts on the owning form's active control, not on this form's.
-						CObj(_owningForm).MyActiveControl.Font = VB6.FontChangeSize(CObj(_owningForm).MyActiveControl.Font, AppContext.MainFormAccessor.MainEditor().FontSize)
-						Sizeflag = Val(CObj(_owningForm).MyActiveControl.Tag)
+						_owningForm.MyActiveControl.Font = VB6.FontChangeSize(_owningForm.MyActiveControl.Font, AppContext.MainFormAccessor.MainEditor().FontSize)
+						Sizeflag = Val(_owningForm.MyActiveControl.Tag)
 				End Select
 			Else
 				MyActiveControl.Font = VB6.FontChangeSize(MyActiveControl.Font, AppContext.MainFormAccessor.MainEditor().FontSize)

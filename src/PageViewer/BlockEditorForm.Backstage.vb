@@ -202,7 +202,7 @@ Partial Friend Class BlockEditorForm
     Public Sub SelectExportOption(sender As Infragistics.Win.Misc.UltraButton)
         ' The name is stored even if it matches no Case below. In that case every button is
         ' cleared and every label hidden.
-        mudExportButtonPressed = CType(sender, Control).Name
+        mudExportButtonPressed = sender.Name
         cmdBStageExportPDF.Appearance.BackColor = New Color
         cmdBStageExportDocx.Appearance.BackColor = New Color
         cmdBStageExportDoc.Appearance.BackColor = New Color
@@ -218,8 +218,7 @@ Partial Friend Class BlockEditorForm
         lblBStageExportHTML.Visible = False
         lblBStageExportTXT.Visible = False
 
-        Dim btnName As String = CType(sender, Control).Name
-        Select Case btnName
+        Select Case sender.Name
             Case "cmdBStageExportPDF"
                 cmdBStageExportPDF.Appearance.BackColor = Color.LightSteelBlue
                 lblBStageExportPDF.Visible = True
@@ -245,7 +244,7 @@ Partial Friend Class BlockEditorForm
     Public Sub SelectImportOption(sender As Infragistics.Win.Misc.UltraButton)
         ' Same rule as the export side: store the name, clear all, then mark only the matching
         ' button.
-        mudImportButtonPressed = CType(sender, Control).Name
+        mudImportButtonPressed = sender.Name
         cmdBStageImportPDF.Appearance.BackColor = New Color
         cmdBStageImportDocx.Appearance.BackColor = New Color
         cmdBStageImportDoc.Appearance.BackColor = New Color
@@ -261,8 +260,7 @@ Partial Friend Class BlockEditorForm
         lblBStageImportHTML.Visible = False
         lblBStageImportTXT.Visible = False
 
-        Dim btnName As String = CType(sender, Control).Name
-        Select Case btnName
+        Select Case sender.Name
             Case "cmdBStageImportPDF"
                 cmdBStageImportPDF.Appearance.BackColor = Color.LightSteelBlue
                 lblBStageImportPDF.Visible = True

@@ -344,7 +344,7 @@ Partial Friend Class BlockEditorForm
 	
 	Public Sub PopulateFontSizes()
 		
-		Dim objComboVL As New Infragistics.Win.ValueListItem
+		Dim objComboVL As Infragistics.Win.ValueListItem
 		Dim lnSize As Integer
 		Dim objCombo As Infragistics.Win.UltraWinToolbars.ComboBoxTool
 		
@@ -369,26 +369,18 @@ Partial Friend Class BlockEditorForm
 	Function ComputeColumnX(ByVal nOriginalPageWidth As Integer, ByVal nColumnCount As Integer, ByVal nColumn As Double) As Double
 		
 		
-		Dim dblResult As Double
-		
 		' Columns are an equal share of the width per level, offset by 2.5. With a width of 100, 5
 		' columns and level 2, this gives 20 * 2 + 2.5 = 42.5.
-		dblResult = ((nOriginalPageWidth) / nColumnCount) * nColumn + 2.5
-		
-		ComputeColumnX = dblResult
+		ComputeColumnX = ((nOriginalPageWidth) / nColumnCount) * nColumn + 2.5
 		
 		
 	End Function
 	
 	Function ComputeRowY(ByVal nOriginalPageHeight As Integer, ByVal nLevel As Integer, ByVal nIndex As Double) As Double
 		
-		Dim dblResult As Double
-		
 		' Each level splits the height into 2 ^ level bands, and an item sits mid-band plus 2.
 		' With a height of 60, level 2 and index 1, the band is 15, giving 15 + 7.5 + 2 = 24.5.
-		dblResult = ((nOriginalPageHeight / (2 ^ (nLevel))) * nIndex) + ((nOriginalPageHeight / (2 ^ (nLevel))) / 2) + 2
-		
-		ComputeRowY = dblResult
+		ComputeRowY = ((nOriginalPageHeight / (2 ^ (nLevel))) * nIndex) + ((nOriginalPageHeight / (2 ^ (nLevel))) / 2) + 2
 		
 	End Function
 	
@@ -505,7 +497,6 @@ Partial Friend Class BlockEditorForm
 		Dim sSection As String
 		Dim sKey As String
 		Dim sValue As String
-		Dim sTemplateFolder As String
 		
 		
 		
@@ -536,7 +527,6 @@ Partial Friend Class BlockEditorForm
 		sValue = VB.Trim(sLoadTutorial.Value)
 		nReturnCode = ApiState.ConfigState.WritePrivateProfileString(sSection, sKey, sValue, sINIFile)
 		
-		sTemplateFolder = System.Environment.GetFolderPath(System.Environment.SpecialFolder.CommonDocuments) & "\Writer's Blocks\Templates\"
 		sKey = "LoadTheme"
 		sThemeDefault.Value = get_BlockFilePath()
 		' Only trailing padding is removed here, so any leading spaces in the path are kept.

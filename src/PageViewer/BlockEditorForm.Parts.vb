@@ -183,7 +183,7 @@ Partial Friend Class BlockEditorForm
     ''' back when the list closes leaving the combo empty.
     ''' </summary>
     Private Sub OnBeforeToolDropdown(ByVal sender As Object, ByVal e As ToolDropdownEventArgs) Handles SSActiveToolBars1New.BeforeToolDropdown
-        Select Case Convert.ToString(e.Tool.Key).ToUpper()
+        Select Case e.Tool.Key.ToUpper()
             Case "ID_ZOOM", "ID_DISPLAYZOOM", "ID_STYLE"
                 SavedEditText = CType(e.Tool, ComboBoxTool).Text
         End Select
@@ -225,8 +225,8 @@ Partial Friend Class BlockEditorForm
     Private Sub OnToolClick(ByVal sender As Object, ByVal e As ToolClickEventArgs) Handles SSActiveToolBars1New.ToolClick
         TrackActiveBlocksForm()
         ShowBackstagePage(Nothing)
-        If AppContext.MainFormAccessor.GetBlocksForm() Is Nothing AndAlso Array.IndexOf(WindowFreeTools, Convert.ToString(e.Tool.Key).ToUpper()) < 0 Then Exit Sub
-        Select Case Convert.ToString(e.Tool.Key).ToUpper()
+        If AppContext.MainFormAccessor.GetBlocksForm() Is Nothing AndAlso Array.IndexOf(WindowFreeTools, e.Tool.Key.ToUpper()) < 0 Then Exit Sub
+        Select Case e.Tool.Key.ToUpper()
             Case "ID_FONT", "ID_FONTSIZE", "ID_COLORTEXT", "ID_STYLE"
                 If AppContext.MainFormAccessor.PowerPanelForm().Visible Then AppContext.MainFormAccessor.PowerPanelForm().HandleToolClick(sender, e)
             Case "ID_DISPLAYHIDEPOWERPANEL"

@@ -36,8 +36,8 @@ Friend Partial Class BlockEditorForm
             Else
                 ConfigState.PreviewPageScale = 0.45
             End If
-            PrevPage(0).Height = TwipsToPixelsY(12240 * ConfigState.PreviewPageScale)
-            PrevPage(0).Width = TwipsToPixelsX(15840 * ConfigState.PreviewPageScale)
+            PrevPage(0).Height = TwipsToPixelsY(WriterBlocks.DocumentCommands.LetterWidthTwips * ConfigState.PreviewPageScale)
+            PrevPage(0).Width = TwipsToPixelsX(WriterBlocks.DocumentCommands.LetterHeightTwips * ConfigState.PreviewPageScale)
 
         Else
             If TwipsPerPixelY() = 12 Then
@@ -45,8 +45,8 @@ Friend Partial Class BlockEditorForm
             Else
                 ConfigState.PreviewPageScale = 0.35
             End If
-            PrevPage(0).Width = TwipsToPixelsX(12240 * ConfigState.PreviewPageScale)
-            PrevPage(0).Height = TwipsToPixelsY(15840 * ConfigState.PreviewPageScale)
+            PrevPage(0).Width = TwipsToPixelsX(WriterBlocks.DocumentCommands.LetterWidthTwips * ConfigState.PreviewPageScale)
+            PrevPage(0).Height = TwipsToPixelsY(WriterBlocks.DocumentCommands.LetterHeightTwips * ConfigState.PreviewPageScale)
         End If
 
         ' The VPE control spans the full screen width and the screen height less 1000 twips.
@@ -149,9 +149,7 @@ Friend Partial Class BlockEditorForm
         Dim TBKEY As String
         Dim restoreSavedText As Integer
 
-        TBKEY = Convert.ToString(e.Tool.Key).ToUpper()
-
-        Dim LoggedTool As New ValueListItem
+        TBKEY = e.Tool.Key.ToUpper()
 
         If TBKEY = "ID_ZOOM" OrElse TBKEY = "ID_DISPLAYZOOM" Then
             If ZoomDropdownSuppressed = True Then
@@ -401,7 +399,7 @@ Friend Partial Class BlockEditorForm
         Dim TBKEY As String
         Dim isZoomTool As Integer
 
-        TBKEY = Convert.ToString(e.Tool.Key).ToUpper()
+        TBKEY = e.Tool.Key.ToUpper()
 
         If TBKEY = "ID_ZOOM" OrElse TBKEY = "ID_DISPLAYZOOM" Then
             isZoomTool = 1
@@ -416,7 +414,7 @@ Friend Partial Class BlockEditorForm
         Dim TBKEY As String
         Dim isZoomTool As Integer
 
-        TBKEY = Convert.ToString(e.Tool.Key).ToUpper()
+        TBKEY = e.Tool.Key.ToUpper()
 
         If TBKEY = "ID_ZOOM" OrElse TBKEY = "ID_DISPLAYZOOM" Then
             isZoomTool = 1
@@ -450,10 +448,9 @@ Friend Partial Class BlockEditorForm
         Next
 
 
-        ' These calls are late-bound through CObj, so a missing member fails only at run time.
-        CObj(ActiveBlocksForm).MenuVisibility()
+        ActiveBlocksForm.MenuVisibility()
 
-        CObj(ActiveBlocksForm).Timer4.Start()
+        ActiveBlocksForm.Timer4.Start()
 
 
         ' The main form's preview box and the VPE control are hidden together when the menus are

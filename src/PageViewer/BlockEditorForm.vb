@@ -195,7 +195,7 @@ Partial Class BlockEditorForm
         ' For orientation value 1 the page is kept taller than wide; for any other value it is
         ' kept wider than tall. Either way the device's physical width and height are swapped when
         ' they come back the other way round.
-        If Me.VpePrinter.PageOrientation = CType(1, PageOrientation) Then
+        If Me.VpePrinter.PageOrientation = PageOrientation.Portrait Then
             If Me.VpePrinter.PageWidth > Me.VpePrinter.PageHeight Then
                 Me.VpePrinter.PageWidth = Me.VpePrinter.DevPhysPageHeight
                 Me.VpePrinter.PageHeight = Me.VpePrinter.DevPhysPageWidth

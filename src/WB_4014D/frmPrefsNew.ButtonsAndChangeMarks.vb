@@ -246,7 +246,7 @@ cmdColorShadowError:
             _fontSettings(28) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Strikeout
             _fontSettings(29) = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().FontPicker.Color)
             ' This produces a label such as "Footnote Font:  Arial, 10 pt, Bold, Italic".
-            Me.lblFootnoteFont.Text = "Footnote Font:  " & Convert.ToString(_fontSettings(23)) & ", " & Convert.ToString(_fontSettings(24)) & " pt"
+            Me.lblFootnoteFont.Text = "Footnote Font:  " & _fontSettings(23) & ", " & _fontSettings(24) & " pt"
             If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Bold = True Then Me.lblFootnoteFont.Text = Me.lblFootnoteFont.Text & ", Bold"
             If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Italic = True Then Me.lblFootnoteFont.Text = Me.lblFootnoteFont.Text & ", Italic"
             If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Underline = True Then Me.lblFootnoteFont.Text = Me.lblFootnoteFont.Text & ", Underline"
@@ -291,7 +291,7 @@ cmdFontFootnoteError:
             _fontSettings(4) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Underline
             _fontSettings(5) = AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Strikeout
             _fontSettings(6) = ColorTranslator.ToOle(AppContext.MainFormAccessor.DialogHost().FontPicker.Color)
-            Me.lblTitleFont.Text = "Title Font:  " & Convert.ToString(_fontSettings(0)) & ", " & Convert.ToString(_fontSettings(1)) & " pt"
+            Me.lblTitleFont.Text = "Title Font:  " & _fontSettings(0) & ", " & _fontSettings(1) & " pt"
             If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Bold = True Then Me.lblTitleFont.Text = Me.lblTitleFont.Text & ", Bold"
             If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Italic = True Then Me.lblTitleFont.Text = Me.lblTitleFont.Text & ", Italic"
             If AppContext.MainFormAccessor.DialogHost().FontPicker.Font.Underline = True Then Me.lblTitleFont.Text = Me.lblTitleFont.Text & ", Underline"

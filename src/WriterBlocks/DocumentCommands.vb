@@ -155,7 +155,7 @@ Partial Module DocumentCommands
 
         ' Mode 2 replaces in TXText2 and mode 3 in TXText1. Any other mode does nothing. The main
         ' form flag is set before the replace dialog opens.
-        Select Case CObj(activeForm).ModeBOS
+        Select Case activeForm.ModeBOS
             Case 2
                 AppContext.MainFormAccessor.MainForm().ReplaceDialogOpened = True
                 CType(activeForm, WB_4014D.frmBlocksNew).TXText2.Replace()
@@ -231,7 +231,7 @@ Partial Module DocumentCommands
         dlg = New System.Windows.Forms.ColorDialog
 
         ' Colour changes apply only in ModeBOS 3. In other modes the dialog is never shown.
-        If CObj(activeForm).ModeBOS = 3 Then
+        If activeForm.ModeBOS = 3 Then
 
             ' 1 means foreground and 2 means text background. Any other value changes the whole
             ' control's back colour.
@@ -311,9 +311,9 @@ Partial Module DocumentCommands
     ''' </summary>
     Public Function FormatMeasurement(ByVal twips As Single) As String
         If MeasureUnit = 1 Then
-            FormatMeasurement = VB6.Format((twips + 0.0005) / 1440, "###0.00")
+            FormatMeasurement = VB6.Format((twips + 0.0005) / TwipsPerInch, "###0.00")
         ElseIf MeasureUnit = 2 Then
-            FormatMeasurement = VB6.Format((twips + 0.0005) / 567, "###0.00")
+            FormatMeasurement = VB6.Format((twips + 0.0005) / TwipsPerCentimetre, "###0.00")
         End If
     End Function
 
@@ -393,13 +393,11 @@ Partial Module DocumentCommands
         Dim StrTitle As String
         Set_UF()
 
-        StrTitle = CStr(AskSaveFileName())
+        StrTitle = AskSaveFileName()
 
         If StrTitle <> "" Then
 
-            Dim titleArg As Object = StrTitle
-
-            SaveDocumentFile(titleArg)
+            SaveDocumentFile(StrTitle)
         End If
     End Sub
 
@@ -424,7 +422,7 @@ Partial Module DocumentCommands
             AppSettings.RestoreDefaultCursor()
 
         Else
-            CType(AppContext.MainFormAccessor.MainForm().ActiveMdiChild, WB_4014D.frmBase).Cursor = Cursors.WaitCursor
+            AppContext.MainFormAccessor.MainForm().ActiveMdiChild.Cursor = Cursors.WaitCursor
             CurrTXT = CType(CObj(activeForm).TXText1, TXTextControl.TextControl)
 
             'check WBM format
@@ -462,7 +460,7 @@ Partial Module DocumentCommands
                             CurrTXT.PageMargins.Top = 100 'top margin
                             CurrTXT.PageMargins.Right = 100 'right margin
                             CurrTXT.PageMargins.Bottom = 100 'bottom margin
-                            CurrTXT.PageSize = New Drawing.Size(11906, 16837) 'page dimensions
+                            CurrTXT.PageSize = New Drawing.Size(A4WidthTwips, A4HeightTwips) 'page dimensions
                         End If
 
                         X = Loc(1)
@@ -483,7 +481,7 @@ loadFailed:
                 End If
                 FileClose(1)
 
-                CType(AppContext.MainFormAccessor.MainForm().ActiveMdiChild, WB_4014D.frmBase).Cursor = Cursors.Default
+                AppContext.MainFormAccessor.MainForm().ActiveMdiChild.Cursor = Cursors.Default
                 AppSettings.RestoreDefaultCursor()
 
                 Exit Sub
@@ -539,10 +537,10 @@ loadDone:
 
         ' A window whose title starts with "Untitled" has no path yet, so a name is requested.
         ' Otherwise the title itself is used as the save path.
-        If Left(CStr(CObj(activeForm).Text), 8) = "Untitled" Then 'New file wasn't saved
+        If Left(activeForm.Text, 8) = "Untitled" Then 'New file wasn't saved
             fileName = AskSaveFileName()
         Else
-            fileName = CObj(activeForm).Text
+            fileName = activeForm.Text
         End If
 
 

@@ -269,7 +269,7 @@ Namespace App.Interop
             ''' DeviceName and FormName are marshalled inline as 32 characters each, so assign
             ''' 32-element arrays before passing the structure.
             ''' </summary>
-            <VBFixedString(LF_FACESIZE), MarshalAs(UnmanagedType.ByValArray, SizeConst:=LF_FACESIZE)> Dim DeviceName As Char()
+            <VBFixedString(CCHDEVICENAME), MarshalAs(UnmanagedType.ByValArray, SizeConst:=CCHDEVICENAME)> Dim DeviceName As Char()
             Dim SpecVersion As Short
             Dim DriverVersion As Short
             Dim Size As Short
@@ -289,7 +289,7 @@ Namespace App.Interop
             Dim YResolution As Short
             Dim TTOption As Short
             Dim Collate As Short
-            <VBFixedString(LF_FACESIZE), MarshalAs(UnmanagedType.ByValArray, SizeConst:=LF_FACESIZE)> Dim FormName As Char()
+            <VBFixedString(CCHFORMNAME), MarshalAs(UnmanagedType.ByValArray, SizeConst:=CCHFORMNAME)> Dim FormName As Char()
             Dim LogPixels, BitsPerPel As Short
             Dim PelsWidth As Integer
             Dim PelsHeight As Integer

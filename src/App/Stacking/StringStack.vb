@@ -63,17 +63,16 @@ Namespace App.Stacking
         End Sub
 
         Public Sub LoadFromFile()
-            Dim line, item As String
+            Dim line As String
             Dim first As Short
             first = Count + 1
             FileOpen(1, Environment.GetFolderPath(Environment.SpecialFolder.CommonDocuments) & "\Writer's Blocks\ATBStack.dat", OpenMode.Input)
             While Not EOF(1)
                 Input(1, line)
-                item = line
 
                 ' The file lists the items top first, so they are pushed in file order and then
                 ' turned round, which puts the saved top back on top.
-                Push(item)
+                Push(line)
             End While
             FileClose(1)
             If Count > first Then Array.Reverse(Items, first, Count - first + 1)

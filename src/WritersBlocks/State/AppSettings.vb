@@ -176,14 +176,10 @@ Module AppSettings
 	''' MultiplyByTen reverses it up to that rounding.
 	''' </summary>
 	Public Function DivideByTen(ByVal value As Single) As Single
-		Dim result As Single
-		result = value / 10
-		DivideByTen = result
+		DivideByTen = value / 10
 	End Function
 	Public Function MultiplyByTen(ByVal value As Single) As Single
-		Dim result As Single
-		result = value * 10
-		MultiplyByTen = result
+		MultiplyByTen = value * 10
 	End Function
 	
 	' ---- The program's windows and the values its forms share ----

@@ -88,9 +88,9 @@ Module WindowHelper
 	Public Sub CheckActiveRichText()
 		CaptureActiveForm()
 		
-		If TypeOf CObj(activeForm).MyActiveControl Is RichTextBox Then
+		If TypeOf activeForm.MyActiveControl Is RichTextBox Then
 			Dim controlName As Object
-			controlName = CObj(activeForm).MyActiveControl.Name
+			controlName = activeForm.MyActiveControl.Name
 			If (controlName <> "Text3") AndAlso (controlName <> "Text3f") Then
 			End If
 		End If
@@ -106,10 +106,7 @@ Module WindowHelper
             builder.Append(urlMatch.Value & vbCrLf)
         Next
 
-        Dim result As String
-        result = builder.ToString
-
-        ExtractUrls = result
+        ExtractUrls = builder.ToString
     End Function
 End Module
 End Namespace
