@@ -239,7 +239,9 @@ Module ConfigState
 		ReDim PageNotes(37, MaxBlockWindows)
 		ReDim BlockMetadata(12, MaxBlockWindows)
 		For n = 0 To MaxBlockWindows
-			For i = 0 To 37 : BlockTitles(i, n) = "0" : Next
+			For i = 0 To 37
+				BlockTitles(i, n) = "0"
+			Next
 			BlockTitles(2, n) = "1"
 			BlockTitles(22, n) = CStr(&H808080)
 			BlockTitles(25, n) = CStr(&HFFFFFF)
@@ -248,17 +250,47 @@ Module ConfigState
 			For i = 27 To 32
 				BlockTitles(i, n) = ""
 			Next
-			For i = 0 To 37 : PageNotes(i, n) = "False" : Next
-			PageNotes(0, n) = "Arial" : PageNotes(1, n) = "10" : PageNotes(6, n) = "0"
+			For i = 0 To 37
+				PageNotes(i, n) = "False"
+			Next
+			PageNotes(0, n) = "Arial"
+			PageNotes(1, n) = "10"
+			PageNotes(6, n) = "0"
 			PageNotes(22, n) = CStr(&HC0C0C0)
-			PageNotes(23, n) = "Arial" : PageNotes(24, n) = "8" : PageNotes(29, n) = "0"
+			PageNotes(23, n) = "Arial"
+			PageNotes(24, n) = "8"
+			PageNotes(29, n) = "0"
 			' Options dialog (frmPrefsNew): PageNotes 7-13 text font, 14-20 column font, 21 block colour,
 			' 30-36 link font, 37 link colour; BlockTitles rows of its entry fields and lists (StoredEntries).
-			PageNotes(7, n) = "Arial" : PageNotes(8, n) = "10" : PageNotes(13, n) = "0" : PageNotes(14, n) = "Arial" : PageNotes(15, n) = "8" : PageNotes(20, n) = "0"
-			PageNotes(21, n) = CStr(&HFFFFFF) : PageNotes(30, n) = "Arial" : PageNotes(31, n) = "8" : PageNotes(36, n) = "0" : PageNotes(37, n) = CStr(&HFF0000)
-			BlockTitles(0, n) = "" : BlockTitles(3, n) = "10" : BlockTitles(6, n) = "2" : BlockTitles(7, n) = "Column" : BlockTitles(8, n) = "1" : BlockTitles(9, n) = "1" : BlockTitles(10, n) = "1"
-			BlockTitles(11, n) = "10" : BlockTitles(12, n) = "" : BlockTitles(13, n) = "." : BlockTitles(14, n) = "100" : BlockTitles(15, n) = "Medium" : BlockTitles(18, n) = "Thin"
-			BlockTitles(19, n) = "Thin" : BlockTitles(20, n) = "Solid" : BlockTitles(21, n) = "Thin" : BlockTitles(23, n) = "Arrow" : BlockTitles(24, n) = ""
+			PageNotes(7, n) = "Arial"
+			PageNotes(8, n) = "10"
+			PageNotes(13, n) = "0"
+			PageNotes(14, n) = "Arial"
+			PageNotes(15, n) = "8"
+			PageNotes(20, n) = "0"
+			PageNotes(21, n) = CStr(&HFFFFFF)
+			PageNotes(30, n) = "Arial"
+			PageNotes(31, n) = "8"
+			PageNotes(36, n) = "0"
+			PageNotes(37, n) = CStr(&HFF0000)
+			BlockTitles(0, n) = ""
+			BlockTitles(3, n) = "10"
+			BlockTitles(6, n) = "2"
+			BlockTitles(7, n) = "Column"
+			BlockTitles(8, n) = "1"
+			BlockTitles(9, n) = "1"
+			BlockTitles(10, n) = "1"
+			BlockTitles(11, n) = "10"
+			BlockTitles(12, n) = ""
+			BlockTitles(13, n) = "."
+			BlockTitles(14, n) = "100"
+			BlockTitles(15, n) = "Medium"
+			BlockTitles(18, n) = "Thin"
+			BlockTitles(19, n) = "Thin"
+			BlockTitles(20, n) = "Solid"
+			BlockTitles(21, n) = "Thin"
+			BlockTitles(23, n) = "Arrow"
+			BlockTitles(24, n) = ""
 			For i = 0 To 12
 				BlockMetadata(i, n) = Choose(i + 1, 0.75, 0.75, 0.75, 0.75, 0.5, 0.5, "", "", 0, 0, 1.0, 1.0, 2)
 			Next

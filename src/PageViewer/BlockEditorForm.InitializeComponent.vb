@@ -94,8 +94,12 @@ Partial Friend Class BlockEditorForm
         PrevCntrl.Controls.AddRange(New Control() {cmdHidePrev, cmdMargins, LabelPrev, _Frame2_0, _Frame2_1, _Frame2_2})
         ' Closing the preview gives the tools back and hides the pane.
         AddHandler cmdHidePrev.Click, AddressOf OnRefreshMenuState
-        _imgPrevZoom_0 = New PictureBox : _imgPrevZoom_1 = New PictureBox : _imgPrevZoom_2 = New PictureBox
-        _imgPrevZoom_3 = New PictureBox : _imgPrevZoom_4 = New PictureBox : _imgPrevZoom_5 = New PictureBox
+        _imgPrevZoom_0 = New PictureBox
+        _imgPrevZoom_1 = New PictureBox
+        _imgPrevZoom_2 = New PictureBox
+        _imgPrevZoom_3 = New PictureBox
+        _imgPrevZoom_4 = New PictureBox
+        _imgPrevZoom_5 = New PictureBox
         Frame2 = New GroupBoxArray(components)
         imgPrevZoom = New PictureBoxArray(components)
         PrevPage = New PictureBoxArray(components)
@@ -122,8 +126,14 @@ Partial Friend Class BlockEditorForm
         PrevTxText1.BringToFront()
 
         ' Backstage panels (New, Open, Save, Save As, Export, Import, Print Preview and one more).
-        pnlBStage1New = New Panel : pnlBStage2Open = New Panel : pnlBStage3Save = New Panel : pnlBStage4SaveAs = New Panel
-        pnlBStage5Export = New Panel : pnlBStage6Import = New Panel : pnlBStage7PrintPreview = New Panel : pnlBStage8 = New Panel
+        pnlBStage1New = New Panel
+        pnlBStage2Open = New Panel
+        pnlBStage3Save = New Panel
+        pnlBStage4SaveAs = New Panel
+        pnlBStage5Export = New Panel
+        pnlBStage6Import = New Panel
+        pnlBStage7PrintPreview = New Panel
+        pnlBStage8 = New Panel
         Dim stages() As Panel = {pnlBStage1New, pnlBStage2Open, pnlBStage3Save, pnlBStage4SaveAs, pnlBStage5Export, pnlBStage6Import, pnlBStage7PrintPreview, pnlBStage8}
         Dim stageNames() As String = {"pnlBStage1New", "pnlBStage2Open", "pnlBStage3Save", "pnlBStage4SaveAs", "pnlBStage5Export", "pnlBStage6Import", "pnlBStage7PrintPreview", "pnlBStage8"}
         For n As Integer = 0 To 7
@@ -242,11 +252,16 @@ Partial Friend Class BlockEditorForm
             Dim part() As String = spec.Split("|"c)
             Dim tool As ToolBase
             Select Case part(0)
-                Case "M" : tool = New PopupMenuTool(part(1))
-                Case "S" : tool = New StateButtonTool(part(1))
-                Case "C" : tool = New ComboBoxTool(part(1))
-                Case "P" : tool = New PopupColorPickerTool(part(1))
-                Case Else : tool = New ButtonTool(part(1))
+                Case "M"
+                    tool = New PopupMenuTool(part(1))
+                Case "S"
+                    tool = New StateButtonTool(part(1))
+                Case "C"
+                    tool = New ComboBoxTool(part(1))
+                Case "P"
+                    tool = New PopupColorPickerTool(part(1))
+                Case Else
+                    tool = New ButtonTool(part(1))
             End Select
             tool.SharedProps.Caption = part(2)
             SSActiveToolBars1New.Tools.Add(tool)
