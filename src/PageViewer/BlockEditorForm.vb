@@ -167,7 +167,7 @@ Partial Class BlockEditorForm
 
 
     End Sub
-#Region "newly added for printing options"
+#Region "Printing options"
 
     Public Sub ConfigurePrinter()
 
